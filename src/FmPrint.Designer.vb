@@ -1,0 +1,54 @@
+Partial Class FmPrint
+    Inherits System.Windows.Forms.Form
+
+    Public WithEvents PBDelete As System.Windows.Forms.Button
+    Public WithEvents PBView As System.Windows.Forms.Button
+    Public WithEvents PBUp As System.Windows.Forms.Button
+    Public WithEvents PBDown As System.Windows.Forms.Button
+    Public WithEvents PBPyramids As System.Windows.Forms.Button
+    Public WithEvents PBTargetHeartRate As System.Windows.Forms.Button
+    Public WithEvents PBStock As System.Windows.Forms.Button
+    Friend WithEvents TBProgram As CTabControlCustom
+    Friend WithEvents CBAerobics As System.Windows.Forms.CheckBox
+    Friend WithEvents Grid0 As C1.Win.C1TrueDBGrid.C1TrueDBGrid
+    Friend WithEvents Grid1 As C1.Win.C1TrueDBGrid.C1TrueDBGrid
+    Friend WithEvents Grid2 As C1.Win.C1TrueDBGrid.C1TrueDBGrid
+    Friend WithEvents SGrid0 As System.Windows.Forms.VScrollBar
+    Friend WithEvents SGrid1 As System.Windows.Forms.VScrollBar
+    Friend WithEvents SGrid2 As System.Windows.Forms.VScrollBar
+    Public WithEvents PBRemovePyramids As System.Windows.Forms.Button
+    Friend WithEvents CmClient As CComboBoxAutoComplete
+    Friend WithEvents CmPractitioner As CComboBoxAutoComplete
+    Public WithEvents PBExport As System.Windows.Forms.Button
+    Public WithEvents CBPics As System.Windows.Forms.CheckBox
+    Friend WithEvents CmLogo As System.Windows.Forms.ComboBox
+    Public WithEvents Label2 As System.Windows.Forms.Label
+    Friend WithEvents Label6 As System.Windows.Forms.Label
+    Friend WithEvents Label3 As System.Windows.Forms.Label
+    Friend WithEvents Label4 As System.Windows.Forms.Label
+    Friend WithEvents Label11 As System.Windows.Forms.Label
+    Friend WithEvents Label10 As System.Windows.Forms.Label
+    Friend WithEvents GroupBox6 As System.Windows.Forms.GroupBox
+    Friend WithEvents RBAerobics As System.Windows.Forms.RadioButton
+    Friend WithEvents RBExercise12 As System.Windows.Forms.RadioButton
+    Friend WithEvents RBExercise1 As System.Windows.Forms.RadioButton
+    Friend WithEvents RBNone As System.Windows.Forms.RadioButton
+    Friend WithEvents RBExercise6 As System.Windows.Forms.RadioButton
+    Friend WithEvents RBExercise3 As System.Windows.Forms.RadioButton
+    Friend WithEvents RBExercise2 As System.Windows.Forms.RadioButton
+    Friend WithEvents RBExercise24 As System.Windows.Forms.RadioButton
+    Friend WithEvents RBExercise4 As System.Windows.Forms.RadioButton
+    Friend WithEvents RBExercise9 As System.Windows.Forms.RadioButton
+    Public WithEvents CBMaker As System.Windows.Forms.CheckBox
+    Friend WithEvents TX As TXTextControl.TextControl
+    Public WithEvents Label5 As System.Windows.Forms.Label
+    Friend WithEvents PBCustom As System.Windows.Forms.Button
+    Public WithEvents CBPrintDialog As System.Windows.Forms.CheckBox
+    Public WithEvents CBStay As System.Windows.Forms.CheckBox
+    Public WithEvents CBDoNotSave As System.Windows.Forms.CheckBox
+    Public WithEvents PBTime As System.Windows.Forms.Button
+    Public WithEvents PBAquatic As System.Windows.Forms.Button
+    Public WithEvents CBNoSignature As System.Windows.Forms.CheckBox
+    Friend WithEvents CBWorkoutBPM As System.Windows.Forms.CheckBox
+    Friend WithEvents CmTextOptions As System.Windows.Forms.ComboBox
+End Class
