@@ -189,7 +189,7 @@ Public Class CADORecordset
         ' Row is set to 0 even when the fill failed.
         Row = 0
     End Sub
-    Sub Open(SQL As String, ByRef DC As OleDb.OleDbConnection, Holder As String, Optional ByVal NoSQLServer As Boolean = False)
+    Sub Open(SQL As String, ByRef DC As OleDb.OleDbConnection, Optional Holder As String = "", Optional ByVal NoSQLServer As Boolean = False)
         Dim StartTime As DateTime
         If DebugFlag Then StartTime = Now
         SQLQ = SQL
@@ -440,7 +440,7 @@ Public Class CAudit
 		'
 		Dim SQLQ As String
 		' UserId is never stored as an empty string.
-		Dim UserId As String = Security.Principal.WindowsIdentity.GetCurrent.Name
+		Dim UserId As String = System.Security.Principal.WindowsIdentity.GetCurrent.Name
 		If UserId = "" Then UserId = " "
         If GetReg("SQLServer", "False") = "True" Then
 			'

@@ -502,7 +502,7 @@ Public Class CExercise : Implements ICloneable
     End Function
 
 
-    Private Sub GetFromDB()
+    Friend Sub GetFromDB()
 
         Dim R As New CADORecordset, S As String
 

@@ -87,7 +87,7 @@ Public Class CExercises
     ''' Inserts the new exercise before the first topic, so exercises stay ahead of topics.
     ''' Unlike AddTopic, this does not call Reorder, so the U/M/C grouping is not applied here.
     ''' </summary>
-    Public Function AddExercise(ByVal ExNum As Short, ByVal ExCode As String, CommonName As Boolean, Optional ByVal ProtNum As Short = -1) As CExercise
+    Public Function AddExercise(ByVal ExNum As Short, ByVal ExCode As String, Optional CommonName As Boolean = False, Optional ByVal ProtNum As Short = -1) As CExercise
         Dim nNum As Integer
         Dim nEx As CExercise
 
@@ -150,7 +150,7 @@ Public Class CExercises
     ''' Exercise_Counter and Exercise_Code, topics on TextNumber, and an exercise never matches
     ''' a topic.
     ''' </summary>
-    Public Sub RemoveDupExercises(ByVal Prompt As Boolean, ByVal LB As ListBox)
+    Public Sub RemoveDupExercises(ByVal Prompt As Boolean, Optional ByVal LB As ListBox = Nothing)
         Dim X As Integer
         Dim Y As Integer
         Dim Removed As Boolean

@@ -54,7 +54,7 @@ Public Class CTab
     Private UndoFlag As Boolean = False
     Private _initialized As Boolean = False
 
-    Public ReadOnly Property Initialized() As Boolean
+    Public ReadOnly Property Initialized() As Boolean Implements ITab.Initialized
         Get
             Return _initialized
         End Get
@@ -299,7 +299,7 @@ Public Class CTab
     Private Sub ABViewEdit_Click(ByVal sender As Object, ByVal e As System.EventArgs)
         PBView_Click(Me, Nothing)
     End Sub
-    Public Sub RefreshMenu()
+    Public Sub RefreshMenu() Implements ITab.RefreshMenu
         ' Only FmBase has these menu items and toolbar buttons.
         If Not ParentFBase Then Exit Sub
 
@@ -370,7 +370,7 @@ Public Class CTab
         End If
 
     End Sub
-    Public Sub MenuChange()
+    Public Sub MenuChange() Implements ITab.MenuChange
         Dim ChangeFlag As Boolean = True
 
         ' Tabs outside FmBase always show a list with anatomical names, and nothing is saved.
@@ -460,7 +460,7 @@ Public Class CTab
         e.UseDefaultCursors = False
         System.Windows.Forms.Cursor.Current = PicCursor
     End Sub
-    Public Sub Clear()
+    Public Sub Clear() Implements ITab.Clear
 
         Dim IP As Leadtools.WinForms.RasterImageViewer
         Dim LP As System.Windows.Forms.Label
@@ -491,7 +491,7 @@ Public Class CTab
         End If
 
     End Sub
-    Public Sub Undo()
+    Public Sub Undo() Implements ITab.Undo
         ' Undo restores the cleared criteria, then searches again with them.
         CSearchGroups.Undo()
         Search()
@@ -808,7 +808,7 @@ Public Class CTab
         ChangeSearchType(False, False)
 
     End Sub
-    Public Sub InitTab()
+    Public Sub InitTab() Implements ITab.InitTab
         Dim I As Short
 
         CSearchGroups = New CSearchGroups(TabId, TP, 1, 1, TP.Width, TP.Height)
@@ -840,12 +840,12 @@ Public Class CTab
         _initialized = True
 
     End Sub
-    Public Sub UpdateExercises(ByRef Exers As CExercises)
+    Public Sub UpdateExercises(ByRef Exers As CExercises) Implements ITab.UpdateExercises
 
         Exercises = Exers
 
     End Sub
-    Public Sub ChangeSearchType(ByVal ClearFlag As Boolean, ByVal SearchFlag As Boolean)
+    Public Sub ChangeSearchType(ByVal ClearFlag As Boolean, ByVal SearchFlag As Boolean) Implements ITab.ChangeSearchType
 
         ' Before InitTab none of these controls exist.
         If Not Initialized Then Exit Sub
@@ -1228,7 +1228,7 @@ Public Class CTab
         LB.Focus() 'for when the user goes from clicking to arrow keys.
 
     End Sub
-    Public Sub MoveSearchRow(ByVal S As String, Optional ByVal Location As Short = -1)
+    Public Sub MoveSearchRow(ByVal S As String, Optional ByVal Location As Short = -1) Implements ITab.MoveSearchRow
         If Demo Then
             DemoMessage()
         Else
@@ -1771,7 +1771,7 @@ ErrorHandler:
         PBNext.Enabled = True
 
     End Sub
-    Public Sub Resize(ByVal R As Rectangle)
+    Public Sub Resize(ByVal R As Rectangle) Implements ITab.Resize
         Dim Top As Integer, Left As Integer
         Dim W As Integer, H As Integer
         'H and W can be the size of the picture Top and Left are the topleft 
@@ -1881,10 +1881,10 @@ ErrorHandler:
         End If
 
     End Sub
-    Public Function GetAcceptButton() As System.Windows.Forms.Button
+    Public Function GetAcceptButton() As System.Windows.Forms.Button Implements ITab.GetAcceptButton
         Return PBSearch
     End Function
-    Public Sub LBFocus()
+    Public Sub LBFocus() Implements ITab.LBFocus
         LB.Focus()
     End Sub
     Private Sub DemoMessage()

@@ -42,7 +42,7 @@ Public Class CTabClient
     Private TTip As ToolTip
 
     Private _initialized As Boolean = False
-    Public ReadOnly Property Initialized() As Boolean
+    Public ReadOnly Property Initialized() As Boolean Implements ITab.Initialized
         Get
             Return _initialized
         End Get
@@ -371,7 +371,7 @@ Public Class CTabClient
     ''' <summary>
     ''' Replaces the collection that MoveHistoryItem adds to.
     ''' </summary>
-    Public Sub UpdateExercises(ByRef Exers As CExercises)
+    Public Sub UpdateExercises(ByRef Exers As CExercises) Implements ITab.UpdateExercises
         Exercises = Exers
     End Sub
 
@@ -778,10 +778,10 @@ Public Class CTabClient
         L.Text = "Found List"
         Search()
     End Sub
-    Public Sub Undo()
+    Public Sub Undo() Implements ITab.Undo
 
     End Sub
-    Public Sub Clear()
+    Public Sub Clear() Implements ITab.Clear
         TR.Nodes.Clear()
         RBDate.Checked = True
         IM.Visible = False
@@ -1645,7 +1645,7 @@ L0:
     ''' History_Key appended. Location -1 appends to LBSelect; any other value inserts at that
     ''' index.
     ''' </summary>
-    Public Sub MoveSearchRow(ByVal S As String, Optional ByVal Location As Short = -1)
+    Public Sub MoveSearchRow(ByVal S As String, Optional ByVal Location As Short = -1) Implements ITab.MoveSearchRow
 
         'Expand the program passed in Location into the lower window
         'There are two types here: the header records which are expandable and
@@ -1872,7 +1872,7 @@ L0:
     ''' This mirrors the layout rule in AddButtons: above 700 pixels of width, Delete and Activate
     ''' move into a second column. Both places must stay in step.
     ''' </summary>
-    Public Sub Resize(ByVal R As Rectangle)
+    Public Sub Resize(ByVal R As Rectangle) Implements ITab.Resize
 
         'Pre-intialized ?
         If Not _initialized Then Exit Sub

@@ -1155,7 +1155,7 @@ L0:
             Resume Next
         End If
     End Sub
-    Public Sub Resize(ByVal R As Rectangle)
+    Public Sub Resize(ByVal R As Rectangle) Implements ITab.Resize
         Dim H, WID As Long
         ' Does nothing before InitTab. Buttons are right-aligned from the tab width, and the list
         ' fills the left side.
@@ -1214,7 +1214,7 @@ L0:
             PopulatePictures(StartCounter)
         End If
     End Sub
-    Public Sub Clear()
+    Public Sub Clear() Implements ITab.Clear
         Dim Controls As RasterImageViewer
         Dim ControlsLB As Label
         'Clear the selection criteria
@@ -1244,7 +1244,7 @@ L0:
             End If
         End If
     End Sub
-    Public Sub Undo()
+    Public Sub Undo() Implements ITab.Undo
         ' CSearchGroups restores its previous criteria before the search reruns.
         CSearchGroups.Undo()
         Search()
@@ -1252,10 +1252,10 @@ L0:
         'Now add menu item logic
         Call RefreshMenu()  'Refresh the menu
     End Sub
-    Public Sub LBFocus()
+    Public Sub LBFocus() Implements ITab.LBFocus
         LB.Focus()
     End Sub
-    Public Sub MenuChange()
+    Public Sub MenuChange() Implements ITab.MenuChange
         Dim SameFlag As Boolean = True
         Dim SQL As String
         ' Outside FBase there are no menus to read, so the tab returns to list view with
@@ -1307,7 +1307,7 @@ L0:
             End If
         End If
     End Sub
-    Public Sub ChangeSearchType(ByVal ClearFlag As Boolean, ByVal SearchFlag As Boolean) 'Changes the search type
+    Public Sub ChangeSearchType(ByVal ClearFlag As Boolean, ByVal SearchFlag As Boolean) Implements ITab.ChangeSearchType 'Changes the search type
         ' Only "L" shows the list and preview. "N" and "P" both use the picture grid with paging.
         If SearchType = "L" Then
             LB.Visible = True
@@ -1331,7 +1331,7 @@ L0:
             Call Search()
         End If
     End Sub
-    Public Sub RefreshMenu()
+    Public Sub RefreshMenu() Implements ITab.RefreshMenu
         If Not ParentFBase Then Exit Sub
         FBase.CBList.Enabled = True
         FBase.CBPicNames.Enabled = True
@@ -1399,13 +1399,13 @@ L0:
             FBase.TBarMain.Buttons.Item(15).Pushed = True
         End If
     End Sub
-    Public Sub UpdateExercises(ByRef Exers As CExercises)
+    Public Sub UpdateExercises(ByRef Exers As CExercises) Implements ITab.UpdateExercises
         Exercises = Exers
     End Sub
-    Public Function GetAcceptButton() As Button 'Returns the default search button
+    Public Function GetAcceptButton() As Button Implements ITab.GetAcceptButton 'Returns the default search button
         Return PBSearch
     End Function
-    Public Sub MoveSearchRow(ByVal S As String, Optional ByVal Location As Short = -1)
+    Public Sub MoveSearchRow(ByVal S As String, Optional ByVal Location As Short = -1) Implements ITab.MoveSearchRow
         ' Non-numeric input loses its first character, so "A5" gives 5.
         If IsNumeric(S) Then
             Call MoveSearchRow(CInt(S), Location)

@@ -1619,6 +1619,10 @@ ErrorHandler:
 
     End Sub
 
+    Private Sub ChangeSearchType(ByVal ClearFlag As Boolean, ByVal SearchFlag As Boolean) Implements ITab.ChangeSearchType
+        ChangeSearchType()
+    End Sub
+
     Private Sub ChangeSearchType()
 
         If SearchType = "L" Then
@@ -2029,7 +2033,7 @@ ErrHandler:
 
     End Sub
 
-    Public Sub MoveSearchRow(ByVal S As String, Optional ByVal Location As Short = -1)
+    Public Sub MoveSearchRow(ByVal S As String, Optional ByVal Location As Short = -1) Implements ITab.MoveSearchRow
         If IsNumeric(S) Then
             MoveSearchRow(CInt(S), Location)
             Exit Sub
@@ -2386,12 +2390,12 @@ ErrHandler:
         If PBNext.Visible = True Then Search()
     End Sub
 
-    Public Function GetAcceptButton() As Button
+    Public Function GetAcceptButton() As Button Implements ITab.GetAcceptButton
         GetAcceptButton = PBSearch
     End Function
 
 
-    Public Sub LBFocus()
+    Public Sub LBFocus() Implements ITab.LBFocus
 
         LB.Focus()
 

@@ -27,7 +27,7 @@ Public Class CTabProtocol
 
     Private _initialized As Boolean = False
 
-    Public ReadOnly Property Initialized() As Boolean
+    Public ReadOnly Property Initialized() As Boolean Implements ITab.Initialized
         Get
             Return _initialized
         End Get
@@ -385,7 +385,7 @@ Public Class CTabProtocol
     End Sub
 
 
-    Public Sub Undo()
+    Public Sub Undo() Implements ITab.Undo
         CSearchGroups.Undo()
 
         UndoFlag = False
@@ -398,7 +398,7 @@ Public Class CTabProtocol
     ''' again. The menu is refreshed only if this page is the selected tab of whichever tab control
     ''' is visible.
     ''' </summary>
-    Public Sub Clear()
+    Public Sub Clear() Implements ITab.Clear
         CSearchGroups.ClearCriteria()
 
         TR.Nodes.Clear()
@@ -657,7 +657,7 @@ Public Class CTabProtocol
         _initialized = True
     End Sub
 
-    Public Function GetCriteria() As String Implements ITab.GetCriteria
+    Public Function GetCriteria() As String
         Return Me.CSearchGroups.GetSearchCriteria()
     End Function
 
@@ -1289,7 +1289,7 @@ Public Class CTabProtocol
 
     End Sub
 
-    Public Sub PopulateList() Implements ITab.PopulateList
+    Public Sub PopulateList()
         Search()
     End Sub
 End Class

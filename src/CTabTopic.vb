@@ -526,7 +526,7 @@ ErrHandler:
 	''' <summary>
 	''' S is a list index as decimal text, the form LB_MouseDown puts in the drag data.
 	''' </summary>
-	Overloads Sub MoveSearchRow(ByVal S As String, Optional ByVal Location As Short = -1)
+	Overloads Sub MoveSearchRow(ByVal S As String, Optional ByVal Location As Short = -1) Implements ITab.MoveSearchRow
 		MoveStandardRow(CShort(CInt(S)), Location)
 	End Sub
 

@@ -990,13 +990,13 @@ Error_Trap:
 		' their own backup. Otherwise the file gets a "US" name, and a shipped "E" picture is kept
 		' as OldPicture so Restore can return to it.
 		If GlobalMaster = True Or PicName = "" Then
-			PicName = "EX" & PIC.RightStr("0000" & Trim(CStr(Str(Exercise.Exercise_Counter))), 4) & "A" & Al
+			PicName = "EX" & Global.Selvotro.PIC.RightStr("0000" & Trim(CStr(Str(Exercise.Exercise_Counter))), 4) & "A" & Al
 			PicBack = PicName
 		Else
 			If Mid(PicName, 1, 1) = "E" Then
 				PicBack = PicName
 			End If
-			PicName = "US" & PIC.RightStr("0000" & Trim(CStr(Str(Exercise.Exercise_Counter))), 4) & "A" & Al
+			PicName = "US" & Global.Selvotro.PIC.RightStr("0000" & Trim(CStr(Str(Exercise.Exercise_Counter))), 4) & "A" & Al
 		End If
 		
 		RPic = New Leadtools.Codecs.RasterCodecs
@@ -1061,7 +1061,7 @@ Error_Trap:
 		Pic = New CADORecordset
 		
 		If GlobalMaster = True Then
-			PicF = "EX" & PIC.RightStr("0000" & Trim(Str(Exercise.Exercise_Counter)), 4)
+			PicF = "EX" & Global.Selvotro.PIC.RightStr("0000" & Trim(Str(Exercise.Exercise_Counter)), 4)
 			If PicNum = 1 Then
 				PicF = PicF & "BC"
 			ElseIf PicNum = 2 Then 
@@ -1076,7 +1076,7 @@ Error_Trap:
 					PicFX = PicName
 				End If
 			End If
-			PicF = "US" & PIC.RightStr("0000" & Trim(Str(Exercise.Exercise_Counter)), 4)
+			PicF = "US" & Global.Selvotro.PIC.RightStr("0000" & Trim(Str(Exercise.Exercise_Counter)), 4)
 			If PicNum = 1 Then
 				PicF = PicF & "BC"
 			ElseIf PicNum = 2 Then 

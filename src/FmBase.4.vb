@@ -522,7 +522,7 @@ Partial Friend Class FmBase
                 End If
                 ' The next due date is now plus BackupDays, 14 by default. It is set only after a
                 ' backup has been made.
-                SetReg("Backup", DateAdd("d", GetReg("BackupDays", 14), Now))
+                SetReg("Backup", DateAdd("d", Val(GetReg("BackupDays", 14)), Now))
                 System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.Default
             End If
         End If

@@ -16,7 +16,7 @@ Public Class FmGridBPM
         ' DateDiff with "yyyy" counts calendar-year boundaries crossed, so one is taken off until
         ' this year's birthday has passed; born in December and checked in June, DateDiff gives 24
         ' and the result is 23.
-        If Now < DateSerial(Year(Now), Month(BDate), Day(BDate)) Then Age = Age - 1
+        If Now < DateSerial(Year(Now), Month(BDate), Microsoft.VisualBasic.Day(BDate)) Then Age = Age - 1
 
     End Function
 

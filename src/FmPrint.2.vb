@@ -361,12 +361,12 @@ Partial  Friend Class FmPrint
         Dim iCount As Long
 
         ' U, M, T and C count warm-up, workout, topic and cool-down items.
-        iCount = Exercises.Count("U")
+        iCount = Exercises.CountType("U")
         TBProgram.TabPages(0).Text = "Warm Up (" & iCount.ToString & " Exercise" & IIf(iCount = 1, "", "s") & ")"
 
-        iCount = Exercises.Count("M")
+        iCount = Exercises.CountType("M")
         TBProgram.TabPages(1).Text = "Workout (" & iCount.ToString & " Exercise" & IIf(iCount = 1, "", "s")
-        iCount = Exercises.Count("T")
+        iCount = Exercises.CountType("T")
         ' Both branches close the parenthesis. For example, one exercise and two topics give
         ' "Workout (1 Exercise and 2 Topics)".
         If iCount > 0 Then
@@ -376,7 +376,7 @@ Partial  Friend Class FmPrint
         End If
 
 
-        iCount = Exercises.Count("C")
+        iCount = Exercises.CountType("C")
         TBProgram.TabPages(2).Text = "Cool Down (" & iCount.ToString & " Exercise" & IIf(iCount = 1, "", "s") & ")"
 
     End Sub

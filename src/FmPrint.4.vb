@@ -81,7 +81,7 @@ Partial Friend Class FmPrint
                 Catch ex
                     ' Any failure while building a row ends the whole application.
                     MsgBox("Err in DataSourceChanged - " & ex.Message, MsgBoxStyle.OkOnly, Security.Title)
-                    VB.End()
+                    End
                 End Try
 
 

@@ -7,7 +7,7 @@ Public Class FmTargetHeart
         ' DateDiff with "yyyy" counts calendar-year boundaries crossed, not whole years lived.
         Dim i As Integer = DateDiff("yyyy", BDate, Now)
         ' Age is adjusted by 1 year if bdate this year comes after now in calendar
-        If Now < DateSerial(Year(Now), Month(BDate), Day(BDate)) Then
+        If Now < DateSerial(Year(Now), Month(BDate), Microsoft.VisualBasic.Day(BDate)) Then
             i = i - 1
         End If
         Age = i

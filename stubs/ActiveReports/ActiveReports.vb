@@ -1,0 +1,1 @@
+' Stand-in for ActiveReports (see README, Stand-ins): only the members the program calls.

@@ -1,0 +1,1 @@
+' Stand-in for ComponentOne (see README, Stand-ins): only the members the program calls.

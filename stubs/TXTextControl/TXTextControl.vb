@@ -1,0 +1,1 @@
+' Stand-in for TXTextControl (see README, Stand-ins): only the members the program calls.
