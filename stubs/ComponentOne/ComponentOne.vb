@@ -113,7 +113,9 @@ Namespace C1.Win.C1TrueDBGrid
 
         Public Property Text As String
             Get
-                Return CStr(Grid.GetValue(Index))
+                Dim V As Object = Grid.GetValue(Index)
+                If V Is Nothing OrElse IsDBNull(V) Then Return ""
+                Return CStr(V)
             End Get
             Set(ByVal value As String)
                 Grid.SetValue(Index, value)
@@ -126,7 +128,7 @@ Namespace C1.Win.C1TrueDBGrid
 
         Public ReadOnly Property ValueItems As ValueItems
             Get
-                Return Grid.ItemsOf(Index)
+                Return Grid.ItemsOf(Me)
             End Get
         End Property
     End Class
@@ -277,9 +279,14 @@ Namespace C1.Win.C1TrueDBGrid
         Inherits BaseGrid.Frame
 
         Friend ReadOnly View As New DataGridView
-        ' Set while the grid changes widths itself, so only the user's resizing is reported.
+        ' Set while the grid changes itself, so only what the user does is reported.
         Friend Quiet As Boolean
-        Private ReadOnly Items As New Dictionary(Of String, ValueItems)
+        ' The edit being checked by BeforeColUpdate: its column and the value Columns(i).Value shows.
+        Private CheckCol As Integer = -1
+        Private Pending As Object
+        ' Set when a value has reached the current row and AfterUpdate is still owed.
+        Private RowDirty As Boolean
+        Private LastRow As Integer = -1
 
         Public Event BeforeColUpdate As EventHandler(Of BeforeColUpdateEventArgs)
         Public Event AfterUpdate As EventHandler
@@ -299,15 +306,66 @@ Namespace C1.Win.C1TrueDBGrid
 
         Public Sub New()
             View.Dock = DockStyle.Fill
+            View.AutoGenerateColumns = False
+            View.AllowUserToAddRows = False
+            View.AllowUserToDeleteRows = False
+            View.AllowUserToOrderColumns = False
+            View.MultiSelect = False
+            View.SelectionMode = DataGridViewSelectionMode.CellSelect
+            View.EditMode = DataGridViewEditMode.EditOnKeystrokeOrF2
+            AddHandler View.CellValidating, AddressOf View_CellValidating
+            AddHandler View.CellValueChanged, Sub(s, e) If Not Quiet Then RowDirty = True
+            AddHandler View.Validating, Sub(s, e) e.Cancel = Not CommitAll()
+            AddHandler View.CellEndEdit, Sub(s, e) RaiseEvent AfterColEdit(Me, New ColEventArgs(e.ColumnIndex))
+            AddHandler View.ColumnHeaderMouseClick, AddressOf View_HeaderClick
+            AddHandler View.CurrentCellChanged, AddressOf View_CurrentCellChanged
+            AddHandler View.ColumnWidthChanged, Sub(s, e) If Not Quiet Then RaiseEvent ColResize(Me, New ColResizeEventArgs)
+            AddHandler View.RowHeightChanged, Sub(s, e) If Not Quiet Then RaiseEvent RowResize(Me, New CancelEventArgs)
+            AddHandler View.Scroll, Sub(s, e) RaiseEvent Scroll(Me, New CancelEventArgs)
+            AddHandler View.EditingControlShowing, AddressOf View_EditingControlShowing
+            AddHandler View.DataError, Sub(s, e) e.ThrowException = False
             Controls.Add(View)
         End Sub
 
+        ' Controls the program puts on the grid (its spinner) show above the cells.
+        Protected Overrides Sub OnControlAdded(ByVal e As ControlEventArgs)
+            MyBase.OnControlAdded(e)
+            If e.Control IsNot View Then e.Control.BringToFront()
+        End Sub
+
+        ' Binding makes one column per data column, in the table's order, headed by its name.
         Public Property DataSource As Object
             Get
                 Return View.DataSource
             End Get
             Set(ByVal value As Object)
-                View.DataSource = value
+                Dim Table As DataTable = TryCast(value, DataTable)
+                If Table Is Nothing AndAlso TypeOf value Is DataView Then Table = CType(value, DataView).Table
+                Quiet = True
+                Try
+                    View.DataSource = Nothing
+                    View.Columns.Clear()
+                    RowDirty = False
+                    If Table IsNot Nothing Then
+                        For Each DC As DataColumn In Table.Columns
+                            Dim GC As New DataGridViewTextBoxColumn
+                            GC.DataPropertyName = DC.ColumnName
+                            GC.Name = DC.ColumnName
+                            GC.HeaderText = DC.ColumnName
+                            GC.SortMode = DataGridViewColumnSortMode.NotSortable
+                            View.Columns.Add(GC)
+                        Next
+                    End If
+                    View.DataSource = value
+                    If View.CurrentCell Is Nothing AndAlso View.Rows.Count > 0 AndAlso View.Columns.Count > 0 Then
+                        View.CurrentCell = View.Rows(0).Cells(0)
+                    End If
+                Finally
+                    Quiet = False
+                End Try
+                RowDirty = False
+                LastRow = Row
+                RaiseEvent RowColChange(Me, New RowColChangeEventArgs)
             End Set
         End Property
 
@@ -350,6 +408,7 @@ Namespace C1.Win.C1TrueDBGrid
         ' The top visible row, -1 when there are no rows.
         Public ReadOnly Property FirstRow As Integer
             Get
+                If View.Rows.Count = 0 Then Return -1
                 Return View.FirstDisplayedScrollingRowIndex
             End Get
         End Property
@@ -377,24 +436,130 @@ Namespace C1.Win.C1TrueDBGrid
 
         ' Commits the pending cell edit (raising BeforeColUpdate) and row edit (raising AfterUpdate).
         Public Sub UpdateData()
+            CommitAll()
         End Sub
 
+        Private Function CommitAll() As Boolean
+            If View.IsCurrentCellInEditMode AndAlso Not View.EndEdit() Then Return False
+            CommitRow(Row)
+            Return True
+        End Function
+
+        ' Ends a row's edit so its values are in the table, then reports it.
+        Private Sub CommitRow(ByVal r As Integer)
+            If Not RowDirty Then Return
+            RowDirty = False
+            If r >= 0 AndAlso r < View.Rows.Count Then
+                Dim RV As DataRowView = TryCast(View.Rows(r).DataBoundItem, DataRowView)
+                If RV IsNot Nothing AndAlso RV.IsEdit Then RV.EndEdit()
+            End If
+            RaiseEvent AfterUpdate(Me, EventArgs.Empty)
+        End Sub
+
+        ' Leaving an edited row commits it.
+        Private Sub View_CurrentCellChanged(ByVal sender As Object, ByVal e As EventArgs)
+            If Quiet Then Return
+            If Row <> LastRow Then
+                CommitRow(LastRow)
+                LastRow = Row
+            End If
+            RaiseEvent RowColChange(Me, New RowColChangeEventArgs)
+        End Sub
+
+        Private Sub View_CellValidating(ByVal sender As Object, ByVal e As DataGridViewCellValidatingEventArgs)
+            If Quiet OrElse CheckCol >= 0 OrElse Not View.IsCurrentCellInEditMode Then Return
+            Dim Old As Object = View.Rows(e.RowIndex).Cells(e.ColumnIndex).Value
+            Dim NewText As String = CStr(e.FormattedValue)
+            If NewText = If(IsDBNull(Old) OrElse Old Is Nothing, "", CStr(Old)) Then Return
+            Dim A As New BeforeColUpdateEventArgs(New C1DisplayColumn(Me, e.ColumnIndex), Old)
+            CheckCol = e.ColumnIndex
+            Pending = NewText
+            Try
+                RaiseEvent BeforeColUpdate(Me, A)
+            Finally
+                CheckCol = -1
+            End Try
+            If A.Cancel Then
+                e.Cancel = True
+                If View.EditingControl IsNot Nothing Then View.EditingControl.Text = CStr(Pending)
+            End If
+        End Sub
+
+        Private Sub View_HeaderClick(ByVal sender As Object, ByVal e As DataGridViewCellMouseEventArgs)
+            If e.Button <> MouseButtons.Left Then Return
+            If View.IsCurrentCellInEditMode AndAlso Not View.EndEdit() Then Return
+            RaiseEvent HeadClick(Me, New ColEventArgs(e.ColumnIndex))
+        End Sub
+
+        ' Drop-down cells also take text that is not in the list.
+        Private Sub View_EditingControlShowing(ByVal sender As Object, ByVal e As DataGridViewEditingControlShowingEventArgs)
+            Dim CB As ComboBox = TryCast(e.Control, ComboBox)
+            If CB IsNot Nothing Then CB.DropDownStyle = ComboBoxStyle.DropDown
+        End Sub
+
+        ' The value of a column in the current row; during BeforeColUpdate, the value being checked.
         Friend Function GetValue(ByVal col As Integer) As Object
-            Return Nothing
+            If col = CheckCol Then Return Pending
+            If View.CurrentCell Is Nothing Then Return Nothing
+            If col = View.CurrentCell.ColumnIndex AndAlso View.IsCurrentCellInEditMode Then Return View.EditingControl.Text
+            Return View.CurrentRow.Cells(col).Value
         End Function
 
         Friend Sub SetValue(ByVal col As Integer, ByVal value As Object)
+            If col = CheckCol Then
+                Pending = value
+            ElseIf View.CurrentCell IsNot Nothing Then
+                If col = View.CurrentCell.ColumnIndex AndAlso View.IsCurrentCellInEditMode Then
+                    View.EditingControl.Text = CStr(value)
+                Else
+                    View.CurrentRow.Cells(col).Value = value
+                End If
+            End If
         End Sub
 
         Friend Function CellValue(ByVal row As Integer, ByVal col As Integer) As Object
-            Return Nothing
+            Return View.Rows(row).Cells(col).Value
         End Function
 
-        Friend Function ItemsOf(ByVal col As Integer) As ValueItems
-            Return Nothing
+        ' A column's value list lives with the column, so a new binding starts without one.
+        Friend Function ItemsOf(ByVal col As C1DataColumn) As ValueItems
+            Dim GC As DataGridViewColumn = View.Columns(col.Index)
+            If GC.Tag Is Nothing Then GC.Tag = New ValueItems(col)
+            Return CType(GC.Tag, ValueItems)
         End Function
 
+        ' A column with a value list shows it as a drop-down of the items' values.
         Friend Sub ApplyPresentation(ByVal col As Integer)
+            Dim Old As DataGridViewColumn = View.Columns(col)
+            Dim VI As ValueItems = CType(Old.Tag, ValueItems)
+            Dim GC As DataGridViewColumn
+            If VI.Presentation = PresentationEnum.Normal OrElse VI.Presentation = PresentationEnum.CheckBox Then
+                GC = New DataGridViewTextBoxColumn
+            Else
+                Dim CC As New DataGridViewComboBoxColumn
+                CC.DisplayStyle = DataGridViewComboBoxDisplayStyle.Nothing
+                CC.Sorted = VI.Presentation = PresentationEnum.SortedComboBox
+                For Each V As ValueItem In VI.Values
+                    If V.Value IsNot Nothing AndAlso Not IsDBNull(V.Value) Then CC.Items.Add(CStr(V.Value))
+                Next
+                GC = CC
+            End If
+            GC.DataPropertyName = Old.DataPropertyName
+            GC.Name = Old.Name
+            GC.HeaderText = Old.HeaderText
+            GC.Width = Old.Width
+            GC.ReadOnly = Old.ReadOnly
+            GC.SortMode = DataGridViewColumnSortMode.NotSortable
+            GC.Tag = VI
+            Quiet = True
+            Try
+                Dim R As Integer = Row, C As Integer = Col
+                View.Columns.RemoveAt(col)
+                View.Columns.Insert(col, GC)
+                If R >= 0 Then View.CurrentCell = View.Rows(R).Cells(C)
+            Finally
+                Quiet = False
+            End Try
         End Sub
     End Class
 
