@@ -132,11 +132,11 @@ Partial Friend Class FmBase
     ''' Popup is forwarded to Click, so both events run the same action. For the toggle items, each
     ''' event flips Checked.
     ''' </summary>
-    Public Sub ABElteTo_Popup(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles ABElteTo.Popup
+    Public Sub ABElteTo_Popup(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles ABElteTo.Popup, ABBioEx.Popup
         ABElteTo_Click(eventSender, eventArgs)
     End Sub
 
-    Public Sub ABElteTo_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles ABElteTo.Click
+    Public Sub ABElteTo_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles ABElteTo.Click, ABBioEx.Click
         ABElteTo.Checked = Not ABElteTo.Checked
     End Sub
 

@@ -243,7 +243,7 @@ Partial Friend Class FmBase
         ABExerciseProTabs.Checked = True
         ABExpertTabs.Checked = False
         ABActiveCareTabs.Checked = False
-        ABTelsatecTabs.Checked = False
+        ABTherabandTabs.Checked = False
         MsgBox("This is a demonstration copy of Exercise Pro for rehabilitation. All content may be viewed but not printed. To return to the Thera-Band® Collection choose Search Tabs from the menu and select Thera-Band® Collection.", MsgBoxStyle.OkOnly, Security.Title)
         RefreshTabs()
         CTabs.SetTab(GetReg("SearchTab", "Body Area"))
@@ -254,7 +254,7 @@ Partial Friend Class FmBase
         ABExerciseProTabs.Checked = False
         ABExpertTabs.Checked = False
         ABActiveCareTabs.Checked = True
-        ABTelsatecTabs.Checked = False
+        ABTherabandTabs.Checked = False
         MsgBox("This is a demonstration copy of Exercise Pro - Active Care for Chiropractic. All content may be viewed but not printed. To return to the Thera-Band® Collection choose Search Tabs from the menu and select Thera-Band® Collection.", MsgBoxStyle.OkOnly, Security.Title)
         RefreshTabs()
         CTabs.SetTab(GetReg("SearchTab", "Body Area"))
@@ -265,18 +265,18 @@ Partial Friend Class FmBase
         ABExerciseProTabs.Checked = False
         ABExpertTabs.Checked = True
         ABActiveCareTabs.Checked = False
-        ABTelsatecTabs.Checked = False
+        ABTherabandTabs.Checked = False
         MsgBox("This is a demonstration copy of Exercise Expert for personal training and general wellness. All content may be viewed but not printed. To return to the Thera-Band® Collection choose Search Tabs from the menu and select Thera-Band® Collection.", MsgBoxStyle.OkOnly, Security.Title)
         RefreshTabs()
         CTabs.SetTab(GetReg("SearchTab", "Body Area"))
         CTabs2.SetTab(GetReg("SearchTab", "Body Area"))
     End Sub
 
-    Private Sub ABTelsatecTabs_Click(ByVal sender As System.Object, ByVal e As EventArgs) Handles ABTelsatecTabs.Click
+    Private Sub ABTelsatecTabs_Click(ByVal sender As System.Object, ByVal e As EventArgs) Handles ABTherabandTabs.Click
         ABExerciseProTabs.Checked = False
         ABExpertTabs.Checked = False
         ABActiveCareTabs.Checked = False
-        ABTelsatecTabs.Checked = True
+        ABTherabandTabs.Checked = True
         RefreshTabs()
         ' This collection selects the first tab instead of the saved one.
         CTabs.SetTab(0)
