@@ -274,6 +274,25 @@ Public Class FmAquatics
         PBNext.Image = My.Resources.next_63x39
     End Sub
 
+    ''' <summary>
+    ''' Keeps the slot's water line (the bar's value, or -1 when "Do Not Add Line" is ticked) and
+    ''' draws it across the picture at that height.
+    ''' </summary>
+    Private Sub DrawLine(ByVal Slot As Short)
+        Dim IM As RasterImageViewer = New RasterImageViewer() {IM1, IM2, IM3, IM4, IM5, IM6, IM7, IM8}(Slot)
+        Dim VS As VScrollBar = New VScrollBar() {VS1, VS2, VS3, VS4, VS5, VS6, VS7, VS8}(Slot)
+        Dim CB As CheckBox = New CheckBox() {CB1, CB2, CB3, CB4, CB5, CB6, CB7, CB8}(Slot)
+        Dim Y As Integer
+
+        ExerLine(Slot, Page) = IIf(CB.Checked, -1, VS.Value)
+        IM.Refresh()
+        If CB.Checked Then Exit Sub
+        Y = IM.Height * VS.Value \ 100
+        Using G As Graphics = IM.CreateGraphics()
+            G.DrawLine(New Pen(System.Drawing.Color.Blue, 2), 0, Y, IM.Width, Y)
+        End Using
+    End Sub
+
     Private Sub PBHelp_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles PBHelp.Click
         Help.ShowHelp(Me, HelpPath, "Converting_Exercises_to_Aquatic.htm")
     End Sub

@@ -436,7 +436,6 @@ Partial Friend Class FmBase
         F.ToPage = IIf(TBPage.Visible, CPicSelect.GetToPage(), 0)
         F.ClientId = ClientId
         F.ShowDialog(Me)
-        Exercises.RepopulateLB(LBSelect)
     End Sub
 
     ''' <summary>

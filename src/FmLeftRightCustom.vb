@@ -128,7 +128,7 @@ Public Class FmLeftRightCustom
 
 
         For i = 0 To Exercises.Count - 1
-            If Exercises.IsExercise(CShort(GRList.Row)) = True Then
+            If Exercises.IsExercise(i) = True Then
                 ' Columns(1).Value reads the current row, so the row is moved first.
                 GRList.Row = c
                 Exercises.GetExercise(CShort(Me.GRList.Row)).Left = CBool(IIf(Me.GRList.Columns(1).Value = "Left", True, False))
