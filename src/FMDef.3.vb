@@ -366,6 +366,42 @@ DbError:
 		
 	End Sub
 	
+	''' <summary>
+	''' Shows the defaults WriteDefaults saved for the exercise type DefName.
+	''' </summary>
+	Private Sub GetDefaults(ByVal DefName As String)
+		
+		CBRest.Checked = GetReg(DefName & "Rest", "False") = "True"
+		EnRest.Text = GetReg(DefName & "EnRest", "")
+		CMRest.Text = CodeDescription(DsTime, GetReg(DefName & "RestCode", "0"))
+		CBHold.Checked = GetReg(DefName & "Hold", "False") = "True"
+		EnHold.Text = GetReg(DefName & "EnHold", "")
+		CMHold.Text = CodeDescription(DsTime, GetReg(DefName & "HoldCode", "0"))
+		CBRate.Checked = GetReg(DefName & "Rate", "False") = "True"
+		EnRate.Text = GetReg(DefName & "EnRate", "")
+		EnRate2.Text = GetReg(DefName & "EnRate2", "")
+		CmRate.Text = CodeDescription(DsTime, GetReg(DefName & "RateCode", "0"))
+		EnSets.Text = GetReg(DefName & "Sets", "")
+		EnRepetitions.Text = GetReg(DefName & "Repetitions", "")
+		CmRepetitions.Text = CodeDescription(DsRep, GetReg(DefName & "Repetition_Code", "0"))
+		CmTimes.Text = CodeDescription(DsTimes, GetReg(DefName & "TimesCode", "0"))
+		
+	End Sub
+	
+	''' <summary>
+	''' The language 0 description of a code in one of the global unit lists, "" when none.
+	''' </summary>
+	Private Function CodeDescription(ByVal Ds As CADORecordset, ByVal Code As String) As String
+		
+		Ds.MoveFirst()
+		Do Until Ds.EOF
+			If Ds.Fields("Code").Value = Val(Code) And Ds.Fields("LanguageCode").Value = 0 Then Return Ds.Fields("Description").Value
+			Ds.MoveNext()
+		Loop
+		Return ""
+		
+	End Function
+	
 	Private Sub WriteDefaults()
 		
 		Dim DefName As String

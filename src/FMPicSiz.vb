@@ -20,8 +20,7 @@ Friend Class FMPicSiz
 	End Sub
 	
 	Private Sub PBHelp_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles PBHelp.Click
-		
-		
+		Help.ShowHelp(Me, HelpPath, "exercise_picturesize.htm")
 	End Sub
 	
 	Private Sub PBOk_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles PBOk.Click

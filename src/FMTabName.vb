@@ -152,7 +152,7 @@ Public Class FMTabName
     End Sub
 
     Private Sub PBHelp_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PBHelp.Click
-
+        Help.ShowHelp(Me, HelpPath, "customtab_name.htm")
     End Sub
 
     Private Sub PBFilter_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PBFilter.Click

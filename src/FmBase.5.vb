@@ -446,10 +446,10 @@ Partial Friend Class FmBase
         Dim RS As New CADORecordset
 
         If GetReg("Physio", "False") = "True" Then
-            If Not GetPhysioFacilityIds(RS) Then Exit Sub
+            GetPhysioFacilityIds(RS)
             SetPhysioFacility(RS, "")
         Else
-            If Not GetKindredFacilityIds(RS) Then Exit Sub
+            GetKindredFacilityIds(RS)
             SetKindredFacility(RS)
         End If
         PopulateGlobalLists()

@@ -211,6 +211,13 @@ PBNext_Click_Error:
 		End
 	End Sub
 	
+	''' <summary>
+	''' Closes the database before an error ends the program.
+	''' </summary>
+	Private Sub CloseDB()
+		DB.Close()
+	End Sub
+	
 	Private Sub PBOk_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles PBOK.Click
 		Dim resp As Short
 		

@@ -32,7 +32,7 @@ Friend Class FmGrid
         End If
 	End Sub
 	
-	Private Sub EnNum_KeyPress(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.KeyPressEventArgs)
+	Private Sub EnNum_KeyPress(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.KeyPressEventArgs) Handles EnNum.KeyPress
 		Dim KeyAscii As Short = Asc(eventArgs.KeyChar)
         If KeyAscii = 13 Then
             PBOk_Click(PBOk, New System.EventArgs())

@@ -561,8 +561,8 @@ L0:
     Private Sub GetPrivavoInfo()
 
         Dim rs As New CADORecordset
-        Call GetPrivavoFacilityIds(rs)
-        Call SetPrivavoFacility(rs, -1)
+        Call GetKindredFacilityIds(rs)
+        Call SetKindredFacility(rs, -1)
         DB.Close()
         DB.ConnectionString = PIC.GetIni("ElteTo", "SQLDSN", Application.StartupPath & "\ElteTo.ini")
         DB.Open()

@@ -328,4 +328,8 @@ Public Class FmTabCriteria
         End If
 
     End Sub
+    Private Sub PBHelp_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PBHelp.Click
+        Help.ShowHelp(Me, HelpPath, "customtab_criteria.htm")
+    End Sub
+
 End Class

@@ -297,7 +297,7 @@ Public Class FmTabFilter
     End Sub
 
     Private Sub PBHelp_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PBHelp.Click
-
+        Help.ShowHelp(Me, HelpPath, "customtab_filter.htm")
     End Sub
 
 End Class
