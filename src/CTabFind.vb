@@ -1619,10 +1619,6 @@ ErrorHandler:
 
     End Sub
 
-    Private Sub ChangeSearchType(ByVal ClearFlag As Boolean, ByVal SearchFlag As Boolean) Implements ITab.ChangeSearchType
-        ChangeSearchType()
-    End Sub
-
     Private Sub ChangeSearchType()
 
         If SearchType = "L" Then
@@ -2401,7 +2397,7 @@ ErrHandler:
 
     End Sub
 
-    Public Sub ChangeSearchType(ByVal ClearFlag As Boolean, ByVal SearchFlag As Boolean)
+    Public Sub ChangeSearchType(ByVal ClearFlag As Boolean, ByVal SearchFlag As Boolean) Implements ITab.ChangeSearchType
 
     End Sub
 
