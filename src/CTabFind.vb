@@ -1563,7 +1563,7 @@ ErrorHandler:
         Dim DS As New CADORecordset
 
         TP = New CTabControlCustom.custom_TabPage
-        TP.TabForeColor = Color.Maroon
+        TP.TabForeColor = System.Drawing.Color.Maroon
         Exercises = Exers
 
         Dim SQL As String
@@ -2200,7 +2200,7 @@ ErrHandler:
                 RIM.Name = "A" + CStr(I + (CInt(TabNum) * 100))
                 RIM.AutoScroll = False
                 RIM.BorderStyle = Windows.Forms.BorderStyle.FixedSingle
-                RIM.SizeMode = Leadtools.WinForms.RasterPaintSizeMode.FitAlways
+                RIM.SizeMode = Leadtools.RasterPaintSizeMode.FitAlways
                 RIM.ContextMenu = Menu
                 AddHandler RIM.Click, AddressOf ImPic_ClickEvent
                 AddHandler RIM.MouseDown, AddressOf ImPic_MouseDown
@@ -2268,7 +2268,7 @@ ErrHandler:
                     .Parent = TP
                     .Text = ST
                     .Tag = "LPic"
-                    .ForeColor = Color.Black
+                    .ForeColor = System.Drawing.Color.Black
                     TTip.SetToolTip(L2, ST)
                     .BackColor = ColorTranslator.FromOle(&HC0C0C0)
                 End With
