@@ -65,8 +65,7 @@ Namespace Leadtools.ImageProcessing
 		End Sub
 
 		Public Sub Run(ByVal image As RasterImage)
-			image.Bitmap.RotateFlip(If(Horizontal, RotateFlipType.RotateNoneFlipX, RotateFlipType.RotateNoneFlipY))
-			image.OnChanged()
+			image.RotateFlip(If(Horizontal, RotateFlipType.RotateNoneFlipX, RotateFlipType.RotateNoneFlipY))
 		End Sub
 	End Class
 
@@ -83,8 +82,7 @@ Namespace Leadtools.ImageProcessing
 			If Deg = Quarter * 90 AndAlso (Grow OrElse image.Width = image.Height) Then
 				' Whole quarter turns move the pixels exactly.
 				Dim Turns() As RotateFlipType = {RotateFlipType.RotateNoneFlipNone, RotateFlipType.Rotate90FlipNone, RotateFlipType.Rotate180FlipNone, RotateFlipType.Rotate270FlipNone}
-				image.Bitmap.RotateFlip(Turns(((Quarter Mod 4) + 4) Mod 4))
-				image.OnChanged()
+				image.RotateFlip(Turns(((Quarter Mod 4) + 4) Mod 4))
 				Exit Sub
 			End If
 			Dim W As Integer = image.Width, H As Integer = image.Height

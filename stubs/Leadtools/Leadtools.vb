@@ -172,6 +172,13 @@ Namespace Leadtools
 			OnChanged()
 		End Sub
 
+		''' <summary>Flips or turns the pixels by quarter turns. The work is done on a fresh copy: Mono's GDI+ keeps drawing a bitmap's old pixels after an in-place RotateFlip.</summary>
+		Friend Sub RotateFlip(ByVal type As RotateFlipType)
+			Dim B As Bitmap = _bitmap.Clone(New Rectangle(0, 0, Width, Height), PixelFormat.Format32bppArgb)
+			B.RotateFlip(type)
+			Replace(B)
+		End Sub
+
 		Friend Sub OnChanged()
 			RaiseEvent Changed(Me, EventArgs.Empty)
 		End Sub
