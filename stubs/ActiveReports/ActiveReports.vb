@@ -296,7 +296,7 @@ Namespace DataDynamics.ActiveReports
 
     ''' <summary>
     ''' Text in a box. Style takes the CSS-like pairs the designer writes: font-family, font-size
-    ''' (pt), font-weight: bold, font-style: italic, text-align (left, center, right, justify), color.
+    ''' (pt), font-weight: bold, font-style: italic, text-align (left, center, right), color.
     ''' Text wraps at the box's width; lines past its height are cut off.
     ''' </summary>
     Public MustInherit Class TextControl
@@ -317,7 +317,7 @@ Namespace DataDynamics.ActiveReports
                     Case "font-size" : t.Size = CSng(Val(v))
                     Case "font-weight" : t.Bold = (v.ToLowerInvariant() = "bold")
                     Case "font-style" : t.Italic = (v.ToLowerInvariant() = "italic")
-                    Case "text-align" : t.Align = Math.Max(0, Array.IndexOf({"left", "center", "right", "justify"}, v.ToLowerInvariant()))
+                    Case "text-align" : t.Align = Math.Max(0, Array.IndexOf({"left", "center", "right"}, v.ToLowerInvariant()))
                     Case "color" : t.Color = ColorTranslator.FromHtml(v)
                 End Select
             Next
@@ -337,7 +337,8 @@ Namespace DataDynamics.ActiveReports
 
         Friend Overrides Function Grow() As Single
             If Not CanGrow OrElse Text = "" Then Return 0
-            Return Math.Max(0, MakeItem(0, 0, Height).Measure() - Height)
+            Dim t As Global.DataDynamics.ActiveReports.Document.TextItem = MakeItem(0, 0, Height)
+            Return Math.Max(0, t.Lines().Count * t.LineHeight() - Height)
         End Function
     End Class
 

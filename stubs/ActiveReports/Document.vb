@@ -3,7 +3,6 @@
 ' a printer through PrintDocument, or a PDF page.
 Imports System.Drawing.Printing
 Imports PdfSharp.Drawing
-Imports PdfSharp.Drawing.Layout
 
 Namespace DataDynamics.ActiveReports.Document
 
@@ -47,10 +46,11 @@ Namespace DataDynamics.ActiveReports.Document
                 Dim index As Integer = 0
                 AddHandler pd.QueryPageSettings, Sub(s, e) e.PageSettings.Landscape = (Pages(index).Orientation = PageOrientation.Landscape)
                 AddHandler pd.PrintPage, Sub(s, e)
-                                             ' The graphics start at the printable area; pages are laid out from the paper's edge.
-                                             e.Graphics.PageUnit = GraphicsUnit.Inch
-                                             e.Graphics.TranslateTransform(-e.PageSettings.HardMarginX / 100.0F, -e.PageSettings.HardMarginY / 100.0F)
-                                             Pages(index).Draw(e.Graphics)
+                                             ' The graphics start at the printable area; pages are laid out from the paper's edge. Mono's
+                                             ' printer places text in points whatever the unit, so everything is drawn in points.
+                                             e.Graphics.PageUnit = GraphicsUnit.Point
+                                             e.Graphics.TranslateTransform(-e.PageSettings.HardMarginX * 0.72F, -e.PageSettings.HardMarginY * 0.72F)
+                                             Pages(index).Draw(e.Graphics, 72)
                                              index += 1
                                              e.HasMorePages = index < Pages.Count
                                          End Sub
@@ -106,10 +106,10 @@ Namespace DataDynamics.ActiveReports.Document
             Items.Add(New ImageItem(image, x, y, width, height, SizeModes.Stretch))
         End Sub
 
-        ''' <summary>Draws the page on g, whose PageUnit is inches.</summary>
-        Friend Sub Draw(ByVal g As Graphics)
+        ''' <summary>Draws the page on g at k units to the inch (Mono lays text out wrongly in inch units).</summary>
+        Friend Sub Draw(ByVal g As Graphics, ByVal k As Single)
             For Each i As PageItem In Items
-                i.Draw(g)
+                i.Draw(g, k)
             Next
         End Sub
 
@@ -125,9 +125,9 @@ Namespace DataDynamics.ActiveReports.Document
             bmp.SetResolution(dpi, dpi)
             Using g As Graphics = Graphics.FromImage(bmp)
                 g.Clear(Color.White)
-                g.PageUnit = GraphicsUnit.Inch
+                g.PageUnit = GraphicsUnit.Pixel
                 g.TextRenderingHint = Drawing.Text.TextRenderingHint.AntiAlias
-                Draw(g)
+                Draw(g, dpi)
             End Using
             Return bmp
         End Function
@@ -147,7 +147,8 @@ Namespace DataDynamics.ActiveReports.Document
             Me.H = h
         End Sub
 
-        Friend MustOverride Sub Draw(ByVal g As Graphics)
+        ''' <summary>Draws on g at k units to the inch.</summary>
+        Friend MustOverride Sub Draw(ByVal g As Graphics, ByVal k As Single)
         ''' <summary>Draws on a PDF page, whose unit is the point.</summary>
         Friend MustOverride Sub Draw(ByVal g As XGraphics)
 
@@ -156,6 +157,10 @@ Namespace DataDynamics.ActiveReports.Document
         End Function
     End Class
 
+    ''' <summary>
+    ''' Text wrapped into lines at layout time, so the screen, the printer and the PDF break it alike.
+    ''' Every family is drawn in the DejaVu face that the PDF export embeds for it.
+    ''' </summary>
     Friend Class TextItem
         Inherits PageItem
         Friend Text As String
@@ -163,56 +168,89 @@ Namespace DataDynamics.ActiveReports.Document
         Friend Size As Single = 10
         Friend Bold As Boolean
         Friend Italic As Boolean
-        ''' <summary>0 left, 1 center, 2 right, 3 justify.</summary>
+        ''' <summary>0 left, 1 center, 2 right.</summary>
         Friend Align As Integer
         Friend Color As Color = Color.Black
 
-        Private Shared ReadOnly Measurer As Graphics = MakeMeasurer()
+        ''' <summary>Measures at 96 pixels to the inch; Mono measures text only in pixels.</summary>
+        Private Shared ReadOnly Measurer As Graphics = Graphics.FromImage(New Bitmap(1, 1))
 
         Friend Sub New(ByVal text As String, ByVal x As Single, ByVal y As Single, ByVal w As Single, ByVal h As Single)
             MyBase.New(x, y, w, h)
             Me.Text = text
         End Sub
 
-        Private Shared Function MakeMeasurer() As Graphics
-            Dim g As Graphics = Graphics.FromImage(New Bitmap(1, 1))
-            g.PageUnit = GraphicsUnit.Inch
-            Return g
+        ''' <summary>The DejaVu family standing in for FontName: serif, mono or sans.</summary>
+        Friend Shared Function Face(ByVal family As String) As String
+            Dim f As String = family.ToLowerInvariant()
+            If f.Contains("courier") OrElse f.Contains("mono") Then Return "DejaVu Sans Mono"
+            If Not f.Contains("sans") AndAlso (f.Contains("times") OrElse f.Contains("serif") OrElse f.Contains("georgia") OrElse f.Contains("garamond")) Then Return "DejaVu Serif"
+            Return "DejaVu Sans"
         End Function
 
-        Private Function MakeFont() As Font
-            Return New Font(FontName, Size, If(Bold, FontStyle.Bold, FontStyle.Regular) Or If(Italic, FontStyle.Italic, FontStyle.Regular), GraphicsUnit.Point)
+        ''' <summary>The font at k units to the inch.</summary>
+        Private Function MakeFont(ByVal k As Single) As Font
+            Return New Font(Face(FontName), Size * k / 72, If(Bold, FontStyle.Bold, FontStyle.Regular) Or If(Italic, FontStyle.Italic, FontStyle.Regular), GraphicsUnit.World)
         End Function
 
-        Private Function MakeFormat() As StringFormat
-            Dim sf As New StringFormat
-            sf.Alignment = {StringAlignment.Near, StringAlignment.Center, StringAlignment.Far, StringAlignment.Near}(Align)
-            Return sf
-        End Function
-
-        ''' <summary>The height in inches that the text needs when wrapped at W.</summary>
-        Friend Function Measure() As Single
-            Using f As Font = MakeFont(), sf As StringFormat = MakeFormat()
-                SyncLock Measurer
-                    Return Measurer.MeasureString(Text, f, New SizeF(W, 1000), sf).Height
-                End SyncLock
+        ''' <summary>Line height in inches.</summary>
+        Friend Function LineHeight() As Single
+            Using f As Font = MakeFont(96)
+                Return f.GetHeight(96) / 96
             End Using
         End Function
 
-        Friend Overrides Sub Draw(ByVal g As Graphics)
-            Using f As Font = MakeFont(), sf As StringFormat = MakeFormat(), b As New SolidBrush(Color)
-                g.DrawString(Text, f, b, New RectangleF(X, Y, W, H), sf)
+        ''' <summary>The text broken at spaces and line ends into lines no wider than W.</summary>
+        Friend Function Lines() As List(Of String)
+            Dim result As New List(Of String)
+            Using f As Font = MakeFont(96)
+                For Each para As String In Text.Replace(vbCrLf, vbLf).Split(CChar(vbLf))
+                    Dim line As String = ""
+                    For Each word As String In para.Split(" "c)
+                        Dim candidate As String = If(line = "", word, line & " " & word)
+                        If line <> "" AndAlso Width(candidate, f) > W * 96 Then
+                            result.Add(line)
+                            line = word
+                        Else
+                            line = candidate
+                        End If
+                    Next
+                    result.Add(line)
+                Next
+            End Using
+            Return result
+        End Function
+
+        Private Shared Function Width(ByVal s As String, ByVal f As Font) As Single
+            SyncLock Measurer
+                Return Measurer.MeasureString(s, f, PointF.Empty, StringFormat.GenericTypographic).Width
+            End SyncLock
+        End Function
+
+        ''' <summary>Each line that fits in the box (the first always), with its left edge and top in inches.</summary>
+        Private Iterator Function Placed(ByVal lineWidth As Func(Of String, Single)) As IEnumerable(Of Tuple(Of String, Single, Single))
+            Dim lh As Single = LineHeight(), top As Single = Y
+            For Each line As String In Lines()
+                If top > Y AndAlso top + lh > Y + H + 0.01 Then Exit Function
+                Yield Tuple.Create(line, X + (W - lineWidth(line)) * Align / 2, top)
+                top += lh
+            Next
+        End Function
+
+        Friend Overrides Sub Draw(ByVal g As Graphics, ByVal k As Single)
+            Using f As Font = MakeFont(k), b As New SolidBrush(Color), f96 As Font = MakeFont(96)
+                For Each p As Tuple(Of String, Single, Single) In Placed(Function(s) Width(s, f96) / 96)
+                    g.DrawString(p.Item1, f, b, p.Item2 * k, p.Item3 * k, StringFormat.GenericTypographic)
+                Next
             End Using
         End Sub
 
         Friend Overrides Sub Draw(ByVal g As XGraphics)
-            Dim f As New XFont(FontName, Size, If(Bold, XFontStyleEx.Bold, XFontStyleEx.Regular) Or If(Italic, XFontStyleEx.Italic, XFontStyleEx.Regular))
-            Dim tf As New XTextFormatter(g)
-            tf.Alignment = {XParagraphAlignment.Left, XParagraphAlignment.Center, XParagraphAlignment.Right, XParagraphAlignment.Justify}(Align)
-            ' The formatter drops a line that does not fit whole, so the box is at least one line high.
-            Dim r As XRect = Points()
-            r.Height = Math.Max(r.Height, f.GetHeight())
-            tf.DrawString(Text, f, New XSolidBrush(XColor.FromArgb(Color.ToArgb())), r)
+            Dim f As New XFont(Face(FontName), Size, If(Bold, XFontStyleEx.Bold, XFontStyleEx.Regular) Or If(Italic, XFontStyleEx.Italic, XFontStyleEx.Regular))
+            Dim b As New XSolidBrush(XColor.FromArgb(Color.ToArgb()))
+            For Each p As Tuple(Of String, Single, Single) In Placed(Function(s) CSng(g.MeasureString(s, f).Width / 72))
+                g.DrawString(p.Item1, f, b, p.Item2 * 72, p.Item3 * 72, XStringFormats.TopLeft)
+            Next
         End Sub
     End Class
 
@@ -230,10 +268,10 @@ Namespace DataDynamics.ActiveReports.Document
             Me.Dash = dash
         End Sub
 
-        Friend Overrides Sub Draw(ByVal g As Graphics)
-            Using p As New Pen(Color, Weight / 72.0F)
+        Friend Overrides Sub Draw(ByVal g As Graphics, ByVal k As Single)
+            Using p As New Pen(Color, Weight * k / 72)
                 p.DashStyle = Dash
-                g.DrawLine(p, X, Y, X + W, Y + H)
+                g.DrawLine(p, X * k, Y * k, (X + W) * k, (Y + H) * k)
             End Using
         End Sub
 
@@ -257,7 +295,9 @@ Namespace DataDynamics.ActiveReports.Document
 
         ''' <summary>Where the image goes: its own size (clipped to the box), the box, or fitted into it.</summary>
         Private Function Target() As RectangleF
-            Dim iw As Single = Image.Width / Image.HorizontalResolution, ih As Single = Image.Height / Image.VerticalResolution
+            ' Mono leaves a new Bitmap's resolution at 0; such an image counts as 96 pixels to the inch.
+            Dim iw As Single = Image.Width / If(Image.HorizontalResolution > 0, Image.HorizontalResolution, 96)
+            Dim ih As Single = Image.Height / If(Image.VerticalResolution > 0, Image.VerticalResolution, 96)
             Select Case Mode
                 Case SizeModes.Stretch
                     Return New RectangleF(X, Y, W, H)
@@ -269,10 +309,11 @@ Namespace DataDynamics.ActiveReports.Document
             End Select
         End Function
 
-        Friend Overrides Sub Draw(ByVal g As Graphics)
+        Friend Overrides Sub Draw(ByVal g As Graphics, ByVal k As Single)
+            Dim t As RectangleF = Target()
             Dim state As Drawing2D.GraphicsState = g.Save()
-            g.IntersectClip(New RectangleF(X, Y, W, H))
-            g.DrawImage(Image, Target())
+            g.IntersectClip(New RectangleF(X * k, Y * k, W * k, H * k))
+            g.DrawImage(Image, t.X * k, t.Y * k, t.Width * k, t.Height * k)
             g.Restore(state)
         End Sub
 

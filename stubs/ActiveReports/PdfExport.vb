@@ -29,9 +29,8 @@ Namespace DataDynamics.ActiveReports.Export.Pdf
     End Class
 
     ''' <summary>
-    ''' Gives PDFsharp the DejaVu faces for any family: serif ones (Times and the like) as DejaVu
-    ''' Serif, fixed-pitch ones (Courier, Mono) as DejaVu Sans Mono, the rest as DejaVu Sans. The
-    ''' package has no italic faces, so PDFsharp slants the upright ones.
+    ''' Gives PDFsharp the DejaVu face that TextItem.Face picks for a family. The package has no
+    ''' italic faces, so PDFsharp slants the upright ones.
     ''' </summary>
     Friend Class DejaVuFonts
         Implements IFontResolver
@@ -44,13 +43,8 @@ Namespace DataDynamics.ActiveReports.Export.Pdf
         End Sub
 
         Public Function ResolveTypeface(ByVal familyName As String, ByVal isBold As Boolean, ByVal isItalic As Boolean) As FontResolverInfo Implements IFontResolver.ResolveTypeface
-            Dim f As String = familyName.ToLowerInvariant()
-            Dim face As String = "DejaVuSans"
-            If f.Contains("courier") OrElse f.Contains("mono") Then
-                face = "DejaVuSansMono"
-            ElseIf Not f.Contains("sans") AndAlso (f.Contains("times") OrElse f.Contains("serif") OrElse f.Contains("georgia") OrElse f.Contains("garamond")) Then
-                face = "DejaVuSerif"
-            End If
+            ' "DejaVu Sans Mono" is the file DejaVuSansMono.ttf.
+            Dim face As String = Global.DataDynamics.ActiveReports.Document.TextItem.Face(familyName).Replace(" ", "")
             If isBold Then face &= "-Bold"
             Return New FontResolverInfo(face, False, isItalic)
         End Function
