@@ -166,7 +166,7 @@ Namespace DataDynamics.ActiveReports
                     If items(j).Box.Bottom <= box.Top Then shift = Math.Max(shift, tops(j) - items(j).Box.Top + grows(j))
                 Next
                 tops(i) = box.Top + shift
-                If TypeOf items(i) Is SubReport Then
+                If TypeOf items(i) Is SubReport AndAlso DirectCast(items(i), SubReport).Report IsNot Nothing Then
                     subs(i) = DirectCast(items(i), SubReport).RunChild(report)
                     grows(i) = subs(i).Sum(Function(b) b.Height) - box.Height
                 Else
