@@ -19,6 +19,40 @@ Partial Friend Class FmStart
     Private ClientGuid As Guid = Nothing
     Private ExerciseString As String = ""
 
+    Private Sub FmStart_Load(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+        Dim Args() As String = Environment.GetCommandLineArgs()
+
+        ' Logging out of the main window shows this form again.
+        FStart = Me
+        ReadCommandLine(String.Join(" ", Args, 1, Args.Length - 1))
+    End Sub
+
+    ''' <summary>
+    ''' The program that starts this one passes a pipe-delimited message on the command line: either
+    ''' an HL7 message (first field "HL7", see CHL7) or the client to hand over to the main window,
+    ''' "ClientId|ClientName|PractitionerName|ClientGuid|ExerciseString|window handle", where the
+    ''' window handle receives the printed program (FmPrint, WM_COPYDATA). Fields left empty keep
+    ''' their defaults.
+    ''' </summary>
+    Friend Sub ReadCommandLine(ByVal S As String)
+        Dim Fields() As String = S.Trim().Split("|"c)
+
+        If Fields(0) = "HL7" Then
+            HL7 = New CHL7(S.Trim())
+            Exit Sub
+        End If
+        ReDim Preserve Fields(5)
+        If IsNumeric(Fields(0)) Then ClientId = CLng(Fields(0))
+        ClientName = Trim(Fields(1))
+        PractitionerName = Trim(Fields(2))
+        Guid.TryParse(Trim(Fields(3)), ClientGuid)
+        ExerciseString = Trim(Fields(4))
+        If Val(Fields(5)) <> 0 Then
+            TargethWnd = New IntPtr(CLng(Val(Fields(5))))
+            TargethWndFlag = True
+        End If
+    End Sub
+
 
     Private Sub Timer1_Tick(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Timer1.Tick
 

@@ -62,8 +62,6 @@ Partial Module MODULE11
     Private Const _EM_INVALID As Integer = 16
     Private Const _MCW_EW As Integer = 524319
 
-    Private Declare Function _controlfp Lib "msvcrt.dll" _
-    (ByVal IN_New As Integer, ByVal IN_Mask As Integer) As Integer
     ''' <summary>
     ''' _controlfp changes only the bits named in its mask argument, here 16 (the invalid-operation
     ''' exception bit). The new value 524319 has that bit set, so invalid-operation floating-point

@@ -8,7 +8,6 @@ Imports Leadtools
 
 Module PIC
 
-    Public Declare Function GetDesktopWindow Lib "user32" () As Integer
     Public Const WM_COPYDATA = &H4A
     ''' <summary>
     ''' The field order matches COPYDATASTRUCT for WM_COPYDATA: cbData is the byte length of the
@@ -150,26 +149,11 @@ Module PIC
         WTSUserID = strRet
     End Function
 
-    Private Declare Function GetPrivateProfileString Lib "kernel32.dll" Alias "GetPrivateProfileStringA" (ByVal lpApplicationName As String, ByVal lpKeyName As String, ByVal lpDefault As String, ByVal lpReturnedString As System.Text.StringBuilder, ByVal nSize As Integer, ByVal lpFileName As String) As Integer
-    Private Declare Function WritePrivateProfileString Lib "kernel32.dll" Alias "WritePrivateProfileStringA" (ByVal lpApplicationName As String, ByVal lpKeyName As String, ByVal lpString As String, ByVal lpFileName As String) As Integer
-
-    Public Declare Function GetDeviceCaps Lib "gdi32.dll" (ByVal hDc As IntPtr, ByVal funct As Integer) As Integer
-
-    Public Declare Auto Function CreateDC Lib "gdi32" Alias "CreateDC" (ByVal lpDriverName As String, ByVal lpDeviceName As String, ByVal lpOutput As String, ByVal lpInitData As IntPtr) As IntPtr
-
-    Public Declare Function DeleteDC Lib "gdi32.dll" (ByRef hDC As IntPtr) As Boolean
-
-    Public Declare Auto Function SendMessage Lib "user32" Alias "SendMessage" (ByVal hWnd As IntPtr, ByVal Msg As Integer, ByVal wParam As IntPtr, ByRef lParam As CopyData) As Boolean
-    Public Declare Function ShellExecute Lib "shell32.dll" Alias "ShellExecuteA" (ByVal hwnd As Integer, ByVal lpOperation As String, ByVal lpFile As String, ByVal lpParameters As String, ByVal lpDirectory As String, ByVal nShowCmd As Integer) As Integer
-
     Public Declare Sub CopyMemory Lib "kernel32" Alias "RtlMoveMemory" (ByVal Destination As Integer, ByVal Source As IntPtr, ByVal Length As Integer)
     Public Declare Function lstrcpy Lib "kernel32" Alias "lstrcpyA" (ByVal lpString1 As String, ByVal lpString2 As String) As Integer
     Public Declare Function GetLastError Lib "kernel32" () As Integer
     Public Declare Function FormatMessage Lib "kernel32" Alias "FormatMessageA" (ByVal dwFlags As Integer, ByRef lpSource As Integer, ByVal dwMessageId As Integer, ByVal dwLanguageId As Integer, ByVal lpBuffer As String, ByVal nSize As Integer, ByRef Arguments As Integer) As Integer
-    Public Declare Function LoadLibrary Lib "kernel32" Alias "LoadLibraryA" (ByVal lpLibFileName As String) As Integer
-    Public Declare Function WTSFreeMemory Lib "wtsapi32" (ByVal ppBuffer As IntPtr) As Integer
     Public Declare Function WTSQueryUserConfig Lib "wtsapi32" Alias "WTSQueryUserConfigA" (ByVal pServerName As String, ByVal pUserName As String, ByVal WTSConfigClass As WTS_CONFIG_CLASS, ByRef ppBuffer As Integer, ByRef pBytesReturned As Integer) As Integer
-    Public Declare Function WTSQuerySessionInformation Lib "wtsapi32" Alias "WTSQuerySessionInformationA" (ByVal hServer As Integer, ByVal SessionID As Integer, ByVal WTSInfoClass As WTS_INFO_CLASS, ByRef lpReturnValue As IntPtr, ByRef pBytesReturned As Integer) As Integer
 
     Public Enum WTS_CONFIG_CLASS
         WTSUserConfigInitialProgram = 0

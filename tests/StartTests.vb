@@ -1,0 +1,103 @@
+Imports System.Reflection
+
+' The start: settings in INI files and the registry, the registration dialog, the command line.
+Public Class StartTests
+
+    <Fact>
+    Public Sub IniRoundTripAndGetRegFallsBackToRegistry()
+        Dim Folder As String = Path.Combine(Path.GetTempPath(), "selvotro-" & Guid.NewGuid().ToString("N")).Replace("/", "\") & "\"
+        Directory.CreateDirectory(Folder.Replace("\", "/"))
+        PIC.SetIni("ElteTo", "PicPath", Folder & "ElteTo.ini", "C:\Pics\")
+        PIC.SetIni("Other", "PicPath", Folder & "ElteTo.ini", "elsewhere")
+        PIC.SetIni("ElteTo", "picpath", Folder & "ElteTo.ini", """ D:\Pictures\ """)
+        Assert.Equal(" D:\Pictures\ ", PIC.GetIni("elteto", "PICPATH", Folder & "ElteTo.ini"))
+        Assert.Equal("elsewhere", PIC.GetIni("Other", "PicPath", Folder & "ElteTo.ini"))
+        Assert.Equal("", PIC.GetIni("ElteTo", "DBMPath", Folder & "ElteTo.ini"))
+        Assert.Equal(4, File.ReadAllLines(Folder.Replace("\", "/") & "ElteTo.ini").Length)
+
+        ' GetReg reads DBMPath\ElteTo.ini first, the registry when the file has no value.
+        MODULE11.Security = New CSecurity
+        MODULE11.Security.OldTitle = "Selvotro Tests"
+        MODULE11.Security.Section = "StartTests"
+        MODULE11.DBMPath = Folder
+        SaveSetting("Selvotro Tests", "StartTests", "CheckUpdate", "False")
+        Try
+            Assert.Equal("False", MODULE11.GetReg("CheckUpdate", "True"))
+            PIC.SetIni("ElteTo", "CheckUpdate", Folder & "ElteTo.ini", "True")
+            Assert.Equal("True", MODULE11.GetReg("CheckUpdate", "False"))
+        Finally
+            DeleteSetting("Selvotro Tests")
+            Directory.Delete(Folder.Replace("\", "/"), True)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub FmSerialRefusesMadeUpCode()
+        MODULE11.Security = New CSecurity
+        MODULE11.Security.Title = "Selvotro Tests"
+        MODULE11.Security.OldTitle = "Selvotro Tests"
+        MODULE11.Security.Section = "StartTests"
+        Dim F As New FmSerial
+        F.Show()
+        F.EnCode.Text = "3F2A-91C4-7D0E-55B8-A6E1-0C93-4B7F-D218"
+        Assert.Equal("Invalid Code.  Please try again.", AnswerMessageBox(AddressOf F.PBOk.PerformClick))
+        Assert.False(F.Register)
+        Assert.True(F.Visible)
+        Assert.Equal("", GetSetting("Selvotro Tests", "StartTests", "SerialNumber", ""))
+        F.PBCancel.PerformClick()
+        Assert.False(F.Register)
+        F.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub FmStartReadsClientOrHL7FromCommandLine()
+        Dim F As New FmStart
+        Dim G As Guid = Guid.NewGuid()
+        Try
+            F.ReadCommandLine("42|Smith, John|Dr. Jones|" & G.ToString() & "|E12, U7|4660")
+            Assert.Equal(42L, FieldOf(F, "ClientId"))
+            Assert.Equal("Smith, John", FieldOf(F, "ClientName"))
+            Assert.Equal("Dr. Jones", FieldOf(F, "PractitionerName"))
+            Assert.Equal(G, FieldOf(F, "ClientGuid"))
+            Assert.Equal("E12, U7", FieldOf(F, "ExerciseString"))
+            Assert.True(MODULE11.TargethWndFlag)
+            Assert.Equal(New IntPtr(4660), MODULE11.TargethWnd)
+            Assert.Null(MODULE11.HL7)
+
+            F.ReadCommandLine("HL7|P1|77|Smith|John|19600101|20240102|D9|Jones|Ann")
+            Assert.True(MODULE11.HL7.Valid)
+            Assert.Equal("John Smith", MODULE11.HL7.ClientName)
+            Assert.Equal("Ann Jones", MODULE11.HL7.IssuedBy)
+        Finally
+            F.Dispose()
+            MODULE11.HL7 = Nothing
+            MODULE11.TargethWndFlag = False
+            MODULE11.TargethWnd = IntPtr.Zero
+        End Try
+    End Sub
+
+    Private Function FieldOf(ByVal O As Object, ByVal Name As String) As Object
+        Return O.GetType().GetField(Name, BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(O)
+    End Function
+
+    ''' <summary>Runs Action, closes the message box it shows and returns that box's text.</summary>
+    Private Function AnswerMessageBox(ByVal Action As Action) As String
+        Dim Text As String = Nothing
+        Dim T As New System.Windows.Forms.Timer
+        T.Interval = 100
+        AddHandler T.Tick, Sub()
+                               Dim Box As Form = Nothing
+                               For Each F As Form In Application.OpenForms
+                                   If F.GetType().Name = "MessageBoxForm" Then Box = F
+                               Next
+                               If Box Is Nothing Then Exit Sub
+                               T.Stop()
+                               Text = FieldOf(Box, "msgbox_text")
+                               Box.Close()
+                           End Sub
+        T.Start()
+        Action()
+        T.Dispose()
+        Return Text
+    End Function
+End Class
