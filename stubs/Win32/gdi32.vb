@@ -14,7 +14,13 @@ Partial Module PIC
     ''' </summary>
     Public Function CreateDC(ByVal lpDriverName As String, ByVal lpDeviceName As String, ByVal lpOutput As String, ByVal lpInitData As IntPtr) As IntPtr
         Dim P As New PrinterSettings
-        If lpDeviceName <> "" Then P.PrinterName = lpDeviceName
+        If lpDeviceName <> "" Then
+            ' Mono fails on a printer name that isn't installed.
+            For Each N As String In PrinterSettings.InstalledPrinters
+                If N = lpDeviceName Then P.PrinterName = N
+            Next
+            If P.PrinterName <> lpDeviceName Then Return IntPtr.Zero
+        End If
         If Not P.IsValid Then Return IntPtr.Zero
         LastPrinterDC += 1
         PrinterDCs.Add(New IntPtr(LastPrinterDC), P)
@@ -34,11 +40,16 @@ Partial Module PIC
         ' at 300 dpi.
         Dim DpiX As Single = IIf(PS.PrinterResolution.X > 0, PS.PrinterResolution.X, 300) / 100
         Dim DpiY As Single = IIf(PS.PrinterResolution.Y > 0, PS.PrinterResolution.Y, 300) / 100
+        Dim Area As RectangleF = PS.PrintableArea
+        Dim W As Single = IIf(PS.Landscape, PS.PaperSize.Height, PS.PaperSize.Width)
+        Dim H As Single = IIf(PS.Landscape, PS.PaperSize.Width, PS.PaperSize.Height)
+        ' Mono reports no printable area: then it is the paper less the hard margins.
+        If Area.Width <= 0 Or Area.Height <= 0 Then Area = New RectangleF(0, 0, W - 2 * PS.HardMarginX, H - 2 * PS.HardMarginY)
         Select Case funct
-            Case HORZSIZE : Return CInt(PS.PrintableArea.Width * 0.254)
-            Case VERTSIZE : Return CInt(PS.PrintableArea.Height * 0.254)
-            Case HORZRES : Return CInt(PS.PrintableArea.Width * DpiX)
-            Case VERTRES : Return CInt(PS.PrintableArea.Height * DpiY)
+            Case HORZSIZE : Return CInt(Area.Width * 0.254)
+            Case VERTSIZE : Return CInt(Area.Height * 0.254)
+            Case HORZRES : Return CInt(Area.Width * DpiX)
+            Case VERTRES : Return CInt(Area.Height * DpiY)
             Case PHYSICALOFFSETX : Return CInt(PS.HardMarginX * DpiX)
             Case PHYSICALOFFSETY : Return CInt(PS.HardMarginY * DpiY)
         End Select
