@@ -89,6 +89,133 @@ Friend Class FmAddPic
 	End Sub
 	
 	''' <summary>
+	''' Starts a drag of the floating object, or a resize when the press is on its right or
+	''' bottom edge.
+	''' </summary>
+	Private Sub ImPic_MouseDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+		If e.Button <> MouseButtons.Left Then Exit Sub
+		StartPoint = e.Location
+		SizingX = e.X >= ImPic.Width - 8
+		SizingY = e.Y >= ImPic.Height - 8
+		Dragging = Not (SizingX Or SizingY)
+	End Sub
+	
+	Private Sub ImPic_MouseMove(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+		If Dragging Then
+			ImPic.Left += e.X - StartPoint.X
+			ImPic.Top += e.Y - StartPoint.Y
+		ElseIf SizingX Or SizingY Then
+			If SizingX And e.X > 10 Then ImPic.Width = e.X
+			If SizingY And e.Y > 10 Then ImPic.Height = e.Y
+			ImPic.Refresh()
+		ElseIf e.X >= ImPic.Width - 8 And e.Y >= ImPic.Height - 8 Then
+			Me.Cursor = Cursors.SizeNWSE
+			Exit Sub
+		ElseIf e.X >= ImPic.Width - 8 Then
+			Me.Cursor = Cursors.SizeWE
+			Exit Sub
+		ElseIf e.Y >= ImPic.Height - 8 Then
+			Me.Cursor = Cursors.SizeNS
+			Exit Sub
+		Else
+			Me.Cursor = Cursors.SizeAll
+			Exit Sub
+		End If
+		DrawRectangles()
+	End Sub
+	
+	''' <summary>
+	''' The right button opens the selection menu. With a drawing tool pushed the left button
+	''' starts a shape; gp follows the freehand stroke on screen and gp2 the same stroke in image
+	''' pixels. The text tool writes the text typed at the point pressed.
+	''' </summary>
+	Private Sub ExPicture_MouseDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+		Dim T_P As New Transformer(ExPicture.Transform)
+		Dim S As String
+		
+		If e.Button = MouseButtons.Right Then
+			ABCut.Enabled = Not sr.IsEmpty
+			ABCopy.Enabled = Not sr.IsEmpty
+			ABDelete.Enabled = Not sr.IsEmpty
+			ABPaste2.Enabled = CanPaste
+			MenuFloat2.Show(ExPicture, e.Location)
+			Exit Sub
+		End If
+		If PBText.Pushed Then
+			S = InputBox("Enter the text to add to the picture:", Security.Title)
+			If S = "" Then Exit Sub
+			g = ExPicture.Image.CreateGdiPlusGraphics.Graphics
+			g.DrawString(S, New Font(f.FontFamily, f.Size * p2.Width / p.Width), New SolidBrush(p2.Color), T_P.PointToLogical(New PointF(e.X, e.Y)))
+			g.Dispose()
+			ExPicture.Refresh()
+			PictureChanged = True
+		ElseIf PBLine.Pushed Or PBSquare.Pushed Or PBCircle.Pushed Or PBBand.Pushed Or PBPoint.Pushed Then
+			StartPoint = e.Location
+			EndPoint = e.Location
+			Drawing = True
+			sr = Rectangle.Empty
+			gp = New System.Drawing.Drawing2D.GraphicsPath
+			gp2 = New System.Drawing.Drawing2D.GraphicsPath
+		End If
+	End Sub
+	
+	Private Sub ExPicture_MouseMove(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+		Dim T_P As New Transformer(ExPicture.Transform)
+		
+		If Not Drawing Then Exit Sub
+		If PBPoint.Pushed Then
+			gp.AddLine(EndPoint, e.Location)
+			gp2.AddLine(T_P.PointToLogical(New PointF(EndPoint.X, EndPoint.Y)), T_P.PointToLogical(New PointF(e.X, e.Y)))
+		End If
+		EndPoint = e.Location
+		If PBBand.Pushed Then sr = ShapeRectangle(StartPoint, EndPoint)
+		ExPicture.Refresh()
+		g = ExPicture.CreateGraphics()
+		DrawShape(g, p, StartPoint, EndPoint, gp)
+		g.Dispose()
+	End Sub
+	
+	''' <summary>
+	''' Puts the shape drawn into the picture's pixels. A band selection stays on screen for the
+	''' menu's cut, copy and delete.
+	''' </summary>
+	Private Sub ExPicture_MouseUp(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+		Dim T_P As New Transformer(ExPicture.Transform)
+		
+		If Not Drawing Then Exit Sub
+		Drawing = False
+		EndPoint = e.Location
+		If PBBand.Pushed Then
+			sr = ShapeRectangle(StartPoint, EndPoint)
+		Else
+			g = ExPicture.Image.CreateGdiPlusGraphics.Graphics
+			DrawShape(g, p2, Point.Round(T_P.PointToLogical(New PointF(StartPoint.X, StartPoint.Y))), Point.Round(T_P.PointToLogical(New PointF(EndPoint.X, EndPoint.Y))), gp2)
+			g.Dispose()
+			PictureChanged = True
+		End If
+		ExPicture.Refresh()
+	End Sub
+	
+	Private Function ShapeRectangle(ByVal A As Point, ByVal B As Point) As Rectangle
+		Return New Rectangle(Math.Min(A.X, B.X), Math.Min(A.Y, B.Y), Math.Abs(B.X - A.X), Math.Abs(B.Y - A.Y))
+	End Function
+	
+	''' <summary>
+	''' Draws the pushed tool's shape from A to B, or the freehand Path for the point tool.
+	''' </summary>
+	Private Sub DrawShape(ByVal Gr As Graphics, ByVal Pn As Pen, ByVal A As Point, ByVal B As Point, ByVal Path As System.Drawing.Drawing2D.GraphicsPath)
+		If PBLine.Pushed Then
+			Gr.DrawLine(Pn, A, B)
+		ElseIf PBSquare.Pushed Then
+			Gr.DrawRectangle(Pn, ShapeRectangle(A, B))
+		ElseIf PBCircle.Pushed Then
+			Gr.DrawEllipse(Pn, ShapeRectangle(A, B))
+		ElseIf PBPoint.Pushed And Path.PointCount > 0 Then
+			Gr.DrawPath(Pn, Path)
+		End If
+	End Sub
+	
+	''' <summary>
 	''' Draws eight 5x5 handles at the corners and edge midpoints of ImPic. They are drawn straight
 	''' onto the control surface, so any repaint erases them; every change to the object calls this
 	''' again. Example: a 100x60 object gets middle handles at x 47 and y 27, and far handles at x
