@@ -274,6 +274,7 @@ Public Class CTabs
 		For I = TB.TabPages.Count - 1 To 0 Step -1
 			TB.TabPages(I).Dispose()
 		Next I
+		PopulateTabLists()
 		CreateTabs()
 		' After a rebuild, the saved search tab is reselected, with "Body Area" as the default. An
 		' unknown name leaves the selection unchanged.

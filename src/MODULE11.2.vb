@@ -185,6 +185,19 @@ Partial Friend Module MODULE11
         Z = "Select ListCode, Code, LanguageCode, Description, SubList, Default, Conversion, "
         Z = Z + "Locked, Other, ListOrder from ListCode where ListCode = 12 order by ListOrder"
         DsColors.Open(Z, DB, "", False)
+        PopulateTabLists()
+    End Sub
+
+    ''' <summary>
+    ''' The tabs and search check boxes that the search tabs (CTab) and criteria groups
+    ''' (CSearchGroup) read. Reloaded when the tabs are rebuilt, so changed tabs are seen.
+    ''' DsTabCriteria is ordered by TabId: a tab's rows are read as one contiguous run.
+    ''' </summary>
+    Public Sub PopulateTabLists()
+        DsTabs.Open("Select * from Tabs order by TabId", DB, "", False)
+        DsSearchCategory.Open("Select CategoryId, Name, Exclusive from SearchCategory order by CategoryId", DB, "", False)
+        DsSearchCriteria.Open("Select CriteriaId, Name, Criteria, CategoryId, CriteriaOrder, NotActive, NotExpert from SearchCriteria order by CategoryId, CriteriaOrder", DB, "", False)
+        DsTabCriteria.Open("Select TabId, CriteriaId from TabCriteria order by TabId, CriteriaId", DB, "", False)
     End Sub
 
     Public Function DeQuote(ByVal O As Object, ByVal SQuote As Boolean) As String
