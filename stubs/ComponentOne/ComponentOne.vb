@@ -323,6 +323,7 @@ Namespace C1.Win.C1TrueDBGrid
             AddHandler View.RowHeightChanged, Sub(s, e) If Not Quiet Then RaiseEvent RowResize(Me, New CancelEventArgs)
             AddHandler View.Scroll, Sub(s, e) RaiseEvent Scroll(Me, New CancelEventArgs)
             AddHandler View.EditingControlShowing, AddressOf View_EditingControlShowing
+            AddHandler View.CellMouseClick, AddressOf View_CellMouseClick
             AddHandler View.DataError, Sub(s, e) e.ThrowException = False
             Controls.Add(View)
         End Sub
@@ -415,10 +416,11 @@ Namespace C1.Win.C1TrueDBGrid
 
         Public Property CurrentCellVisible As Boolean
             Get
-                Return View.CurrentCell IsNot Nothing AndAlso View.CurrentCell.Displayed
+                If View.CurrentCell Is Nothing Then Return False
+                Return Not View.GetCellDisplayRectangle(View.CurrentCell.ColumnIndex, View.CurrentCell.RowIndex, True).IsEmpty
             End Get
             Set(ByVal value As Boolean)
-                If value AndAlso View.CurrentCell IsNot Nothing AndAlso Not View.CurrentCell.Displayed Then
+                If value AndAlso View.CurrentCell IsNot Nothing AndAlso Not CurrentCellVisible Then
                     View.FirstDisplayedScrollingRowIndex = View.CurrentCell.RowIndex
                 End If
             End Set
@@ -494,7 +496,17 @@ Namespace C1.Win.C1TrueDBGrid
         ' Drop-down cells also take text that is not in the list.
         Private Sub View_EditingControlShowing(ByVal sender As Object, ByVal e As DataGridViewEditingControlShowingEventArgs)
             Dim CB As ComboBox = TryCast(e.Control, ComboBox)
-            If CB IsNot Nothing Then CB.DropDownStyle = ComboBoxStyle.DropDown
+            If CB Is Nothing Then Return
+            CB.DropDownStyle = ComboBoxStyle.DropDown
+            CB.Text = CStr(View.CurrentCell.FormattedValue)
+        End Sub
+
+        ' A click on a drop-down cell's button opens its list.
+        Private Sub View_CellMouseClick(ByVal sender As Object, ByVal e As DataGridViewCellMouseEventArgs)
+            If e.RowIndex < 0 OrElse e.ColumnIndex < 0 OrElse e.Button <> MouseButtons.Left Then Return
+            Dim GC As DataGridViewColumn = View.Columns(e.ColumnIndex)
+            If Not TypeOf GC Is DataGridViewComboBoxColumn OrElse GC.ReadOnly OrElse e.X < GC.Width - 18 Then Return
+            If View.BeginEdit(False) AndAlso TypeOf View.EditingControl Is ComboBox Then CType(View.EditingControl, ComboBox).DroppedDown = True
         End Sub
 
         ' The value of a column in the current row; during BeforeColUpdate, the value being checked.
@@ -553,7 +565,7 @@ Namespace C1.Win.C1TrueDBGrid
             GC.Tag = VI
             Quiet = True
             Try
-                Dim R As Integer = Row, C As Integer = Col
+                Dim R As Integer = Row, C As Integer = Me.Col
                 View.Columns.RemoveAt(col)
                 View.Columns.Insert(col, GC)
                 If R >= 0 Then View.CurrentCell = View.Rows(R).Cells(C)

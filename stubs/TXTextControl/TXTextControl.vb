@@ -84,7 +84,8 @@ Namespace TXTextControl
                 Using D As New OpenFileDialog
                     D.Filter = "Images|*.bmp;*.jpg;*.jpeg;*.gif;*.png;*.tif;*.tiff|All files|*.*"
                     If D.ShowDialog(Owner.FindForm()) <> DialogResult.OK Then Return False
-                    image.FileName = D.FileName
+                    ' Handed on in Windows form, as the program takes the name after the last "\".
+                    image.FileName = D.FileName.Replace("/"c, "\"c)
                 End Using
             End If
             image.Location = location
@@ -120,8 +121,6 @@ Namespace TXTextControl
             Me.Img = img
             SetStyle(ControlStyles.Selectable Or ControlStyles.OptimizedDoubleBuffer Or ControlStyles.AllPaintingInWmPaint Or ControlStyles.UserPaint, True)
             Cursor = Cursors.SizeAll
-            Dim S As SizeF = TextControl.PictureSize(img)
-            Size = New Size(CInt(S.Width * 0.96F), CInt(S.Height * 0.96F))
         End Sub
 
         Protected Overrides Sub OnPaint(ByVal e As PaintEventArgs)
@@ -215,7 +214,7 @@ Namespace TXTextControl
             If Editor Is Nothing Then Return
             Dim F As Font = Editor.SelectionFont
             FontName.Text = If(F Is Nothing, "", F.Name)
-            FontSize.Text = If(F Is Nothing, "", CStr(F.SizeInPoints))
+            FontSize.Text = If(F Is Nothing, "", CStr(Math.Round(Editor.TrueFont(F).SizeInPoints, 1)))
             For Each B As ToolStripButton In Styles.Keys
                 B.Checked = F IsNot Nothing AndAlso F.Style.HasFlag(Styles(B))
             Next
@@ -228,7 +227,7 @@ Namespace TXTextControl
             If Editor Is Nothing OrElse Editor.SelectionFont Is Nothing Then Return
             Dim Size As Single
             If FontName.Text = "" OrElse Not Single.TryParse(FontSize.Text, Size) OrElse Size <= 0 Then Return
-            Editor.SelectionFont = New Font(FontName.Text, Size, Editor.SelectionFont.Style)
+            Editor.SelectionFont = Editor.ShownFont(New Font(FontName.Text, Size, Editor.SelectionFont.Style))
             Editor.Focus()
         End Sub
 
@@ -343,17 +342,56 @@ Namespace TXTextControl
             End Set
         End Property
 
-        ' Zoom in percent.
+        ' Zoom in percent. (Mono's RichTextBox does not draw its own zoom, so the text is shown in
+        ' fonts scaled by the zoom; the document keeps its true sizes.)
         Public Shadows Property ZoomFactor As Integer
             Get
                 Return mZoom
             End Get
             Set(ByVal value As Integer)
+                If value <= 0 OrElse value = mZoom Then Return
+                Dim Doc As List(Of Para) = Paragraphs()
                 mZoom = value
-                MyBase.ZoomFactor = value / 100.0F
+                ShowFonts(Doc)
+                For Each Img As Image In Images.List
+                    PlaceBox(Img)
+                Next
                 If mRulerBar IsNot Nothing Then mRulerBar.Invalidate()
             End Set
         End Property
+
+        ' A font as shown at the zoom, and back.
+        Friend Function ShownFont(ByVal f As Font) As Font
+            If mZoom = 100 Then Return f
+            Return New Font(f.FontFamily, f.SizeInPoints * mZoom / 100.0F, f.Style, GraphicsUnit.Point)
+        End Function
+
+        Friend Function TrueFont(ByVal f As Font) As Font
+            If mZoom = 100 Then Return f
+            Return New Font(f.FontFamily, f.SizeInPoints * 100.0F / mZoom, f.Style, GraphicsUnit.Point)
+        End Function
+
+        ' Sets each run's font as shown at the current zoom.
+        Private Sub ShowFonts(ByVal Doc As List(Of Para))
+            Dim Start As Integer = SelectionStart, Length As Integer = SelectionLength
+            Dim Pos As Integer = 0
+            Loading = True
+            Try
+                For Each P As Para In Doc
+                    For Each R As Run In P.Runs
+                        If R.Chars.Length > 0 Then
+                            [Select](Pos, R.Chars.Length)
+                            SelectionFont = ShownFont(R.Font)
+                            Pos += R.Chars.Length
+                        End If
+                    Next
+                    Pos += 1
+                Next
+            Finally
+                [Select](Start, Length)
+                Loading = False
+            End Try
+        End Sub
 
         Protected Overrides Sub OnTextChanged(ByVal e As EventArgs)
             MyBase.OnTextChanged(e)
@@ -403,6 +441,13 @@ Namespace TXTextControl
             Finally
                 Loading = False
             End Try
+            If mZoom <> 100 Then
+                Dim Z As Integer = mZoom
+                mZoom = 100
+                Dim Doc As List(Of Para) = Paragraphs()
+                mZoom = Z
+                ShowFonts(Doc)
+            End If
             ClearImages()
             For Each Img As Image In Placed
                 PlaceImage(Img, settings.ImageSearchPath)
@@ -485,12 +530,21 @@ Namespace TXTextControl
             End Try
             Images.List.Add(img)
             img.Box = New ImageBox(Me, img)
-            img.Box.Location = New Point(Math.Max(0, CInt(img.Location.X / 15 - PageMargins.Left * 0.96)), Math.Max(0, CInt(img.Location.Y / 15 - PageMargins.Top * 0.96)))
+            PlaceBox(img)
             Controls.Add(img.Box)
         End Sub
 
+        ' Sizes and places an image's box at the zoom (the text area's corner is the box's origin).
+        Private Sub PlaceBox(ByVal img As Image)
+            Dim Z As Single = 0.96F * mZoom / 100
+            Dim S As SizeF = PictureSize(img)
+            img.Box.Size = New Size(CInt(S.Width * Z), CInt(S.Height * Z))
+            img.Box.Location = New Point(Math.Max(0, CInt((img.Location.X / 14.4F - PageMargins.Left) * Z)), Math.Max(0, CInt((img.Location.Y / 14.4F - PageMargins.Top) * Z)))
+        End Sub
+
         Friend Sub ImageBoxMoved(ByVal box As ImageBox)
-            box.Img.Location = New Point(CInt((box.Left + PageMargins.Left * 0.96) * 15), CInt((box.Top + PageMargins.Top * 0.96) * 15))
+            Dim Z As Single = 0.96F * mZoom / 100
+            box.Img.Location = New Point(CInt((box.Left / Z + PageMargins.Left) * 14.4F), CInt((box.Top / Z + PageMargins.Top) * 14.4F))
             RaiseEvent ImageMoved(Me, New ImageEventArgs(box.Img))
         End Sub
 
@@ -534,10 +588,10 @@ Namespace TXTextControl
         Public Sub FontDialog()
             Using D As New System.Windows.Forms.FontDialog
                 D.ShowColor = True
-                If SelectionFont IsNot Nothing Then D.Font = SelectionFont
+                If SelectionFont IsNot Nothing Then D.Font = TrueFont(SelectionFont)
                 D.Color = SelectionColor
                 If D.ShowDialog(FindForm()) = DialogResult.OK Then
-                    SelectionFont = D.Font
+                    SelectionFont = ShownFont(D.Font)
                     SelectionColor = D.Color
                 End If
             End Using
@@ -616,7 +670,7 @@ Namespace TXTextControl
             Try
                 For I As Integer = 0 To All.Length - 1
                     [Select](I + 1, 0)
-                    Dim F As Font = If(SelectionFont, Font), C As Color = SelectionColor
+                    Dim F As Font = TrueFont(If(SelectionFont, Font)), C As Color = SelectionColor
                     If P Is Nothing Then
                         P = New Para With {.Align = SelectionAlignment}
                         Result.Add(P)
