@@ -1,0 +1,58 @@
+' Shared set-up of the tests: a fresh database made from the schema script the program ships, in a
+' temporary folder the program's globals point at, and the state a licensed start leaves behind.
+' The program keeps its state in globals, so tests run one at a time.
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
+Public Module TestEnv
+
+    ''' <summary>
+    ''' A licensed start of the edition (P, A, E, T or B) on a fresh database: DBMPath and PicPath
+    ''' name a new temporary folder holding velviza4.mdb made from Data\velviza4.sql, backup\ and
+    ''' the placeholder picture, and DB is open on it. Returns the folder.
+    ''' </summary>
+    Public Function Fresh(Optional ByVal Program As String = "P") As String
+        Dim Folder As String = Path.Combine(Path.GetTempPath(), "selvotro-" & Guid.NewGuid().ToString("N")) & Path.DirectorySeparatorChar
+        Directory.CreateDirectory(Folder & "backup")
+        Using Lite As New Mono.Data.Sqlite.SqliteConnection("Data Source=" & Folder & "velviza4.mdb")
+            Lite.Open()
+            Using Script As New Mono.Data.Sqlite.SqliteCommand(File.ReadAllText(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Data", "velviza4.sql")), Lite)
+                Script.ExecuteNonQuery()
+            End Using
+        End Using
+        Using Placeholder As New Bitmap(1, 1)
+            Placeholder.Save(Folder & "Ex0018as.cmp", Imaging.ImageFormat.Png)
+        End Using
+        DBMPath = Folder
+        PicPath = Folder
+        Licensed(Program)
+        DB.Close()
+        DB.ConnectionString = "Provider=Microsoft.Jet.OLEDB.4.0; Data Source=" & DBMPath & "velviza4.mdb;"
+        DB.Open()
+        Return Folder
+    End Function
+
+    ''' <summary>
+    ''' What FmStart leaves once CSecurity has accepted the licence: the Security object with the
+    ''' edition, its title and every module, and the globals and settings FmStart sets. Settings
+    ''' start empty: they live under their own registry name, cleared here.
+    ''' </summary>
+    Public Sub Licensed(ByVal Program As String)
+        Security = New CSecurity
+        Security.Section = "Tests"
+        Security.OldTitle = "Selvotro Tests"
+        Security.Title = If(Program = "A", "Exercise Pro - Active Care V5", If(Program = "E", "Exercise Expert V5", If(Program = "T", "Exercise Expert - Thera-Band® Collection V5", If(Program = "B", "Thera-Band® Exercise Software V5", "Exercise Pro V5"))))
+        Security.Program = Program
+        Security.Demo = False
+        GetType(CSecurity).GetField("Modules", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).SetValue(Security, -1)
+        Try
+            DeleteSetting(Security.OldTitle)
+        Catch
+        End Try
+        SetReg("Office", "MASTER")
+        SetReg("CheckUpdate", "False")
+        GlobalMaster = False
+        GlobalVideo = False
+        HelpPath = DBMPath & "selvotro.chm"
+    End Sub
+
+End Module
