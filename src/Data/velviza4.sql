@@ -441,18 +441,18 @@ INSERT INTO ListCode (ListCode, Code, LanguageCode, Description, SubList, [Defau
 
 -- Tabs. Negative ids are the built-in tabs, in the edition lists the program names (CTabs, FmStart):
 -- Pro and Active Care -5, -1, -17, -4, -7, -6, -18; Expert -1, -17, -4, -7; Thera-Band software
--- -15, -14, -13, -11, -16, -7 (TabOrder2), also the Thera-Band collection. -5 and -13 are protocol
--- tabs, -14/-11 the Biofreeze and Thera-Band topics, -17 the favourites. Positive ids are search
--- tabs, each with every check box (TabCriteria).
+-- -15, -14, -13, -11, -16, -7 (TabOrder2), also the Thera-Band collection. CTabId names the kind
+-- of each; -13 is a protocol tab by its ProtocolFlag. Positive ids are search tabs, each with every
+-- check box (TabCriteria).
 INSERT INTO Tabs (TabId, Name, Description, Criteria, TabOrder, TabOrder2, ProFlag, ActiveFlag, ExpertFlag, TherabandFlag, ProtocolFlag, DefaultSearchType, DefaultNameType, DefaultSearchType2, DefaultNameType2) VALUES
-  (-5, 'Protocols', 'Protocols', NULL, 1, 0, -1, -1, 0, 0, -1, 'N', 'A', 'N', 'A'),
-  (-1, 'All', 'All exercises', NULL, 4, 0, -1, -1, -1, 0, 0, 'L', 'A', 'L', 'A'),
+  (-5, 'All', 'All exercises', NULL, 1, 0, -1, -1, 0, 0, 0, 'N', 'A', 'N', 'A'),
+  (-1, 'Find', 'Find', NULL, 4, 0, -1, -1, -1, 0, 0, 'L', 'A', 'L', 'A'),
   (-17, 'Favorites', 'Favorites', NULL, 5, 0, -1, -1, -1, -1, 0, 'N', 'A', 'N', 'A'),
-  (-4, 'Ed. Topics', 'Education topics', NULL, 6, 0, -1, -1, -1, 0, 0, 'L', 'A', 'L', 'A'),
-  (-7, 'Client History', 'Client history', NULL, 7, 6, -1, -1, -1, -1, 0, 'L', 'A', 'L', 'A'),
-  (-6, 'Find', 'Find', NULL, 8, 0, -1, -1, 0, 0, 0, 'L', 'A', 'L', 'A'),
-  (-18, 'Learn', 'Learn how to use the program', NULL, 25, 0, -1, -1, 0, 0, 0, 'L', 'A', 'L', 'A'),
-  (-15, 'More Exercises', 'More exercises', NULL, 30, 1, 0, 0, 0, -1, 0, 'L', 'A', 'L', 'A'),
+  (-4, 'Protocols', 'Protocols', NULL, 6, 0, -1, -1, -1, 0, -1, 'L', 'A', 'L', 'A'),
+  (-7, 'Ed. Topics', 'Education topics', NULL, 7, 6, -1, -1, -1, -1, 0, 'L', 'A', 'L', 'A'),
+  (-6, 'Client History', 'Client history', NULL, 8, 0, -1, -1, 0, 0, 0, 'L', 'A', 'L', 'A'),
+  (-18, 'More Exercises', 'More exercises', NULL, 25, 0, -1, -1, 0, 0, 0, 'L', 'A', 'L', 'A'),
+  (-15, 'Client Reimbursement', 'Client reimbursement', NULL, 30, 1, 0, 0, 0, -1, 0, 'L', 'A', 'L', 'A'),
   (-14, 'Biofreeze® Info', 'Biofreeze topics', NULL, 31, 2, 0, 0, 0, -1, 0, 'L', 'A', 'L', 'A'),
   (-13, 'Protocols', 'Protocols', NULL, 32, 3, 0, 0, 0, -1, -1, 'N', 'A', 'N', 'A'),
   (-11, 'Thera-Band® Info', 'Thera-Band topics', NULL, 33, 4, 0, 0, 0, -1, 0, 'L', 'A', 'L', 'A'),
