@@ -1290,6 +1290,7 @@ Public Class CTabProtocol
     End Sub
 
     Public Sub PopulateList()
+        If Not _initialized Then InitTab()
         Search()
     End Sub
 End Class
