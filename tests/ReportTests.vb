@@ -81,7 +81,7 @@ Public Class ReportTests
     End Sub
 
     ''' <summary>The text of a document's pages (or a PDF file's), pages ending in a form feed.</summary>
-    Private Function PdfText(ByVal Source As Object) As String
+    Friend Shared Function PdfText(ByVal Source As Object) As String
         Dim FileName As String = TryCast(Source, String)
         If FileName Is Nothing Then
             FileName = DBMPath & Guid.NewGuid().ToString("N") & ".pdf"
