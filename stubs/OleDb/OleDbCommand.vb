@@ -81,6 +81,8 @@ Namespace Global.System.Data.OleDb
             Lite.Connection = Conn.Lite
             Lite.Transaction = If(Tran Is Nothing, Nothing, Tran.Lite)
             For Each P As SqliteParameter In Lite.Parameters
+                ' OleDb binds ? placeholders by position whatever the parameters are named.
+                P.ParameterName = ""
                 If TypeOf P.Value Is Boolean Then
                     P.DbType = DbType.Int32
                     P.Value = If(P.Value, -1, 0)
