@@ -1,7 +1,3 @@
-
-' The tests share the program's globals and WinForms, so they run one at a time.
-<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
-
 ' The program's grid (FmPrint), topic editor (FmPatEd) and topic export to PDF (CTopic), on the
 ' ComponentOne and TX Text Control stand-ins.
 Public Class GridTextTests
@@ -92,26 +88,10 @@ Public Class GridTextTests
         End Try
     End Sub
 
-    ' A fresh database from the schema script in a temporary folder, the data and picture paths
-    ' there, the globals a licensed start leaves, the lists the start loads.
+    ' A fresh database and a licensed start (TestEnv), with the lists the start loads and the main
+    ' window the editor takes its icon from.
     Private Shared Function NewEnv() As String
-        Dim Folder As String = Path.Combine(Path.GetTempPath(), "selvotro-" & Guid.NewGuid().ToString("N")) & "/"
-        Directory.CreateDirectory(Folder)
-        Dim Lite As Object = Activator.CreateInstance(Type.GetType("Mono.Data.Sqlite.SqliteConnection, Mono.Data.Sqlite"), "Data Source=" & Folder & "velviza4.mdb")
-        Lite.Open()
-        Dim Cmd As Object = Lite.CreateCommand()
-        Cmd.CommandText = File.ReadAllText(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Data", "velviza4.sql"))
-        Cmd.ExecuteNonQuery()
-        Lite.Close()
-        MODULE11.DBMPath = Folder
-        MODULE11.PicPath = Folder
-        MODULE11.Security = New CSecurity
-        MODULE11.Security.Title = "Selvotro Tests"
-        MODULE11.Security.OldTitle = "Selvotro Tests"
-        MODULE11.Security.Section = "GridTextTests"
-        If DB.State = ConnectionState.Open Then DB.Close()
-        DB.ConnectionString = "Provider=Microsoft.Jet.OLEDB.4.0; Data Source=" & Folder & "velviza4.mdb;"
-        DB.Open()
+        Dim Folder As String = Fresh()
         PopulateGlobalLists()
         FBase = New FmBase
         Return Folder
