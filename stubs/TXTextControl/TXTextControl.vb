@@ -199,7 +199,7 @@ Namespace TXTextControl
             For Each A As HorizontalAlignment In New HorizontalAlignment() {HorizontalAlignment.Left, HorizontalAlignment.Center, HorizontalAlignment.Right}
                 Dim B As New ToolStripButton(A.ToString())
                 Aligns.Add(B, A)
-                AddHandler B.Click, Sub(s, e) If Editor IsNot Nothing Then Editor.SelectionAlignment = Aligns(CType(s, ToolStripButton)) : ShowSelection()
+                AddHandler B.Click, Sub(s, e) If Editor IsNot Nothing Then Editor.SelectionAlignment = Aligns(CType(s, ToolStripButton)) : Editor.FormatChanged() : ShowSelection()
                 Items.Add(B)
             Next
         End Sub
@@ -228,6 +228,7 @@ Namespace TXTextControl
             Dim Size As Single
             If FontName.Text = "" OrElse Not Single.TryParse(FontSize.Text, Size) OrElse Size <= 0 Then Return
             Editor.SelectionFont = Editor.ShownFont(New Font(FontName.Text, Size, Editor.SelectionFont.Style))
+            Editor.FormatChanged()
             Editor.Focus()
         End Sub
 
@@ -235,6 +236,7 @@ Namespace TXTextControl
             If Editor Is Nothing OrElse Editor.SelectionFont Is Nothing Then Return
             Dim F As Font = Editor.SelectionFont
             Editor.SelectionFont = New Font(F, F.Style Xor Styles(CType(sender, ToolStripButton)))
+            Editor.FormatChanged()
             ShowSelection()
         End Sub
     End Class
@@ -396,6 +398,11 @@ Namespace TXTextControl
         Protected Overrides Sub OnTextChanged(ByVal e As EventArgs)
             MyBase.OnTextChanged(e)
             If Not Loading Then RaiseEvent Changed(Me, EventArgs.Empty)
+        End Sub
+
+        ' A format change is a change of the document too.
+        Friend Sub FormatChanged()
+            RaiseEvent Changed(Me, EventArgs.Empty)
         End Sub
 
         Public Overloads Sub Clear()
@@ -593,6 +600,7 @@ Namespace TXTextControl
                 If D.ShowDialog(FindForm()) = DialogResult.OK Then
                     SelectionFont = ShownFont(D.Font)
                     SelectionColor = D.Color
+                    FormatChanged()
                 End If
             End Using
         End Sub
@@ -620,6 +628,7 @@ Namespace TXTextControl
                 D.CancelButton = Cancel
                 If D.ShowDialog(FindForm()) = DialogResult.OK Then
                     SelectionAlignment = {HorizontalAlignment.Left, HorizontalAlignment.Center, HorizontalAlignment.Right}(Box.SelectedIndex)
+                    FormatChanged()
                 End If
             End Using
         End Sub
