@@ -6,14 +6,12 @@ set -e
 cd "$(dirname "$0")"
 R="$PWD/run"
 
-dotnet build src/Selvotro.vbproj -nologo -v q -o "$R"
+dotnet build src/Selvotro.vbproj -nologo -v q -clp:ErrorsOnly -o "$R"
 
 # Database from the schema script, the backup folder, the placeholder picture FmStart looks for.
 [ -f "$R/velviza4.mdb" ] || sqlite3 "$R/velviza4.mdb" < src/Data/velviza4.sql
 mkdir -p "$R/backup"
-[ -f "$R/Ex0018as.cmp" ] || base64 -d > "$R/Ex0018as.cmp" <<'PNG'
-iVBORw0KGgoAAAANSUhEUgAAAAEAAAABCAIAAACQd1PeAAAADElEQVR4nGP4//8/AAX+Av4N70a4AAAAAElFTkSuQmCC
-PNG
+[ -f "$R/Ex0018as.cmp" ] || cp src/Data/Ex0018as.cmp "$R/"
 
 # ElteTo.ini beside the program points at the data; CheckUpdate is read before it is found, from
 # the registry (Mono keeps it under ~/.mono/registry), so it goes there too.

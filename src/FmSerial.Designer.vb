@@ -80,7 +80,7 @@
         Me.PBCancel.DialogResult = System.Windows.Forms.DialogResult.Cancel
         Me.PBCancel.Font = New System.Drawing.Font("Arial", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.PBCancel.ForeColor = System.Drawing.SystemColors.ControlText
-        Me.PBCancel.Location = New System.Drawing.Point(184, 78)
+        Me.PBCancel.Location = New System.Drawing.Point(184, 74)
         Me.PBCancel.Name = "PBCancel"
         Me.PBCancel.RightToLeft = System.Windows.Forms.RightToLeft.No
         Me.PBCancel.Size = New System.Drawing.Size(63, 39)
@@ -95,7 +95,7 @@
         Me.PBOk.Cursor = System.Windows.Forms.Cursors.Default
         Me.PBOk.Font = New System.Drawing.Font("Arial", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.PBOk.ForeColor = System.Drawing.SystemColors.ControlText
-        Me.PBOk.Location = New System.Drawing.Point(106, 78)
+        Me.PBOk.Location = New System.Drawing.Point(106, 74)
         Me.PBOk.Name = "PBOk"
         Me.PBOk.RightToLeft = System.Windows.Forms.RightToLeft.No
         Me.PBOk.Size = New System.Drawing.Size(63, 39)
@@ -109,7 +109,7 @@
         Me.AutoScaleBaseSize = New System.Drawing.Size(5, 13)
         Me.BackColor = System.Drawing.Color.FromArgb(CType(CType(192, Byte), Integer), CType(CType(192, Byte), Integer), CType(CType(192, Byte), Integer))
         Me.CancelButton = Me.PBCancel
-        Me.ClientSize = New System.Drawing.Size(354, 125)
+        Me.ClientSize = New System.Drawing.Size(354, 135)
         Me.ControlBox = False
         Me.Controls.Add(Me.PBCancel)
         Me.Controls.Add(Me.PBOk)
