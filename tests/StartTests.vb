@@ -16,6 +16,7 @@ Public Class StartTests
         Assert.Equal(4, File.ReadAllLines(Folder.Replace("\", "/") & "ElteTo.ini").Length)
 
         ' GetReg reads DBMPath\ElteTo.ini first, the registry when the file has no value.
+        Dim OldSecurity As CSecurity = MODULE11.Security, OldDBMPath As String = MODULE11.DBMPath
         MODULE11.Security = New CSecurity
         MODULE11.Security.OldTitle = "Selvotro Tests"
         MODULE11.Security.Section = "StartTests"
@@ -26,6 +27,8 @@ Public Class StartTests
             PIC.SetIni("ElteTo", "CheckUpdate", Folder & "ElteTo.ini", "True")
             Assert.Equal("True", MODULE11.GetReg("CheckUpdate", "False"))
         Finally
+            MODULE11.Security = OldSecurity
+            MODULE11.DBMPath = OldDBMPath
             DeleteSetting("Selvotro Tests")
             Directory.Delete(Folder.Replace("\", "/"), True)
         End Try
@@ -33,6 +36,7 @@ Public Class StartTests
 
     <Fact>
     Public Sub FmSerialRefusesMadeUpCode()
+        Dim OldSecurity As CSecurity = MODULE11.Security
         MODULE11.Security = New CSecurity
         MODULE11.Security.Title = "Selvotro Tests"
         MODULE11.Security.OldTitle = "Selvotro Tests"
@@ -47,6 +51,7 @@ Public Class StartTests
         F.PBCancel.PerformClick()
         Assert.False(F.Register)
         F.Dispose()
+        MODULE11.Security = OldSecurity
     End Sub
 
     <Fact>
