@@ -15,43 +15,31 @@ Public Class StartTests
         Assert.Equal("", PIC.GetIni("ElteTo", "DBMPath", Folder & "ElteTo.ini"))
         Assert.Equal(4, File.ReadAllLines(Folder.Replace("\", "/") & "ElteTo.ini").Length)
 
-        ' GetReg reads DBMPath\ElteTo.ini first, the registry when the file has no value.
-        Dim OldSecurity As CSecurity = MODULE11.Security, OldDBMPath As String = MODULE11.DBMPath
-        MODULE11.Security = New CSecurity
-        MODULE11.Security.OldTitle = "Selvotro Tests"
-        MODULE11.Security.Section = "StartTests"
-        MODULE11.DBMPath = Folder
-        SaveSetting("Selvotro Tests", "StartTests", "CheckUpdate", "False")
+        ' GetReg reads DBMPath\ElteTo.ini first, the registry (CheckUpdate=False there) when the file has no value.
+        TestEnv.Licensed("P")
+        DBMPath = Folder
         Try
-            Assert.Equal("False", MODULE11.GetReg("CheckUpdate", "True"))
+            Assert.Equal("False", GetReg("CheckUpdate", "True"))
             PIC.SetIni("ElteTo", "CheckUpdate", Folder & "ElteTo.ini", "True")
-            Assert.Equal("True", MODULE11.GetReg("CheckUpdate", "False"))
+            Assert.Equal("True", GetReg("CheckUpdate", "False"))
         Finally
-            MODULE11.Security = OldSecurity
-            MODULE11.DBMPath = OldDBMPath
-            DeleteSetting("Selvotro Tests")
             Directory.Delete(Folder.Replace("\", "/"), True)
         End Try
     End Sub
 
     <Fact>
     Public Sub FmSerialRefusesMadeUpCode()
-        Dim OldSecurity As CSecurity = MODULE11.Security
-        MODULE11.Security = New CSecurity
-        MODULE11.Security.Title = "Selvotro Tests"
-        MODULE11.Security.OldTitle = "Selvotro Tests"
-        MODULE11.Security.Section = "StartTests"
+        TestEnv.Licensed("P")
         Dim F As New FmSerial
         F.Show()
         F.EnCode.Text = "3F2A-91C4-7D0E-55B8-A6E1-0C93-4B7F-D218"
         Assert.Equal("Invalid Code.  Please try again.", AnswerMessageBox(AddressOf F.PBOk.PerformClick))
         Assert.False(F.Register)
         Assert.True(F.Visible)
-        Assert.Equal("", GetSetting("Selvotro Tests", "StartTests", "SerialNumber", ""))
+        Assert.Equal("", GetSetting(MODULE11.Security.OldTitle, MODULE11.Security.Section, "SerialNumber", ""))
         F.PBCancel.PerformClick()
         Assert.False(F.Register)
         F.Dispose()
-        MODULE11.Security = OldSecurity
     End Sub
 
     <Fact>
