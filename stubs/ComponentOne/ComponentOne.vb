@@ -366,7 +366,8 @@ Namespace C1.Win.C1TrueDBGrid
                 End Try
                 RowDirty = False
                 LastRow = Row
-                RaiseEvent RowColChange(Me, New RowColChangeEventArgs)
+                ' With no rows there is no row to move to.
+                If View.Rows.Count > 0 Then RaiseEvent RowColChange(Me, New RowColChangeEventArgs)
             End Set
         End Property
 

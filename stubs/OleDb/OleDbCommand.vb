@@ -47,9 +47,9 @@ Namespace Global.System.Data.OleDb
             End Set
         End Property
 
-        Public Shadows ReadOnly Property Parameters As SqliteParameterCollection
+        Public Shadows ReadOnly Property Parameters As OleDbParameterCollection
             Get
-                Return Lite.Parameters
+                Return New OleDbParameterCollection(Lite.Parameters)
             End Get
         End Property
 
@@ -118,6 +118,23 @@ Namespace Global.System.Data.OleDb
             Catch ex As SqliteException
                 Throw New Runtime.InteropServices.COMException(ex.Message, &H80004005)
             End Try
+        End Function
+    End Class
+
+    ' The parameters as OleDb keeps them: each one added is appended, whatever its name, so every
+    ' "?" gets its own (SQLite's collection replaces a parameter added again under the same name).
+    Public Class OleDbParameterCollection
+        Private ReadOnly Lite As SqliteParameterCollection
+
+        Friend Sub New(ByVal Lite As SqliteParameterCollection)
+            Me.Lite = Lite
+        End Sub
+
+        Public Function AddWithValue(ByVal Name As String, ByVal Value As Object) As SqliteParameter
+            Dim P As New SqliteParameter()
+            P.Value = Value
+            Lite.Add(P)
+            Return P
         End Function
     End Class
 
