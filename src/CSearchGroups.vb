@@ -72,6 +72,7 @@ Public Class CSearchGroups
                 Else
                     G = New CSearchGroup(CategoryId, TabId, 1, X, Y, CType(Parent, Form), Me)
                 End If
+                If G.Group.Controls.Count = 0 Then G.Group.Visible = False
                 Parent.Controls.Add(G.Group)
                 Groups.Add(G)
                 CategoryIds.Add(CategoryId)
@@ -107,8 +108,8 @@ Public Class CSearchGroups
     End Function
 
     ''' <summary>
-    ''' A group of a single box is hidden by CSearchGroup, and an empty one shows nothing, so
-    ''' neither takes a place.
+    ''' A group of a single box is hidden by CSearchGroup, and an empty one (all its criteria
+    ''' left out for the edition or the id) is hidden here, so neither takes a place.
     ''' </summary>
     Private Function Shown(ByVal G As CSearchGroup) As Boolean
         Return G.Group.Controls.Count > 1
