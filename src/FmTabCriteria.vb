@@ -131,7 +131,7 @@ Public Class FmTabCriteria
         Rs.Open("Select Criteria from SearchCriteria where CriteriaId in " & _
           "(Select CriteriaId from TabCriteria where TabId = " & TabId & ")", DB, "", False)
         Do Until Rs.EOF
-            CriteriaStr += Rs.Fields("Criteria").Value & ","
+            CriteriaStr += "[" & Rs.Fields("Criteria").Value & "],"
             Rs.MoveNext()
         Loop
         If Len(CriteriaStr) > 1 Then CSGroups.SetCriteria(CriteriaStr)
@@ -195,9 +195,9 @@ Public Class FmTabCriteria
             S = InStr(CriteriaStr, "Flag") + 2
             Cidx = S
             Crit = ""
-            ' Each criterion name must end in "Flag" and be preceded by a space or "(" so that
-            ' this backward walk stops inside the string.
-            While Not (Crit.StartsWith(" ") Or Crit.StartsWith("("))                 'Get the criteria for the tab
+            ' Each criterion name must end in "Flag" and be preceded by a space, "(" or the "[" of
+            ' its bracketed column name so that this backward walk stops inside the string.
+            While Not (Crit.StartsWith(" ") Or Crit.StartsWith("(") Or Crit.StartsWith("["))                 'Get the criteria for the tab
                 Crit = CriteriaStr.Substring(Cidx, 1) & Crit
                 Cidx -= 1
             End While

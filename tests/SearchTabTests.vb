@@ -1,6 +1,6 @@
 Imports System.Linq
 
-' The search tabs: criteria groups ticked on a tab and searched, criteria kept by a criteria form,
+' The search tabs: criteria groups ticked on a tab and searched, a tab's boxes kept by its criteria form,
 ' an exercise's pyramid sets through its history, the client combo of the Client History tab.
 Public Class SearchTabTests
 
@@ -66,6 +66,9 @@ Public Class SearchTabTests
         AddExercise(2, "Hamstring Stretch", "Stretch_Flag", "Dynamic_Flag")
         AddExercise(3, "Wall Push", "Resisted_Flag", "Static_Flag")
         AddExercise(4, "Squat", "Active_Flag", "Dynamic_Flag")
+        AddExercise(5, "Baby Neck Stretch", "Stretch_Flag", "Static_Flag", "Pediatrics_Flag")
+        ' The tab's own filter (Tabs.Criteria) applies to every search on it.
+        DC.Execute("Update Tabs Set Criteria = '[Pediatrics_Flag] = 0' where TabId = 12")
         PopulateGlobalLists()
 
         Dim TB As CTabControlCustom = TabWindow()
@@ -96,26 +99,29 @@ Public Class SearchTabTests
     End Sub
 
     <Fact>
-    Public Sub CriteriaFormKeepsTheTabFilterItSaves()
+    Public Sub CriteriaFormKeepsTheBoxesItSavesForATab()
         TestEnv.Fresh()
         PopulateGlobalLists()
-        Dim F As New FmTabFilter
-        F.TabId = 36
+        Dim F As New FmTabCriteria
+        F.TabId = 12
         F.Show()
-        CType(Find(F, "CBStretch"), CheckBox).Checked = True
-        CType(Find(F, "CBDynamic"), CheckBox).Checked = True
+        ' The tab's boxes come ticked; three are taken off and the rest saved.
+        Assert.True(CType(Find(F, "CBPassive"), CheckBox).Checked)
+        For Each Name As String In {"CBPassive", "CBMobilization", "CBChild"}
+            CType(Find(F, Name), CheckBox).Checked = False
+        Next
         F.PBOK.PerformClick()
 
         Dim RS As New CADORecordset
-        RS.Open("Select Criteria from Tabs where TabId = 36", DB, "", False)
-        Assert.Equal("([Stretch_Flag] <> 0) and ([Dynamic_Flag] <> 0)", RS.Fields("Criteria").Value)
+        RS.Open("Select CriteriaId from TabCriteria where TabId = 12 order by CriteriaId", DB, "", False)
+        Assert.Equal({1, 2, 3, 4, 5, 6, 7, 108, 137}, RS.DataTable.Rows.Cast(Of DataRow)().Select(Function(R) CInt(R(0))).ToArray())
         RS.Close()
 
-        Dim F2 As New FmTabFilter
-        F2.TabId = 36
+        Dim F2 As New FmTabCriteria
+        F2.TabId = 12
         F2.Show()
-        For Each Name As String In {"CBStretch", "CBDynamic", "CBActive", "CBStatic", "CBCervical"}
-            Assert.Equal(Name = "CBStretch" Or Name = "CBDynamic", CType(Find(F2, Name), CheckBox).Checked)
+        For Each Name As String In {"CBStretch", "CBPassive", "CBMobilization", "CBChild", "CBInfant", "CBCervical"}
+            Assert.Equal(Name <> "CBPassive" And Name <> "CBMobilization" And Name <> "CBChild", CType(Find(F2, Name), CheckBox).Checked)
         Next
         F2.Dispose()
     End Sub
