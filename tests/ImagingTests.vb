@@ -1,43 +1,62 @@
 Imports Leadtools
 Imports Leadtools.WinForms
 
-' Pictures: loading them, thumbnails and viewers, through the PIC module and the screens that use it.
+' Pictures: loading and saving them, thumbnails, viewers and the picture editor, through the PIC
+' module and the screens that use them.
 Public Class ImagingTests
-    Implements IDisposable
 
-    Private ReadOnly Folder As String = Path.Combine(Path.GetTempPath(), "selvotro-" & Guid.NewGuid().ToString("N")).Replace("/", "\") & "\"
+    Private ReadOnly Folder As String = Fresh()
 
-    Public Sub New()
-        Directory.CreateDirectory(Folder.Replace("\", "/"))
-        MODULE11.DBMPath = Folder
-        MODULE11.PicPath = Folder
-    End Sub
-
-    Public Sub Dispose() Implements IDisposable.Dispose
-        Directory.Delete(Folder.Replace("\", "/"), True)
-    End Sub
-
-    ''' <summary>Writes a picture as PNG data under a .cmp name: black, mid-grey and white bands from left to right.</summary>
-    Private Sub WriteBands(ByVal Name As String, ByVal W As Integer, ByVal H As Integer)
+    ''' <summary>Writes a picture as PNG data under a .cmp name, white with a black rectangle.</summary>
+    Private Sub WritePicture(ByVal Name As String, ByVal W As Integer, ByVal H As Integer, ByVal Black As Rectangle)
         Using B As New Bitmap(W, H), G As Graphics = Graphics.FromImage(B)
             G.Clear(Color.White)
-            G.FillRectangle(Brushes.Black, 0, 0, W \ 3, H)
-            Using Grey As New SolidBrush(Color.FromArgb(128, 128, 128))
-                G.FillRectangle(Grey, W \ 3, 0, W \ 3, H)
-            End Using
-            B.Save(Folder.Replace("\", "/") & Name, Imaging.ImageFormat.Png)
+            G.FillRectangle(Brushes.Black, Black)
+            B.Save(Folder & Name, Imaging.ImageFormat.Png)
         End Using
     End Sub
 
+    Private Function Brightness(ByVal Im As System.Drawing.Image, ByVal X As Integer, ByVal Y As Integer) As Integer
+        Return DirectCast(Im, Bitmap).GetPixel(X, Y).R
+    End Function
+
     Private Function Brightness(ByVal Im As RasterImage, ByVal X As Integer, ByVal Y As Integer) As Integer
-        Using B As Bitmap = Im.ConvertToGdiPlusImage()
-            Return B.GetPixel(X, Y).R
+        Using B As System.Drawing.Image = Im.ConvertToGdiPlusImage()
+            Return Brightness(B, X, Y)
         End Using
     End Function
 
+    ''' <summary>Runs Action, answering each dialog it opens: Text goes in an input box, then its default button (or closing) answers.</summary>
+    Private Sub Answering(ByVal Text As String, ByVal Action As Action)
+        Dim T As New System.Windows.Forms.Timer
+        T.Interval = 100
+        AddHandler T.Tick, Sub()
+                               For Each F As Form In Application.OpenForms
+                                   If F.Modal Then
+                                       For Each C As Control In F.Controls
+                                           If TypeOf C Is TextBox Then C.Text = Text
+                                       Next
+                                       If F.AcceptButton Is Nothing Then F.Close() Else F.AcceptButton.PerformClick()
+                                       Exit For
+                                   End If
+                               Next
+                           End Sub
+        T.Start()
+        Try
+            Action()
+        Finally
+            T.Dispose()
+        End Try
+    End Sub
+
     <Fact>
     Public Sub ThumbnailTakesTheShapeOfItsNameAndDarkensGreys()
-        WriteBands("EX0001AH.cmp", 300, 150)
+        Using B As New Bitmap(300, 150), G As Graphics = Graphics.FromImage(B), Grey As New SolidBrush(Color.FromArgb(128, 128, 128))
+            G.Clear(Color.White)
+            G.FillRectangle(Brushes.Black, 0, 0, 100, 150)
+            G.FillRectangle(Grey, 100, 0, 100, 150)
+            B.Save(Folder & "EX0001AH.cmp", Imaging.ImageFormat.Png)
+        End Using
         Dim T As RasterImage = PIC.LoadPic(Folder & "EX0001AH.cmp", New Size(57, 57))
         ' "H" pictures are 0.625 times as high as wide: 57 x 36.
         Assert.Equal(57, T.Width)
@@ -50,33 +69,77 @@ Public Class ImagingTests
 
     <Fact>
     Public Sub ThumbnailOfUnreadablePictureIsNothingAndLogged()
-        File.WriteAllBytes(Folder.Replace("\", "/") & "EX0002AS.cmp", New Byte() {&H4C, &H45, &H41, &H44, 0, 1, 2, 3})
+        File.WriteAllBytes(Folder & "EX0002AS.cmp", New Byte() {&H4C, &H45, &H41, &H44, 0, 1, 2, 3})
         Assert.Null(PIC.LoadPic(Folder & "EX0002AS.cmp", New Size(57, 57)))
         Assert.Null(PIC.LoadPic(Folder & "EX0003AS.cmp", New Size(57, 57)))
-        Dim Log As String = File.ReadAllText(Folder.Replace("\", "/") & "AAAErrorLog.txt")
+        Dim Log As String = File.ReadAllText(Folder & "AAAErrorLog.txt")
         Assert.Contains("EX0002AS.cmp. Error: Unsupported picture format", Log)
         Assert.Contains("EX0003AS.cmp", Log)
     End Sub
 
     <Fact>
-    Public Sub ViewerOnScreenShowsPictureAtItsOwnSize()
-        WriteBands("EX0004AS.cmp", 90, 90)
-        Using F As New Form
-            Dim V As New RasterImageViewer
-            V.SizeMode = RasterPaintSizeMode.FitAlways
-            V.BorderStyle = BorderStyle.None
-            V.Size = New Size(60, 60)
-            F.Controls.Add(V)
-            F.Show()
-            Assert.True(PIC.LoadPic(V, Folder & "EX0004AS.cmp"))
-            Assert.Equal(60, V.Image.Width)
-            Assert.Equal(60, V.Image.Height)
-            Using Shot As New Bitmap(60, 60)
-                V.DrawToBitmap(Shot, New Rectangle(0, 0, 60, 60))
-                Assert.True(Shot.GetPixel(8, 30).R < 30)
-                Assert.True(Shot.GetPixel(52, 30).R > 230)
+    Public Sub FmLeftRightSavesPictureUpsideDownInPlace()
+        WritePicture("EX0001AH.cmp", 90, 60, New Rectangle(0, 0, 30, 20))
+        DC.Execute("Insert into Picture (Exercise_Counter, Exercise_Code, Picture_Seq, Picture, Alignment) Values (1, 'E', 0, 'EX0001AH', 'H')")
+        DC.Execute("Insert into Picture (Exercise_Counter, Exercise_Code, Picture_Seq, Picture, Alignment) Values (2, 'E', 0, 'EX0002AS', 'S')")
+        Using F As New FmLeftRight
+            Answering("1", AddressOf F.Show)
+            ' The picture fills its 198 x 124 viewer, black block top-left.
+            Using Shot As New Bitmap(F.IMPic.Width, F.IMPic.Height)
+                F.IMPic.DrawToBitmap(Shot, New Rectangle(Point.Empty, Shot.Size))
+                Assert.Equal(New Size(198, 124), Shot.Size)
+                Assert.True(Brightness(Shot, 10, 10) < 30)
+                Assert.True(Brightness(Shot, 150, 100) > 230)
             End Using
-            Assert.False(PIC.LoadPic(V, Folder & "EX0005AS.cmp"))
+            F.PBFlip.PerformClick()
+            ' Saved at 1 bit per pixel, the picture moves on to the next exercise.
+            Assert.Equal("2", F.LNumber.Text)
+        End Using
+        Using Saved As System.Drawing.Image = PIC.GetImage(Folder & "EX0001AH.cmp")
+            Assert.Equal(New Size(90, 60), Saved.Size)
+            Assert.Equal(0, Brightness(Saved, 5, 55))
+            Assert.Equal(255, Brightness(Saved, 5, 5))
+            Assert.Equal(255, Brightness(Saved, 80, 55))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub FmAddPicTurnsObjectAndSavesPictureMirroredAndWidened()
+        WritePicture("US0007AS.cmp", 330, 330, New Rectangle(0, 0, 110, 165))
+        WritePicture("S00001.cmp", 80, 40, New Rectangle(0, 0, 20, 40))
+        WritePicture("Blank.cmp", 10, 10, Rectangle.Empty)
+        DC.Execute("Insert into Exercise (Exercise_Counter, Exercise_Code, Exercise_Short_Description) Values (7, 'U', 'Ball squeeze')")
+        DC.Execute("Insert into Picture (Exercise_Counter, Exercise_Code, Picture_Seq, Picture, OldPicture, Alignment) Values (7, 'U', 0, 'US0007AS', 'US0007AS', 'S')")
+        DC.Execute("Insert into Stock (ID, Name, Language_Code) Values (1, 'Ball', 0)")
+        Using F As New FmAddPic
+            F.Exercise = New CExercise(7, "U", False)
+            F.Show()
+            Assert.Equal(New Size(330, 330), New Size(F.ExPicture.Image.Width, F.ExPicture.Image.Height))
+
+            ' The stock object floats over the picture; turned a quarter clockwise its black left side is on top.
+            F.CMStock.SelectedIndex = 1
+            Dim Obj As RasterImageViewer = F.ExPicture.Controls("ImPic")
+            Answering("90", AddressOf F.ABRotate.PerformClick)
+            Assert.Equal(New Size(40, 80), New Size(Obj.Image.Width, Obj.Image.Height))
+            Assert.Equal(0, Brightness(Obj.Image, 20, 5))
+            Assert.Equal(255, Brightness(Obj.Image, 20, 60))
+
+            Dim Click As Reflection.MethodInfo = GetType(FmAddPic).GetMethod("TBTools_ButtonClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+            Answering("", Sub() Click.Invoke(F, {F.TBTools, New ToolBarButtonClickEventArgs(F.PBFlip)}))
+            F.PBPicHorz.Pushed = True
+            Click.Invoke(F, {F.TBTools, New ToolBarButtonClickEventArgs(F.PBPicHorz)})
+            F.PBSave.PerformClick()
+        End Using
+
+        Dim R As New CADORecordset
+        R.Open("Select Picture, Alignment from Picture where Exercise_Counter = 7 and Picture_Seq = 0", DB)
+        Assert.Equal("US0007AH", R.Fields("Picture").Value)
+        ' Mirrored left to right, then put at the left of a wider white canvas.
+        Using Saved As System.Drawing.Image = PIC.GetImage(Folder & "US0007AH.cmp")
+            Assert.Equal(New Size(528, 330), Saved.Size)
+            Assert.Equal(0, Brightness(Saved, 250, 100))
+            Assert.Equal(255, Brightness(Saved, 100, 100))
+            Assert.Equal(255, Brightness(Saved, 450, 100))
         End Using
     End Sub
 
