@@ -172,7 +172,7 @@ Namespace Leadtools
 			OnChanged()
 		End Sub
 
-		''' <summary>Flips or turns the pixels by quarter turns. The work is done on a fresh copy: Mono's GDI+ keeps drawing a bitmap's old pixels after an in-place RotateFlip.</summary>
+		''' <summary>Flips or turns the pixels by quarter turns, on a clone: Mono's GDI+ ignores RotateFlip on a bitmap once drawn into.</summary>
 		Friend Sub RotateFlip(ByVal type As RotateFlipType)
 			Dim B As Bitmap = _bitmap.Clone(New Rectangle(0, 0, Width, Height), PixelFormat.Format32bppArgb)
 			B.RotateFlip(type)
@@ -281,9 +281,9 @@ Namespace Leadtools
 			Return C
 		End Function
 
-		''' <summary>An independent copy the caller may change or dispose.</summary>
+		''' <summary>An independent copy the caller may change or dispose (a clone: Mono's GDI+ ignores RotateFlip on a bitmap once drawn into).</summary>
 		Public Function ConvertToGdiPlusImage() As System.Drawing.Image
-			Return CopyOf(_bitmap)
+			Return _bitmap.Clone(New Rectangle(0, 0, Width, Height), PixelFormat.Format32bppArgb)
 		End Function
 	End Class
 
