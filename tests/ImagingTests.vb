@@ -1,3 +1,4 @@
+Imports System.Linq
 Imports Leadtools
 Imports Leadtools.WinForms
 
@@ -48,6 +49,16 @@ Public Class ImagingTests
             T.Dispose()
         End Try
     End Sub
+
+    ''' <summary>The control named Name (or, when it has no name, showing Name) anywhere inside Parent.</summary>
+    Private Function Find(ByVal Parent As Control, ByVal Name As String) As Control
+        For Each C As Control In Parent.Controls
+            If C.Name = Name OrElse (C.Name = "" AndAlso C.Text = Name) Then Return C
+            Dim Inner As Control = Find(C, Name)
+            If Inner IsNot Nothing Then Return Inner
+        Next
+        Return Nothing
+    End Function
 
     <Fact>
     Public Sub ThumbnailTakesTheShapeOfItsNameAndDarkensGreys()
@@ -141,6 +152,45 @@ Public Class ImagingTests
             Assert.Equal(255, Brightness(Saved, 100, 100))
             Assert.Equal(255, Brightness(Saved, 450, 100))
         End Using
+    End Sub
+
+    <Fact>
+    Public Sub FindTabProtocolThumbnailsAddTheOneDoubleClicked()
+        For Each I As Integer In {1, 2}
+            WritePicture("EX000" & I & "AS.cmp", 90, 90, New Rectangle(0, 0, 30 * I, 30))
+            DC.Execute("Insert into Exercise (Exercise_Counter, Exercise_Code, Exercise_Short_Description, Exercise_Description, CommonName) Values (" & I & ", 'E', 'Stretch " & I & "', 'Stretch " & I & "', 'Stretch " & I & "')")
+            DC.Execute("Insert into Picture (Exercise_Counter, Exercise_Code, Picture_Seq, Picture, Alignment) Values (" & I & ", 'E', 0, 'EX000" & I & "AS', 'S')")
+            DC.Execute("Insert into Protocol (Protocol_Counter, Exercise_Counter, Exercise_Code, Exercise_Seq, Standard_Flag, Exercise_Text) Values (1300, " & I & ", 'E', " & I & ", 0, 'Do it.')")
+        Next
+        DC.Execute("Insert into Exercise (Exercise_Counter, Exercise_Code, Exercise_Short_Description, Exercise_Description) Values (1300, 'P', 'Knee Rehab', 'after surgery')")
+        SetReg("List", "True")
+        SetReg("Tool", "False")
+        SetReg("ShowHelpTip", "False")
+        PopulateGlobalLists()
+        FBase = New FmBase
+        FBase.Show()
+        Try
+            ' Protocols found on the Find tab; picking one shows its exercises as thumbnails.
+            Dim TP As TabPage = FBase.TBMain.TabPages("TPFind")
+            FBase.TBMain.SelectedTab = TP
+            CType(Find(TP, "Protocols"), RadioButton).Checked = True
+            Dim TR As TreeView = Find(TP, "TRProtocol-1")
+            Find(TP, "EnFind-1").Text = "Knee"
+            CType(Find(TP, "PBSearch-1"), Button).PerformClick()
+            TR.SelectedNode = TR.Nodes(0)
+            Dim List As RasterImageList = Find(TP, "ImList")
+            Assert.True(List.Visible)
+            Assert.Equal("E1|EX0001AS", List.HitTest(30, 30).Tag)
+            Assert.Null(List.HitTest(30, List.Height - 5))
+
+            ' A double click adds the exercise under the mouse to the print list, and nothing when no thumbnail is there.
+            Dim DoubleClick As Reflection.MethodInfo = GetType(Control).GetMethod("OnDoubleClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+            DoubleClick.Invoke(List, {New MouseEventArgs(MouseButtons.Left, 2, 30, 30, 0)})
+            DoubleClick.Invoke(List, {New MouseEventArgs(MouseButtons.Left, 2, 30, List.Height - 5, 0)})
+            Assert.Equal({"Stretch 1"}, FBase.LBSelect.Items.Cast(Of String)().ToArray())
+        Finally
+            FBase.Dispose()
+        End Try
     End Sub
 
 End Class

@@ -63,7 +63,6 @@ Namespace Leadtools.WinForms
 
 		Public Sub New()
 			SetStyle(ControlStyles.Selectable Or ControlStyles.StandardClick Or ControlStyles.StandardDoubleClick Or ControlStyles.UserPaint Or ControlStyles.AllPaintingInWmPaint Or ControlStyles.ResizeRedraw Or ControlStyles.OptimizedDoubleBuffer, True)
-			BackColor = SystemColors.AppWorkspace
 		End Sub
 
 		' Settings for features the program leaves off (floater, magnifier, regions, data binding, frames): kept only.
