@@ -53,7 +53,7 @@ Friend Class FmList
         Dim Value As Object
 
         For Each Value In Values
-            Cmd.Parameters.AddWithValue("?", Value)
+            Cmd.Parameters.AddWithValue("@P" & Cmd.Parameters.Count, Value)
         Next
         DA.SelectCommand = Cmd
         DA.Fill(Table)
@@ -132,8 +132,8 @@ Friend Class FmList
         If MsgBox("Delete " & LBList.SelectedItem & " from the list?", MsgBoxStyle.YesNo, Security.Title) = MsgBoxResult.No Then Exit Sub
 
         Cmd = New OleDb.OleDbCommand("Delete from ListCode where ListCode = ? and Code = ?", DB)
-        Cmd.Parameters.AddWithValue("?", ListCodes(CmList.SelectedIndex))
-        Cmd.Parameters.AddWithValue("?", Codes(LBList.SelectedIndex))
+        Cmd.Parameters.AddWithValue("@ListCode", ListCodes(CmList.SelectedIndex))
+        Cmd.Parameters.AddWithValue("@Code", Codes(LBList.SelectedIndex))
         Cmd.ExecuteNonQuery()
         Changed = True
         PopulateList()
