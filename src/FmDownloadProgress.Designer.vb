@@ -64,7 +64,6 @@ Partial Class FmDownloadProgress
         Me.BackColor = System.Drawing.Color.Silver
         Me.CancelButton = Me.PBCancel
         Me.ClientSize = New System.Drawing.Size(380, 102)
-        Me.ControlBox = False
         Me.Controls.Add(Me.PBCancel)
         Me.Controls.Add(Me.PBar)
         Me.Controls.Add(Me.LStatus)

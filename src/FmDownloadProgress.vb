@@ -30,6 +30,16 @@ Friend Class FmDownloadProgress
     End Sub
 
     Private Sub PBCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PBCancel.Click
-        WC.CancelAsync()
+        Me.Close()
+    End Sub
+
+    ''' <summary>
+    ''' Closing while the download runs stops it; the dialog closes once it has stopped.
+    ''' </summary>
+    Private Sub FmDownloadProgress_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
+        If WC.IsBusy Then
+            WC.CancelAsync()
+            e.Cancel = True
+        End If
     End Sub
 End Class

@@ -74,7 +74,6 @@ Partial Class FmProgress
         Me.BackColor = System.Drawing.Color.Silver
         Me.CancelButton = Me.PBCancel
         Me.ClientSize = New System.Drawing.Size(380, 102)
-        Me.ControlBox = False
         Me.Controls.Add(Me.TX)
         Me.Controls.Add(Me.PBCancel)
         Me.Controls.Add(Me.PBar)

@@ -17,6 +17,7 @@ Friend Class FmProgress
     Private WithEvents Smtp As SmtpClient
     Private Message As MailMessage
     Private FilePDF As String
+    Private Sending As Boolean = False
 
     Private Sub FmProgress_Shown(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Shown
         Me.Refresh()
@@ -32,6 +33,7 @@ Friend Class FmProgress
             Message.Attachments.Add(New Attachment(FilePDF, "application/pdf"))
             Smtp = GetSmtpClient()
             Smtp.SendAsync(Message, Nothing)
+            Sending = True
         Catch ex As Exception
             MsgBox("Unable to email the exercise program. " & ex.Message, MsgBoxStyle.OkOnly, Security.Title)
             Me.Close()
@@ -113,6 +115,7 @@ Friend Class FmProgress
     End Function
 
     Private Sub Smtp_SendCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.AsyncCompletedEventArgs) Handles Smtp.SendCompleted
+        Sending = False
         If e.Error IsNot Nothing And Not e.Cancelled Then
             MsgBox("Unable to email the exercise program. " & e.Error.Message, MsgBoxStyle.OkOnly, Security.Title)
         ElseIf Not e.Cancelled Then
@@ -125,11 +128,17 @@ Friend Class FmProgress
     End Sub
 
     Private Sub PBCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PBCancel.Click
-        ' While sending, the send is stopped and SendCompleted closes the dialog.
-        If Smtp Is Nothing Then
-            Me.Close()
-        Else
+        Me.Close()
+    End Sub
+
+    ''' <summary>
+    ''' Closing while the message is being sent asks the send to stop; SendCompleted then closes
+    ''' the dialog. A message that went out all the same counts as sent.
+    ''' </summary>
+    Private Sub FmProgress_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
+        If Sending Then
             Smtp.SendAsyncCancel()
+            e.Cancel = True
         End If
     End Sub
 End Class
