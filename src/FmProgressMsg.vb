@@ -16,6 +16,15 @@ Friend Class FmProgressMsg
         End Set
     End Property
 
+    ''' <summary>
+    ''' Callers Refresh the window and go straight on with their work, so the pending painting is
+    ''' done here (under Mono the window and its message only reach the screen that way).
+    ''' </summary>
+    Public Overrides Sub Refresh()
+        MyBase.Refresh()
+        Application.DoEvents()
+    End Sub
+
     Private Sub FmProgressMsg_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Me.Text = Security.Title
     End Sub
