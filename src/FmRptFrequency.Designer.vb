@@ -172,7 +172,7 @@ Partial Class FmRptFrequency
         Me.MinimizeBox = False
         Me.Name = "FmRptFrequency"
         Me.ShowInTaskbar = False
-        Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterParent
+        Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
         Me.Text = "Exercise/Topic Frequency"
         Me.GBType.ResumeLayout(False)
         Me.ResumeLayout(False)
