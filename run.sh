@@ -11,7 +11,7 @@ dotnet build src/Selvotro.vbproj -nologo -v q -clp:ErrorsOnly -o "$R"
 # Database from the schema script, the backup folder, the placeholder picture FmStart looks for.
 [ -f "$R/velviza4.mdb" ] || sqlite3 "$R/velviza4.mdb" < src/Data/velviza4.sql
 mkdir -p "$R/backup"
-[ -f "$R/Ex0018as.cmp" ] || cp src/Data/Ex0018as.cmp "$R/"
+for P in src/Data/*.cmp; do [ -f "$R/${P##*/}" ] || cp "$P" "$R/"; done
 
 # ElteTo.ini beside the program points at the data; CheckUpdate is read before it is found, from
 # the registry (Mono keeps it under ~/.mono/registry), so it goes there too.
