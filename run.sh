@@ -8,7 +8,7 @@ R="$PWD/run"
 
 dotnet build src/Selvotro.vbproj -nologo -v q -clp:ErrorsOnly -o "$R"
 
-# Database from the schema script, the backup folder, the placeholder picture FmStart looks for.
+# Database from the schema script, the backup folder, the placeholder pictures (FmStart looks for Ex0018as.cmp, FmAddPic for Blank.cmp).
 [ -f "$R/velviza4.mdb" ] || sqlite3 "$R/velviza4.mdb" < src/Data/velviza4.sql
 mkdir -p "$R/backup"
 for P in src/Data/*.cmp; do [ -f "$R/${P##*/}" ] || cp "$P" "$R/"; done
