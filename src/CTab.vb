@@ -1329,16 +1329,15 @@ ErrorHandler:
     Private Sub LB_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
 
         ' DoDragDrop does not return until the drag ends, so the click handling below runs
-        ' afterwards. The drag data is the row index as text.
-        If e.Button = MouseButtons.Left Then
+        ' afterwards. The drag data is the row index as text. The second press of a double click
+        ' starts no drag, so its release reaches the list, which raises DoubleClick.
+        If e.Button = MouseButtons.Left And e.Clicks = 1 Then
             'This also seems to be necessary although I do not understand it as
             'mouse down also gets triggered by mouseclick
             sender.DoDragDrop(CStr(sender.SelectedIndex), DragDropEffects.Copy)
         End If
         If e.Clicks = 1 Then
             LBSearchSelect()
-        ElseIf e.Clicks = 2 Then
-            MoveSearchRow(LB.SelectedIndex)
         End If
     End Sub
     Private Sub PBView_Click(ByVal eventSender As Object, ByVal eventArgs As EventArgs)
@@ -1430,7 +1429,7 @@ ErrorHandler:
     Private Sub ImPic_MouseDown(ByVal eventSender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
         Dim PicName As String
 
-        If e.Button = MouseButtons.Left Then
+        If e.Button = MouseButtons.Left And e.Clicks = 1 Then
             ' For "A7" the last two characters are not numeric, so only "7" is used. The drag data
             ' is StartCounter + slot.
             PicName = eventSender.Name.SubString(Len(eventSender.Name) - 2, 2)
@@ -1442,22 +1441,17 @@ ErrorHandler:
             End If
 
         End If
-        If e.Clicks = 2 Then
-            ImPic_DblClick(eventSender, e)
-        ElseIf e.Clicks = 1 Then
+        If e.Clicks = 1 Then
             ImPic_ClickEvent(eventSender, e)
         End If
 
     End Sub
 
     Private Sub Im_MouseDown(ByVal eventSender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
-        If e.Button = MouseButtons.Left Then
+        If e.Button = MouseButtons.Left And e.Clicks = 1 Then
             ' A drag from the preview carries the list's selected row.
             LB.DoDragDrop(CStr(LB.SelectedIndex), DragDropEffects.Copy)
 
-        End If
-        If e.Clicks = 2 Then
-            Im_DblClick(eventSender, e)
         End If
 
     End Sub

@@ -17,6 +17,9 @@ Partial Friend Class FmBase
         TX.Visible = False
         Controls.Add(TX)
         CTabs = New CTabs(TBMain, Me, Exercises, True)
+        ' The search groups measure themselves on their pages, which must then have the tab
+        ' control's window to sit in; ShowList hides it again in Print List.
+        TBMain2.Visible = True
         CTabs2 = New CTabs(TBMain2, Me, Exercises, True)
         CPicSelect = New CPicSelect(TBPage)
         CmPerPage.SelectedIndex = 3
@@ -54,6 +57,8 @@ Partial Friend Class FmBase
         TBarMain.Visible = GetReg("HideToolbar", "False") <> "True"
         TBMain.Multiline = GetReg("Multiline", "True") = "True"
         ToolTip1.Active = GetReg("Bubble", "True") = "True"
+        ' The bold headings take the height their font needs here; cut short, they show no text.
+        LSelected.AutoSize = True : LSearch.AutoSize = True : LSearchOptions.AutoSize = True
 
         If GetReg("List", "False") = "True" Then
             ShowList(True)
@@ -104,19 +109,18 @@ Partial Friend Class FmBase
         If CTabs Is Nothing Or W < 200 Or H < 200 Then Exit Sub
         If TBMain.Visible Then
             LSelected.Top = Top + 1
-            LBSelect.SetBounds(8, Top + 14, W - 387, 98)
+            LBSelect.SetBounds(8, LSelected.Bottom, W - 387, Top + 110 - LSelected.Bottom)
             PBUp.Left = LBSelect.Right + 9
-            PBDelete.Left = PBUp.Left
+            PBDelete.SetBounds(PBUp.Left, Top + 37, 63, 39)
             PBDown.Left = PBUp.Left
             PBUp.Top = Top + 7
-            PBDelete.Top = Top + 37
             PBDown.Top = Top + 80
             PBEdit.SetBounds(PBUp.Right + 40, Top + 16, 63, 39)
             CBPrintBlank.SetBounds(PBEdit.Left, Top + 64, 56, 30)
             PBPrint.SetBounds(PBEdit.Right + 9, Top + 16, 63, 39)
             PBClear.SetBounds(PBPrint.Left, Top + 56, 63, 39)
             GPicHolder.SetBounds(W - 138, Top + 8, 106, 96)
-            ImPic.SetBounds(W - 154, Top + 14, 144, 88)
+            LBSelect_SelectedIndexChanged(LBSelect, Nothing)
             PLine.SetBounds(0, Top + 110, W, 26)
             TBMain.SetBounds(0, PLine.Bottom + 1, W, H - PLine.Bottom - 1)
             CTabs.Resize()
@@ -333,7 +337,7 @@ Partial Friend Class FmBase
         ImPic.Left = GPicHolder.Left + (GPicHolder.Width - ImPic.Width) \ 2
         PIC.LoadPic(ImPic, PicPath & Ex.Picture)
         GPicHolder.Visible = False
-        ImPic.Visible = True
+        ImPic.Visible = LBSelect.Visible
     End Sub
 
     Friend Sub PBDelete_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles PBDelete.Click

@@ -154,22 +154,8 @@ Namespace Leadtools.WinForms
 			Set(ByVal value As BorderStyle)
 				If value = _borderStyle Then Exit Property
 				_borderStyle = value
-				UpdateStyles()
 				Invalidate()
 			End Set
-		End Property
-
-		Protected Overrides ReadOnly Property CreateParams() As CreateParams
-			Get
-				Const WS_BORDER As Integer = &H800000
-				Const WS_EX_CLIENTEDGE As Integer = &H200
-				Dim Cp As CreateParams = MyBase.CreateParams
-				Cp.Style = Cp.Style And Not WS_BORDER
-				Cp.ExStyle = Cp.ExStyle And Not WS_EX_CLIENTEDGE
-				If _borderStyle = BorderStyle.FixedSingle Then Cp.Style = Cp.Style Or WS_BORDER
-				If _borderStyle = BorderStyle.Fixed3D Then Cp.ExStyle = Cp.ExStyle Or WS_EX_CLIENTEDGE
-				Return Cp
-			End Get
 		End Property
 
 		''' <summary>Maps image pixels to client pixels, as the image is painted.</summary>
@@ -225,6 +211,10 @@ Namespace Leadtools.WinForms
 				G.DrawImage(_image.Bitmap, New RectangleF(AutoScrollPosition.X, AutoScrollPosition.Y, _image.Width * S.Width, _image.Height * S.Height), New RectangleF(0, 0, _image.Width, _image.Height), GraphicsUnit.Pixel)
 				G.Restore(State)
 			End If
+			' The border is painted, not a window style: a style change moves the client area under
+			' Mono, and a click there no longer pairs with the one before it into a double click.
+			If _borderStyle = BorderStyle.FixedSingle Then ControlPaint.DrawBorder(e.Graphics, ClientRectangle, Color.Black, ButtonBorderStyle.Solid)
+			If _borderStyle = BorderStyle.Fixed3D Then ControlPaint.DrawBorder3D(e.Graphics, ClientRectangle, Border3DStyle.Sunken)
 			MyBase.OnPaint(e)
 		End Sub
 
