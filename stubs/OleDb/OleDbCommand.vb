@@ -130,6 +130,12 @@ Namespace Global.System.Data.OleDb
             Me.Lite = Lite
         End Sub
 
+        Public ReadOnly Property Count As Integer
+            Get
+                Return Lite.Count
+            End Get
+        End Property
+
         Public Function AddWithValue(ByVal Name As String, ByVal Value As Object) As SqliteParameter
             Dim P As New SqliteParameter()
             P.Value = Value
