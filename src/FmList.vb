@@ -53,7 +53,7 @@ Friend Class FmList
         Dim Value As Object
 
         For Each Value In Values
-            Cmd.Parameters.AddWithValue("@P" & Cmd.Parameters.Count, Value)
+            Cmd.Parameters.AddWithValue("?", Value)
         Next
         DA.SelectCommand = Cmd
         DA.Fill(Table)
