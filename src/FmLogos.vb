@@ -64,7 +64,7 @@ Public Class FmLogos
                 ' Walks back from the end of the path to the last "\" to take the bare file name,
                 ' e.g. "C:\Pics\acme.jpg" gives "acme.jpg" and then "acme".
                 Dim n As Int16 = Len(.FileName) - 1
-                While .FileName.Substring(n, 1) <> "\"
+                While .FileName.Substring(n, 1) <> IO.Path.DirectorySeparatorChar
                     S = .FileName.Substring(n, 1) & S
                     n -= 1
                     If n = 0 Then Exit While

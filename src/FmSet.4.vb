@@ -59,7 +59,7 @@ Partial Friend Class FmSet
 		EnBackupDays.Value = CInt(GetReg("BackupDays", "14"))
 		If GetReg("BackupDirectory", "") = "" Then
 			' No separator is added here, so DBMPath must already end with one.
-			EnBackupDirectory.Text = DBMPath & "Backup"
+			EnBackupDirectory.Text = DBMPath & "backup"
 		Else
 			EnBackupDirectory.Text = GetReg("BackupDirectory", "")
 		End If
@@ -256,7 +256,7 @@ Partial Friend Class FmSet
 		End If
 		If GetReg("EmailAuth", "False") = "True" Then CBAuth.Checked = True
 		EnUser.Text = GetReg("EmailUser", "")
-		EnPassword.Text = GetReg("EmailPassword", "")
+		EnPassword.Text = GetReg("Emailpassword", "")
 		EnCCAddress.Text = GetReg("CC", "")
 		If GetReg("SendEmail", "False") = "True" Then CBSend.Checked = True
 		If GetReg("Master", "False") = "True" Then CBMaster.Checked = True

@@ -192,8 +192,8 @@ Partial Friend Class FmSet
         SetReg("RSite", IIf(CBSite.Checked, "True", "False"))
         SetReg("RCover", IIf(CBCover.Checked, "True", "False"))
         SetReg("PrintDialog", IIf(CBPrintDialog.Checked, "True", "False"))
-        SetReg("DateGridDays", Trim(EnDays.Value))
-        SetReg("DateGridStart", Trim(EnGridStart.Value))
+        SetReg("DateGridDays", Trim(EnDays.Text))
+        SetReg("DateGridStart", Trim(EnGridStart.Text))
 
         SetReg("PicLeft", IIf(RBLeft.Checked, "True", "False"))
         SetReg("Security.Titles", IIf(CBTitles.Checked, "True", "False"))

@@ -104,7 +104,10 @@ Partial Friend Module MODULE11
         AddHandler NetworkTimer.Elapsed, AddressOf NetworkTimer_Tick
         NetworkTimer.Interval = 14400000 'Four hours;
         NetworkTimer.Start()
-        Application.Run(New FmStart())
+        ' The idle countdown (FmTimerMsg) runs on the UI thread, where its timer can close it.
+        FStart = New FmStart()
+        IdleTimer.SynchronizingObject = FStart
+        Application.Run(FStart)
     End Sub
 
     Public Sub WriteEvent(ByVal S As String)

@@ -84,12 +84,12 @@ Partial Module MODULE11
             ' ListOrder takes the same value as the new Code.
             sql = sql & ", " & ListcodeCounter & ")"
             DC.Execute(sql, DTrans, False)
-            code = rsConvert.Fields("LanguageCode").value
+            code = rsConvert.Fields("Code").value
             rsConvert.MoveNext()
             ' Rows arrive sorted by Code, then LanguageCode. The new Code advances only when the
-            ' next row's LanguageCode differs from this row's. Rows (5,0), (5,1), (6,0) with a
-            ' counter starting at 20 get Codes 20, 21, 22.
-            If Not rsConvert.EOF Then If rsConvert.Fields("LanguageCode").value <> code Then ListcodeCounter += 1
+            ' next row's Code differs from this row's, so translations keep their entry's Code.
+            ' Rows (5,0), (5,1), (6,0) with a counter starting at 20 get Codes 20, 20, 21.
+            If Not rsConvert.EOF Then If rsConvert.Fields("Code").value <> code Then ListcodeCounter += 1
         End While
         rsConvert.Close()
         sql = "Select ListCode, Code, LanguageCode, Description, Sublist, [Default], Conversion, "
@@ -108,9 +108,9 @@ Partial Module MODULE11
             sql = sql & ", " & rsConvert.Fields("Locked").value & ", " & rsConvert.Fields("Other").valuetype
             sql = sql & ", " & ListcodeCounter & ")"
             DC.Execute(sql, DTrans, False)
-            code = rsConvert.Fields("LanguageCode").value
+            code = rsConvert.Fields("Code").value
             rsConvert.MoveNext()
-            If Not rsConvert.EOF Then If rsConvert.Fields("LanguageCode").value <> code Then ListcodeCounter += 1
+            If Not rsConvert.EOF Then If rsConvert.Fields("Code").value <> code Then ListcodeCounter += 1
         End While
         rsConvert.Close()
         sql = "Select ListCode, Code, LanguageCode, Description, Sublist, [Default], Conversion, "
@@ -129,9 +129,9 @@ Partial Module MODULE11
             sql = sql & ", " & rsConvert.Fields("Locked").value & ", " & rsConvert.Fields("Other").valuetype
             sql = sql & ", " & ListcodeCounter & ")"
             DC.Execute(sql, DTrans, False)
-            code = rsConvert.Fields("LanguageCode").value
+            code = rsConvert.Fields("Code").value
             rsConvert.MoveNext()
-            If Not rsConvert.EOF Then If rsConvert.Fields("LanguageCode").value <> code Then ListcodeCounter += 1
+            If Not rsConvert.EOF Then If rsConvert.Fields("Code").value <> code Then ListcodeCounter += 1
         End While
         rsConvert.Close()
         sql = "Select ListCode, Code, LanguageCode, Description, Sublist, [Default], Conversion, "
@@ -150,9 +150,9 @@ Partial Module MODULE11
             sql = sql & ", " & rsConvert.Fields("Locked").value & ", " & rsConvert.Fields("Other").ValueType
             sql = sql & ", " & ListcodeCounter & ")"
             DC.Execute(sql, DTrans, False)
-            code = rsConvert.Fields("LanguageCode").value
+            code = rsConvert.Fields("Code").value
             rsConvert.MoveNext()
-            If Not rsConvert.EOF Then If rsConvert.Fields("LanguageCode").value <> code Then ListcodeCounter += 1
+            If Not rsConvert.EOF Then If rsConvert.Fields("Code").value <> code Then ListcodeCounter += 1
         End While
         rsConvert.Close()
         '*************************** End Update Listcodes *************************************
