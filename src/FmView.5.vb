@@ -161,7 +161,7 @@ L0:
 				' When the criteria screen was left with Back, nothing is saved and the view stays
 				' open.
 				If Not Frm.BackFlag Then
-					ViewSave(False, False)
+					ViewSave(False, True)
 					Me.Close()
 				End If
 				System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.Default

@@ -92,7 +92,7 @@ Namespace Global.System.Data.OleDb
                         R = If(U = "'TRUE'", "-1", "0")
                     End If
                 ElseIf Char.IsDigit(S(0)) Then
-                    If Conn.FlagCols.Contains(Col) AndAlso Val(S) <> 0 Then R = "-1"
+                    If Conn.FlagCols.Contains(Col) AndAlso Val(S) <> 0 Then R = If(Prev >= 0 AndAlso T(Prev) = "-", "1", "-1")
                 ElseIf DDL Then
                     If U = "LONG" Then R = "INT"
                     If U = "BIT" Then R = "YESNO NOT NULL" & If(NextTok = "DEFAULT", "", " DEFAULT 0")
