@@ -56,6 +56,7 @@ Public Class ExerciseJobsTests
     ''' Runs Action and answers, one after the other, the windows it opens modally: a message box
     ''' with the button captioned by the step (its text goes to Shown), an input box with the
     ''' step's text, a screen by calling the step with it. A window with no step left is closed.
+    ''' A window shown again is answered again.
     ''' </summary>
     Private Sub Answering(ByVal Action As Action, ByVal ParamArray Steps() As Object)
         Dim Queue As New Queue(Of Object)(Steps)
@@ -64,6 +65,7 @@ Public Class ExerciseJobsTests
         T.Interval = 50
         AddHandler T.Tick, Sub()
                                Dim Top As Form = Nothing
+                               Done.RemoveWhere(Function(F) Not F.Visible)
                                For Each F As Form In Application.OpenForms
                                    If F.Modal And F.Visible And Not Done.Contains(F) Then Top = F
                                Next
@@ -145,6 +147,121 @@ Public Class ExerciseJobsTests
         Assert.Equal("US0001AS", Value("Select Picture from Picture where Exercise_Counter = 1 and Exercise_Code = 'U'"))
         Assert.Equal(0, Brightness("US0001AS.cmp", 165, 100))
         Assert.Equal(255, Brightness("US0001AS.cmp", 165, 150))
+    End Sub
+
+    <Fact>
+    Public Sub ViewAndSaveExerciseToDisk()
+        Library(5, "Hamstring stretch")
+        Dim V As FmView = View(5)
+        Answering(Sub() V.ShowDialog(),
+                  Sub(F As FmView)
+                      Assert.Equal("View/Edit Exercise - Hamstring stretch", F.Text)
+                      Assert.Equal("Hold the stretch.", F.EnText.Text)
+                      Assert.Equal("#5", F.LExerciseNumber.Text)
+                      F.EnSets.Text = "3"
+                      F.EnText.Text = "Hold the stretch, breathe out."
+                      F.PBSave.PerformClick()
+                      F.PBOk.PerformClick()
+                  End Sub, "Yes")
+        Assert.Equal({"Are you sure you want to overwrite the parameters for the exercise on the disk?"}, Shown)
+        Assert.Equal("Hold the stretch, breathe out.", Value("Select Exercise_Text from Exercise_Text where Exercise_Counter = 5 and Sets = 3"))
+    End Sub
+
+    <Fact>
+    Public Sub CopyExerciseUnderNewName()
+        Library(5, "Hamstring stretch")
+        Dim V As FmView = View(5)
+        Answering(Sub() V.ShowDialog(),
+                  Sub(F As FmView)
+                      F.PBCopy.PerformClick()
+                      Assert.Equal("View Exercise - Seated hamstring stretch", F.Text)
+                      F.PBOk.PerformClick()
+                  End Sub,
+                  Sub(F As FmNewExercise)
+                      F.EnName.Text = "Hamstring stretch"
+                      F.EnCommon.Text = "Back of thigh"
+                      F.PBOK.PerformClick()
+                  End Sub, "OK",
+                  Sub(F As FmNewExercise)
+                      F.EnName.Text = "Seated hamstring stretch"
+                      F.EnCommon.Text = "Back of thigh"
+                      F.PBOK.PerformClick()
+                  End Sub)
+        Assert.Equal({"The new exercise must have a different name than the source exercise."}, Shown)
+        Assert.Equal("Back of thigh", Value("Select CommonName from Exercise where Exercise_Counter = 1 and Exercise_Code = 'U' and Exercise_Description = 'Seated hamstring stretch' and Stretch_Flag = True"))
+        Assert.Equal("EX0005AS", Value("Select Picture from Picture where Exercise_Counter = 1 and Exercise_Code = 'U'"))
+        Assert.Equal("Hold the stretch.", Value("Select Exercise_Text from Exercise_Text where Exercise_Counter = 1 and Exercise_Code = 'U'"))
+        Assert.Equal("Hamstring stretch", Value("Select Exercise_Description from Exercise where Exercise_Counter = 5 and Exercise_Code = 'E'"))
+    End Sub
+
+    <Fact>
+    Public Sub DeleteExercisePermanently()
+        Library(5, "Hamstring stretch")
+        Library(6, "Calf stretch")
+        Dim V As FmView = View(5)
+        Answering(Sub() V.ShowDialog(), Sub(F As FmView) F.PBDelete.PerformClick(), "Yes")
+        Assert.True(V.DeleteFlag)
+        Assert.Null(Value("Select Exercise_Counter from Exercise where Exercise_Counter = 5"))
+        Assert.Null(Value("Select Exercise_Counter from Exercise_Text where Exercise_Counter = 5"))
+        Assert.Null(Value("Select Exercise_Counter from Picture where Exercise_Counter = 5"))
+        Assert.Equal("Calf stretch", Value("Select Exercise_Description from Exercise where Exercise_Counter = 6"))
+    End Sub
+
+    <Fact>
+    Public Sub CriteriaSavedAndReadBack()
+        Library(5, "Hamstring stretch")
+        Dim V As FmView = View(5)
+        Dim Read As FmCriteria = Nothing
+        Answering(Sub() V.ShowDialog(),
+                  Sub(F As FmView)
+                      F.PBCriteria.PerformClick()
+                      F.PBCriteria.PerformClick()
+                      F.PBOk.PerformClick()
+                  End Sub,
+                  Sub(F As FmCriteria)
+                      F.EnName.Text = "Standing hamstring stretch"
+                      Check(F, "Stretch").Checked = False
+                      Check(F, "Active").Checked = True
+                      Check(F, "Static").Checked = True
+                      F.PBAdd.PerformClick()
+                      F.LBCustom.SetItemChecked(0, True)
+                      F.PBSave.PerformClick()
+                      F.PBOK.PerformClick()
+                  End Sub, "Low back",
+                  Sub(F As FmCriteria)
+                      Read = F
+                      F.PBCancel.PerformClick()
+                  End Sub)
+        Assert.Equal("Standing hamstring stretch", Read.EnName.Text)
+        Assert.True(Check(Read, "Active").Checked And Check(Read, "Static").Checked)
+        Assert.False(Check(Read, "Stretch").Checked)
+        Assert.Equal({"Low back"}, Read.LBCustom.CheckedItems.Cast(Of String)())
+        Assert.Equal(5, Value("Select Exercise_Counter from Exercise where Active_Flag = True and Static_Flag = True and Stretch_Flag = False and Exercise_Description = 'Standing hamstring stretch'"))
+        Assert.Equal("View/Edit Exercise - Standing hamstring stretch", V.Text)
+    End Sub
+
+    <Fact>
+    Public Sub PictureDrawnOnAndBandDeletedIsSaved()
+        Library(5, "Hamstring stretch")
+        Dim V As FmView = View(5)
+        Answering(Sub() V.ShowDialog(),
+                  Sub(F As FmView)
+                      F.PBModify.PerformClick()
+                      F.PBOk.PerformClick()
+                  End Sub,
+                  Sub(F As FmAddPic)
+                      Drag(F, F.PBLine, New Point(10, 100), New Point(300, 100))
+                      Drag(F, F.PBBand, New Point(100, 50), New Point(200, 150))
+                      F.ABDelete.PerformClick()
+                      F.PBSave.PerformClick()
+                      F.PBCancel.PerformClick()
+                  End Sub)
+        Assert.Equal("EX0005AS", Value("Select OldPicture from Picture where Exercise_Counter = 5 and Picture = 'US0005AS'"))
+        Assert.Equal(0, Brightness("US0005AS.cmp", 50, 100))
+        Assert.Equal(255, Brightness("US0005AS.cmp", 150, 100))
+        Assert.Equal(0, Brightness("US0005AS.cmp", 250, 100))
+        Assert.Equal(0, Brightness("US0005AS.cmp", 10, 10))
+        Assert.Equal(0, Brightness("EX0005AS.cmp", 10, 10))
     End Sub
 
 End Class

@@ -147,7 +147,9 @@ Namespace Global.System.Data.OleDb
             DataAdapter = Adapter
         End Sub
 
+        ' A rebuilt command reuses its parameters: each binds by its new value's type, not the old one's.
         Protected Overrides Sub ApplyParameterInfo(ByVal parameter As Common.DbParameter, ByVal datarow As DataRow, ByVal statementType As StatementType, ByVal whereClause As Boolean)
+            parameter.DbType = DbType.Object
         End Sub
 
         Protected Overrides Function GetParameterName(ByVal parameterOrdinal As Integer) As String
