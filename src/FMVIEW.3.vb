@@ -454,13 +454,6 @@ err_Renamed:
 		' to stay on the form.
 		CancelFlag = True
 		
-		' The language the exercise was opened with is restored if the combo now shows a different
-		' one.
-		If StartLanguage > -1 And StartLanguage <> CMLanguage.SelectedIndex Then
-			Exercise.Language_Code = StartLanguage
-		End If
-		
-		
 		' With Translate on, a valid screen is saved before closing. Otherwise answering No keeps
 		' the form open and leaves DsTranslate open.
 		If GetReg("Translate", "False") = "True" Then
@@ -477,6 +470,12 @@ err_Renamed:
 			If Not (DsTranslate Is Nothing) Then
 				DsTranslate.Close()
 			End If
+		End If
+		
+		' The language the exercise was opened with is restored if the combo now shows a different
+		' one.
+		If StartLanguage > -1 And StartLanguage <> CMLanguage.SelectedIndex Then
+			Exercise.Language_Code = StartLanguage
 		End If
 		
         Me.Close()

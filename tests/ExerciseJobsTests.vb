@@ -264,4 +264,49 @@ Public Class ExerciseJobsTests
         Assert.Equal(0, Brightness("EX0005AS.cmp", 10, 10))
     End Sub
 
+    <Fact>
+    Public Sub TranslateExercisesOneAfterTheOther()
+        Library(5, "Hamstring stretch")
+        Library(6, "Calf stretch")
+        ' The unit lists in Spanish, as Maintain Lists leaves them.
+        DC.Execute("Insert into ListCode (ListCode, Code, LanguageCode, Description, SubList, Conversion, ListOrder) Values (7, 1, 1, 'segundos', 0, 1, 1), (7, 2, 1, 'minutos', 0, 0, 2), (6, 1, 1, 'libras', 0, 0, 1), (6, 2, 1, 'banda', 12, 0, 2), (8, 1, 1, 'una vez al día', 0, 7, 1), (9, 3, 1, 'repeticiones', 0, 0, 1), (9, 5, 1, 'minutos', 0, 0, 2)")
+        PopulateGlobalLists()
+        SetReg("Translate", "True")
+        SetReg("TranslateCode", "1")
+        Answering(Sub() FBase.ABTranslate_Click(Nothing, Nothing),
+                  Sub(F As FmView)
+                      Assert.Equal("Hold the stretch.", F.EnEnglishText.Text)
+                      F.EnText.Text = "Mantenga el estiramiento."
+                      F.PBNext.PerformClick()
+                      Assert.Equal("6", F.LExerciseNumber.Text)
+                      Assert.Equal("", F.EnText.Text)
+                      F.EnText.Text = "Estire la pantorrilla."
+                      F.PBCancel.PerformClick()
+                  End Sub)
+        Assert.Empty(Shown)
+        Assert.Equal("Mantenga el estiramiento.", Value("Select Exercise_Text from Exercise_Text where Exercise_Counter = 5 and Language_Code = 1"))
+        Assert.Equal("Estire la pantorrilla.", Value("Select Exercise_Text from Exercise_Text where Exercise_Counter = 6 and Language_Code = 1"))
+        Assert.Equal("Hold the stretch.", Value("Select Exercise_Text from Exercise_Text where Exercise_Counter = 6 and Language_Code = 0"))
+    End Sub
+
+    <Fact>
+    Public Sub ReviewExercisesByNumber()
+        Library(5, "Hamstring stretch")
+        Library(6, "Calf stretch")
+        Answering(AddressOf FBase.ABReview.PerformClick, "5",
+                  Sub(F As FmView)
+                      Assert.Equal("#5", F.LExerciseNumber.Text)
+                      F.EnText.Text = "Hold the stretch for a while."
+                      F.PBNext.PerformClick()
+                      Assert.Equal("#6", F.LExerciseNumber.Text)
+                      F.PBCancel.PerformClick()
+                  End Sub,
+                  Sub(F As FmCriteria)
+                      Check(F, "Static").Checked = True
+                      F.PBNext.PerformClick()
+                  End Sub)
+        Assert.Equal(5, Value("Select Exercise_Counter from Exercise where Static_Flag = True"))
+        Assert.Equal("Hold the stretch for a while.", Value("Select Exercise_Text from Exercise_Text where Exercise_Counter = 5"))
+    End Sub
+
 End Class
