@@ -8,9 +8,12 @@ R="$PWD/run"
 
 dotnet build src/Selvotro.vbproj -nologo -v q -o "$R"
 
-# Database from the schema script, the backup folder, the placeholder picture FmStart looks for.
+# Database from the schema script, the backup folder with the shipped copy Restore Exercise/Protocol
+# read, the placeholder picture FmStart looks for, the blank canvas a new picture starts from.
 [ -f "$R/velviza4.mdb" ] || sqlite3 "$R/velviza4.mdb" < src/Data/velviza4.sql
 mkdir -p "$R/backup"
+[ -f "$R/backup/velviza4.mdb" ] || cp "$R/velviza4.mdb" "$R/backup/"
+[ -f "$R/Blank.cmp" ] || cp src/Data/Blank.cmp "$R/"
 [ -f "$R/Ex0018as.cmp" ] || base64 -d > "$R/Ex0018as.cmp" <<'PNG'
 iVBORw0KGgoAAAANSUhEUgAAAAEAAAABCAIAAACQd1PeAAAADElEQVR4nGP4//8/AAX+Av4N70a4AAAAAElFTkSuQmCC
 PNG

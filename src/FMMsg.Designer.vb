@@ -121,7 +121,6 @@ Partial Class FmMsg
         Me.PBAll.AccessibleDescription = "All"
         Me.PBAll.BackColor = System.Drawing.Color.FromArgb(CType(CType(192, Byte), Integer), CType(CType(192, Byte), Integer), CType(CType(192, Byte), Integer))
         Me.PBAll.Cursor = System.Windows.Forms.Cursors.Default
-        Me.PBAll.DialogResult = System.Windows.Forms.DialogResult.OK
         Me.PBAll.Font = New System.Drawing.Font("Arial", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.PBAll.ForeColor = System.Drawing.SystemColors.ControlText
         Me.PBAll.Image = CType(resources.GetObject("PBAll.Image"), System.Drawing.Image)

@@ -309,4 +309,116 @@ Public Class ExerciseJobsTests
         Assert.Equal("Hold the stretch for a while.", Value("Select Exercise_Text from Exercise_Text where Exercise_Counter = 5"))
     End Sub
 
+    <Fact>
+    Public Sub TranslationStatisticsCountWordsLeftAndDone()
+        Library(2944, "Hamstring stretch")
+        Library(2945, "Calf stretch")
+        DC.Execute("Insert into Exercise_Text (Exercise_Counter, Exercise_Code, Language_Code, Exercise_Text) Values (2944, 'E', 1, 'Mantenga el estiramiento.')")
+        Answering(Sub() FBase.ABStatistics_Click(Nothing, Nothing), "OK")
+        Assert.Equal({"Statistics. Number of Exercises to Translate: 2 Translated: 1 English Words to Translate: 6 Total Words Translated: 3"}, Shown)
+    End Sub
+
+    <Fact>
+    Public Sub ExerciseDefaultsSavedShowAgainAndReachTheExercisesOfTheirType()
+        Library(5, "Hamstring stretch")
+        Answering(Sub() FBase.ABExerciseDefaults_Click(Nothing, Nothing),
+                  Sub(F As FmDef)
+                      Assert.True(F.RBStretch.Checked)
+                      F.EnSets.Text = "3"
+                      F.EnRepetitions.Text = "12"
+                      F.CmRepetitions.Text = "repetitions"
+                      F.CmTimes.Text = "twice a day"
+                      F.CBHold.Checked = True
+                      F.EnHold.Text = "30"
+                      F.CMHold.Text = "seconds"
+                      F.PBSave.PerformClick()
+                      F.RBIsometrics.Checked = True
+                      Assert.Equal("", F.EnSets.Text)
+                      Assert.False(F.CBHold.Checked)
+                      F.RBStretch.Checked = True
+                      Assert.Equal({"3", "12", "repetitions", "twice a day", "30", "seconds"}, {F.EnSets.Text, F.EnRepetitions.Text, F.CmRepetitions.Text, F.CmTimes.Text, F.EnHold.Text, F.CMHold.Text})
+                      Assert.True(F.CBHold.Checked And F.EnHold.Enabled)
+                      F.PBCancel.PerformClick()
+                  End Sub, "Yes")
+        Assert.Equal({"Are you sure you wish to update all exercises of this exercise type?"}, Shown)
+        Assert.Equal(30, Value("Select Hold from Exercise_Text where Exercise_Counter = 5 and Sets = 3 and Repetitions = 12 and Times_Code = 2 and Hold_Code = 1"))
+    End Sub
+
+    <Fact>
+    Public Sub RestoreOriginalExerciseFromTheShippedDatabase()
+        Library(5, "Hamstring stretch")
+        Library(6, "Calf stretch")
+        File.Copy(Folder & "velviza4.mdb", Folder & "backup/velviza4.mdb")
+        DC.Execute("Update Exercise_Text set Exercise_Text = 'Stretch till it hurts.', Update_Date = #3/4/2024# where Exercise_Counter = 5")
+        DC.Execute("Update Picture set Picture = 'US0005AS' where Exercise_Counter = 5")
+        DC.Execute("Delete from Exercise where Exercise_Counter = 6")
+        Dim Listed As String() = Nothing
+        Answering(Sub() FBase.ABRestoreExer_Click(Nothing, Nothing),
+                  Sub(F As FmEPRestore)
+                      Listed = F.LBList.Items.Cast(Of String)().Select(Function(S) S.Substring(0, 20).Trim()).ToArray()
+                      F.LBList.SetSelected(0, True)
+                      F.LBList.SetSelected(1, True)
+                      F.PBRestore.PerformClick()
+                  End Sub, "Yes", "OK")
+        Assert.Equal({"Hamstring stretch", "Calf stretch"}, Listed)
+        Assert.Equal({"All selected information will be overwritten with the orginal information.  Are you sure you wish to continue?", "Successfully restored data."}, Shown)
+        Assert.Equal("Hold the stretch.", Value("Select Exercise_Text from Exercise_Text where Exercise_Counter = 5"))
+        Assert.Equal("EX0005AS", Value("Select Picture from Picture where Exercise_Counter = 5"))
+        Assert.Equal("Calf stretch", Value("Select Exercise_Description from Exercise where Exercise_Counter = 6"))
+    End Sub
+
+    <Fact>
+    Public Sub VideoListKeepsExercisesWithVideosAndTheirNotes()
+        Dim Fm As New FmVideoList
+        Answering(Sub() Fm.ShowDialog(),
+                  Sub(F As FmVideoList)
+                      ' Mono's grid adds a blank row when its new row is clicked, so the rows go in through the table it shows.
+                      CType(F.GRExList.DataSource, DataTable).Rows.Add(#3/4/2024#, 12)
+                      CType(F.GRNotes.DataSource, DataTable).Rows.Add(12, "Shows the band at knee height.")
+                      F.PBOk.PerformClick()
+                  End Sub)
+        Assert.Empty(Shown)
+        Assert.Equal(New Date(2024, 3, 4), Value("Select CreateDate from ExerciseVideo where Exercise_Counter = 12"))
+        Assert.Equal("Shows the band at knee height.", Value("Select Notes from ExerciseVideoNote where Exercise_Counter = 12"))
+    End Sub
+
+
+    <Fact>
+    Public Sub UseAskedBeforePrintingOnceForAllOfAKind()
+        Library(5, "Band row")
+        Library(6, "Band curl")
+        Library(7, "Dumbbell press")
+        DC.Execute("Update Exercise_Text set Weight_Code = 2 where Exercise_Counter < 7")
+        DC.Execute("Update Exercise_Text set Weight_Code = 1 where Exercise_Counter = 7")
+        Dim E As New CExercises
+        E.AddExercise(5, "E")
+        E.AddExercise(6, "E")
+        E.AddExercise(7, "E")
+        E.GetFromDB(False)
+        Dim Asked As New List(Of String)
+        Answering(Sub() Assert.True(E.GetUseInfo()),
+                  Sub(F As FmMsg)
+                      Asked.Add(F.LDescription.Text)
+                      F.CmUse.Text = "red"
+                      F.PBAll.PerformClick()
+                  End Sub,
+                  Sub(F As FmMsg)
+                      Asked.Add(F.LDescription.Text & ": " & F.LUse.Text)
+                      F.EnUse.Text = "8"
+                      F.PBOk.PerformClick()
+                  End Sub)
+        Assert.Equal({"Band row", "Dumbbell press: lbs."}, Asked)
+        Assert.Equal({"red elastic band", "red elastic band", "8 lbs."}, {0, 1, 2}.Select(Function(I) E.GetExercise(I).Weight & " " & E.GetExercise(I).Weight_Units))
+    End Sub
+
+    <Fact>
+    Public Sub CancelledUseStopsThePrint()
+        Library(7, "Dumbbell press")
+        DC.Execute("Update Exercise_Text set Weight_Code = 1")
+        Dim E As New CExercises
+        E.AddExercise(7, "E")
+        E.GetFromDB(False)
+        Answering(Sub() Assert.False(E.GetUseInfo()), Sub(F As FmMsg) F.PBCancel.PerformClick())
+    End Sub
+
 End Class
