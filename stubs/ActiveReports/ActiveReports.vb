@@ -130,20 +130,12 @@ Namespace DataDynamics.ActiveReports
         End Function
     End Class
 
-    Public Enum NewPage
-        None
-        Before
-        After
-        BeforeAfter
-    End Enum
-
     Public MustInherit Class Section
         ''' <summary>Raised before the section is laid out; handlers fill its controls.</summary>
         Public Event Format(ByVal sender As Object, ByVal e As EventArgs)
         Public Property Name As String = ""
         Public Property Height As Single
         Public Property Visible As Boolean = True
-        Public Property NewPage As NewPage
         Public ReadOnly Property Controls As New ControlCollection
 
         ''' <summary>
@@ -193,10 +185,6 @@ Namespace DataDynamics.ActiveReports
             cur.Height = Math.Max(0, total - start)
             bands.Add(cur)
             bands.RemoveAll(Function(b) b.Height <= 0 AndAlso b.Items.Count = 0)
-            If bands.Count > 0 Then
-                bands(0).NewPageBefore = (NewPage = NewPage.Before Or NewPage = NewPage.BeforeAfter)
-                bands(bands.Count - 1).NewPageAfter = (NewPage = NewPage.After Or NewPage = NewPage.BeforeAfter)
-            End If
             Return bands
         End Function
     End Class
@@ -364,12 +352,6 @@ Namespace DataDynamics.ActiveReports
         End Sub
     End Class
 
-    Public Enum LineStyle
-        Solid
-        Dash
-        Dot
-    End Enum
-
     ''' <summary>A line from (X1, Y1) to (X2, Y2), in inches of its section; LineWeight in points.</summary>
     Public Class Line
         Inherits ARControl
@@ -377,9 +359,7 @@ Namespace DataDynamics.ActiveReports
         Public Property Y1 As Single
         Public Property X2 As Single
         Public Property Y2 As Single
-        Public Property LineColor As Color = Color.Black
         Public Property LineWeight As Single = 1
-        Public Property LineStyle As LineStyle
 
         Friend Overrides ReadOnly Property Box As RectangleF
             Get
@@ -389,8 +369,7 @@ Namespace DataDynamics.ActiveReports
 
         Friend Overrides Sub Render(ByVal items As List(Of Global.DataDynamics.ActiveReports.Document.PageItem), ByVal x As Single, ByVal y As Single, ByVal grow As Single)
             ' x is the control's Left in the band and y its box's top.
-            Dim dash() As Drawing2D.DashStyle = {Drawing2D.DashStyle.Solid, Drawing2D.DashStyle.Dash, Drawing2D.DashStyle.Dot}
-            items.Add(New Global.DataDynamics.ActiveReports.Document.LineItem(X1 - Left + x, Y1 - Box.Top + y, X2 - X1, Y2 - Y1, LineColor, LineWeight, dash(LineStyle)))
+            items.Add(New Global.DataDynamics.ActiveReports.Document.LineItem(X1 - Left + x, Y1 - Box.Top + y, X2 - X1, Y2 - Y1, Color.Black, LineWeight, Drawing2D.DashStyle.Solid))
         End Sub
     End Class
 
@@ -414,8 +393,6 @@ Namespace DataDynamics.ActiveReports
     Friend Class Band
         Friend Height As Single
         Friend ReadOnly Items As New List(Of Global.DataDynamics.ActiveReports.Document.PageItem)
-        Friend NewPageBefore As Boolean
-        Friend NewPageAfter As Boolean
 
         Friend Sub Shift(ByVal dx As Single, ByVal dy As Single)
             For Each i As Global.DataDynamics.ActiveReports.Document.PageItem In Items
@@ -455,14 +432,12 @@ Namespace DataDynamics.ActiveReports
         End Property
 
         Friend Sub Add(ByVal b As Band)
-            If b.NewPageBefore AndAlso Page IsNot Nothing AndAlso Y > BodyTop Then EndPage()
             If Page Is Nothing Then StartPage()
             If Y + b.Height > BodyBottom AndAlso Y > BodyTop Then
                 EndPage()
                 StartPage()
             End If
             Place(b)
-            If b.NewPageAfter Then EndPage()
         End Sub
 
         ''' <summary>Ends the last page; a report that drew nothing still gets one page.</summary>

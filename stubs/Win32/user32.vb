@@ -3,12 +3,10 @@
 ' window of the program that started this one (FmPrint: "<PDF path>|<clipboard text>"), is handed
 ' over as one line on standard output, which that program reads.
 Partial Module PIC
-    ' The desktop's handle only names the owner window that StartDoc passes to ShellExecute; this is
-    ' the value Windows gives it.
-    Private Const DesktopWindow As Integer = &H10010
-
+    ' The desktop's handle only names the owner window that StartDoc passes to ShellExecute, which
+    ' needs none here.
     Public Function GetDesktopWindow() As Integer
-        Return DesktopWindow
+        Return 0
     End Function
 
     ''' <summary>
