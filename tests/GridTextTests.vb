@@ -138,24 +138,4 @@ Public Class GridTextTests
         View.NotifyCurrentCellDirty(True)
     End Sub
 
-    ''' <summary>Runs Action, closes the message box it shows and returns that box's text.</summary>
-    Private Shared Function AnswerMessageBox(ByVal Action As Action) As String
-        Dim Text As String = Nothing
-        Dim T As New System.Windows.Forms.Timer
-        T.Interval = 100
-        AddHandler T.Tick, Sub()
-                               For Each Box As Form In Application.OpenForms
-                                   If Box.GetType().Name = "MessageBoxForm" Then
-                                       T.Stop()
-                                       Text = Box.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(Box)
-                                       Box.Close()
-                                       Exit For
-                                   End If
-                               Next
-                           End Sub
-        T.Start()
-        Action()
-        T.Dispose()
-        Return Text
-    End Function
 End Class

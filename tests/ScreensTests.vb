@@ -189,23 +189,4 @@ Public Class ScreensTests
         Timer.Start()
     End Sub
 
-    ''' <summary>Runs Action, closes the message box it shows and returns that box's text.</summary>
-    Private Function AnswerMessageBox(ByVal Action As Action) As String
-        Dim Text As String = Nothing
-        Dim Timer As New System.Windows.Forms.Timer With {.Interval = 100}
-        AddHandler Timer.Tick, Sub()
-                                   For Each Open As Form In Application.OpenForms
-                                       If Open.GetType().Name = "MessageBoxForm" Then
-                                           Timer.Stop()
-                                           Text = Open.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(Open)
-                                           Open.Close()
-                                           Exit For
-                                       End If
-                                   Next
-                               End Sub
-        Timer.Start()
-        Action()
-        Timer.Dispose()
-        Return Text
-    End Function
 End Class

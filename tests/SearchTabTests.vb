@@ -38,25 +38,7 @@ Public Class SearchTabTests
         DC.Execute("Insert into Exercise_Text (Exercise_Counter, Exercise_Code, Language_Code, Exercise_Text, Update_Date) Values (" & Counter & ", 'E', 0, 'Do it.', #01/02/2024#)")
     End Sub
 
-    Private Function AnswerMessageBox(ByVal Action As Action) As String
-        Dim Text As String = Nothing
-        Dim T As New System.Windows.Forms.Timer
-        T.Interval = 100
-        AddHandler T.Tick, Sub()
-                               For Each F As Form In Application.OpenForms
-                                   If F.GetType().Name = "MessageBoxForm" Then
-                                       T.Stop()
-                                       Text = F.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(F)
-                                       F.Close()
-                                       Exit For
-                                   End If
-                               Next
-                           End Sub
-        T.Start()
-        Action()
-        T.Dispose()
-        Return Text
-    End Function
+
 
     <Fact>
     Public Sub TickedCriteriaOnASearchTabListExactlyTheMatchingExercises()

@@ -73,24 +73,4 @@ Public Class StartTests
         Return O.GetType().GetField(Name, BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(O)
     End Function
 
-    ''' <summary>Runs Action, closes the message box it shows and returns that box's text.</summary>
-    Private Function AnswerMessageBox(ByVal Action As Action) As String
-        Dim Text As String = Nothing
-        Dim T As New System.Windows.Forms.Timer
-        T.Interval = 100
-        AddHandler T.Tick, Sub()
-                               Dim Box As Form = Nothing
-                               For Each F As Form In Application.OpenForms
-                                   If F.GetType().Name = "MessageBoxForm" Then Box = F
-                               Next
-                               If Box Is Nothing Then Exit Sub
-                               T.Stop()
-                               Text = FieldOf(Box, "msgbox_text")
-                               Box.Close()
-                           End Sub
-        T.Start()
-        Action()
-        T.Dispose()
-        Return Text
-    End Function
 End Class

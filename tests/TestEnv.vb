@@ -55,4 +55,23 @@ Public Module TestEnv
         HelpPath = DBMPath & "selvotro.chm"
     End Sub
 
+    ''' <summary>Runs Action, closes the message box it shows and returns that box's text.</summary>
+    Public Function AnswerMessageBox(ByVal Action As Action) As String
+        Dim Text As String = Nothing
+        Dim T As New System.Windows.Forms.Timer With {.Interval = 100}
+        AddHandler T.Tick, Sub()
+                               For Each Box As Form In Application.OpenForms
+                                   If Box.GetType().Name = "MessageBoxForm" Then
+                                       T.Stop()
+                                       Text = Box.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(Box)
+                                       Box.Close()
+                                       Exit For
+                                   End If
+                               Next
+                           End Sub
+        T.Start()
+        Action()
+        T.Dispose()
+        Return Text
+    End Function
 End Module
