@@ -68,6 +68,8 @@ Partial Friend Class FmBase
         CTabs.SetTab(GetReg("SearchTab", "Body Area"))
         CTabs2.SetTab(GetReg("SearchTab", "Body Area"))
         RefreshMenu()
+        IsInitializing = False
+        ResizeScreen()
 
         ' Start-up tips, as FmWMsg offers them.
         If GetReg("Tool", "True") = "True" Then
@@ -79,9 +81,6 @@ Partial Friend Class FmBase
             WarningMessage("H")
         End If
         If Security.Demo Then WarningMessage("A")
-
-        IsInitializing = False
-        ResizeScreen()
     End Sub
 
     ''' <summary>
