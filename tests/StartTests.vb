@@ -15,35 +15,28 @@ Public Class StartTests
         Assert.Equal("", PIC.GetIni("ElteTo", "DBMPath", Folder & "ElteTo.ini"))
         Assert.Equal(4, File.ReadAllLines(Folder.Replace("\", "/") & "ElteTo.ini").Length)
 
-        ' GetReg reads DBMPath\ElteTo.ini first, the registry when the file has no value.
-        MODULE11.Security = New CSecurity
-        MODULE11.Security.OldTitle = "Selvotro Tests"
-        MODULE11.Security.Section = "StartTests"
-        MODULE11.DBMPath = Folder
-        SaveSetting("Selvotro Tests", "StartTests", "CheckUpdate", "False")
+        ' GetReg reads DBMPath\ElteTo.ini first, the registry (CheckUpdate=False there) when the file has no value.
+        TestEnv.Licensed("P")
+        DBMPath = Folder
         Try
-            Assert.Equal("False", MODULE11.GetReg("CheckUpdate", "True"))
+            Assert.Equal("False", GetReg("CheckUpdate", "True"))
             PIC.SetIni("ElteTo", "CheckUpdate", Folder & "ElteTo.ini", "True")
-            Assert.Equal("True", MODULE11.GetReg("CheckUpdate", "False"))
+            Assert.Equal("True", GetReg("CheckUpdate", "False"))
         Finally
-            DeleteSetting("Selvotro Tests")
             Directory.Delete(Folder.Replace("\", "/"), True)
         End Try
     End Sub
 
     <Fact>
     Public Sub FmSerialRefusesMadeUpCode()
-        MODULE11.Security = New CSecurity
-        MODULE11.Security.Title = "Selvotro Tests"
-        MODULE11.Security.OldTitle = "Selvotro Tests"
-        MODULE11.Security.Section = "StartTests"
+        TestEnv.Licensed("P")
         Dim F As New FmSerial
         F.Show()
         F.EnCode.Text = "3F2A-91C4-7D0E-55B8-A6E1-0C93-4B7F-D218"
         Assert.Equal("Invalid Code.  Please try again.", AnswerMessageBox(AddressOf F.PBOk.PerformClick))
         Assert.False(F.Register)
         Assert.True(F.Visible)
-        Assert.Equal("", GetSetting("Selvotro Tests", "StartTests", "SerialNumber", ""))
+        Assert.Equal("", GetSetting(MODULE11.Security.OldTitle, MODULE11.Security.Section, "SerialNumber", ""))
         F.PBCancel.PerformClick()
         Assert.False(F.Register)
         F.Dispose()
@@ -80,24 +73,4 @@ Public Class StartTests
         Return O.GetType().GetField(Name, BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(O)
     End Function
 
-    ''' <summary>Runs Action, closes the message box it shows and returns that box's text.</summary>
-    Private Function AnswerMessageBox(ByVal Action As Action) As String
-        Dim Text As String = Nothing
-        Dim T As New System.Windows.Forms.Timer
-        T.Interval = 100
-        AddHandler T.Tick, Sub()
-                               Dim Box As Form = Nothing
-                               For Each F As Form In Application.OpenForms
-                                   If F.GetType().Name = "MessageBoxForm" Then Box = F
-                               Next
-                               If Box Is Nothing Then Exit Sub
-                               T.Stop()
-                               Text = FieldOf(Box, "msgbox_text")
-                               Box.Close()
-                           End Sub
-        T.Start()
-        Action()
-        T.Dispose()
-        Return Text
-    End Function
 End Class

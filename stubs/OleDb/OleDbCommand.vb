@@ -47,9 +47,9 @@ Namespace Global.System.Data.OleDb
             End Set
         End Property
 
-        Public Shadows ReadOnly Property Parameters As SqliteParameterCollection
+        Public Shadows ReadOnly Property Parameters As OleDbParameterCollection
             Get
-                Return Lite.Parameters
+                Return New OleDbParameterCollection(Lite.Parameters)
             End Get
         End Property
 
@@ -81,6 +81,8 @@ Namespace Global.System.Data.OleDb
             Lite.Connection = Conn.Lite
             Lite.Transaction = If(Tran Is Nothing, Nothing, Tran.Lite)
             For Each P As SqliteParameter In Lite.Parameters
+                ' OleDb binds ? placeholders by position whatever the parameters are named.
+                P.ParameterName = ""
                 If TypeOf P.Value Is Boolean Then
                     P.DbType = DbType.Int32
                     P.Value = If(P.Value, -1, 0)
@@ -116,6 +118,29 @@ Namespace Global.System.Data.OleDb
             Catch ex As SqliteException
                 Throw New Runtime.InteropServices.COMException(ex.Message, &H80004005)
             End Try
+        End Function
+    End Class
+
+    ' The parameters as OleDb keeps them: each one added is appended, whatever its name, so every
+    ' "?" gets its own (SQLite's collection replaces a parameter added again under the same name).
+    Public Class OleDbParameterCollection
+        Private ReadOnly Lite As SqliteParameterCollection
+
+        Friend Sub New(ByVal Lite As SqliteParameterCollection)
+            Me.Lite = Lite
+        End Sub
+
+        Public ReadOnly Property Count As Integer
+            Get
+                Return Lite.Count
+            End Get
+        End Property
+
+        Public Function AddWithValue(ByVal Name As String, ByVal Value As Object) As SqliteParameter
+            Dim P As New SqliteParameter()
+            P.Value = Value
+            Lite.Add(P)
+            Return P
         End Function
     End Class
 
