@@ -421,4 +421,48 @@ Public Class ExerciseJobsTests
         Answering(Sub() Assert.False(E.GetUseInfo()), Sub(F As FmMsg) F.PBCancel.PerformClick())
     End Sub
 
+    <Fact>
+    Public Sub NewExerciseRefusedWithoutTextTypeOrName()
+        Answering(Sub() FBase.ABAddExercise_Click(Nothing, Nothing),
+                  Sub(F As FmWMsg) F.PBOk.PerformClick(),
+                  Sub(F As FmView)
+                      F.CmRepetitions.Text = "repetitions"
+                      F.CmTimes.Text = "once a day"
+                      F.PBNext.PerformClick()
+                      F.EnText.Text = "Lie on your back and lift one leg."
+                      F.PBNext.PerformClick()
+                      F.PBCancel.PerformClick()
+                  End Sub, "OK",
+                  Sub(F As FmCriteria)
+                      F.PBNext.PerformClick()
+                      Check(F, "Static").Checked = True
+                      F.PBNext.PerformClick()
+                      Check(F, "Stretch").Checked = True
+                      F.PBNext.PerformClick()
+                      F.PBBack.PerformClick()
+                  End Sub, "OK", "OK", "OK", "Yes")
+        Assert.Equal({"Valid Text information must be entered for the exercise.", "At least one criteria must be specified for each exercise.", "An Exercise Type criteria must be specified for each exercise.", "An Exercise Name must be entered for this exercise.", "Exit without saving this exercise?"}, Shown)
+        Assert.Null(Value("Select Exercise_Counter from Exercise"))
+        Assert.Null(Value("Select Exercise_Counter from Exercise_Text"))
+    End Sub
+
+    <Fact>
+    Public Sub ExpertEditionWithoutAdvancedFeaturesMayNotCopyOrDelete()
+        Library(5, "Hamstring stretch")
+        Licensed("E")
+        GetType(CSecurity).GetField("Modules", BindingFlags.NonPublic Or BindingFlags.Instance).SetValue(Security, Not CInt(2 ^ 14))
+        Dim V As FmView = View(5)
+        Answering(Sub() V.ShowDialog(),
+                  Sub(F As FmView)
+                      F.PBCopy.PerformClick()
+                      F.PBDelete.PerformClick()
+                      F.PBOk.PerformClick()
+                  End Sub, "OK", "OK")
+        Assert.Equal(2, Shown.Count)
+        Assert.StartsWith("Currently you may not copy the exercise because you do not own the Advanced Features Module.", Shown(0))
+        Assert.StartsWith("Currently you may not delete the exercise because you do not own the Advanced Features Module.", Shown(1))
+        Assert.Equal("Hamstring stretch", Value("Select Exercise_Description from Exercise"))
+        Assert.Equal(1, Value("Select Count(*) from Exercise"))
+    End Sub
+
 End Class
