@@ -80,22 +80,28 @@ Public Class ExerciseJobsTests
         Finally
             T.Dispose()
         End Try
+        If Failed IsNot Nothing Then Throw Failed
     End Sub
+
+    ''' <summary>A step that failed: its window is closed, and Answering throws this once the action returns.</summary>
+    Private Failed As Exception
 
     Private Sub Answer(ByVal F As Form, ByVal S As Object)
         Dim Box As Boolean = F.GetType().Name = "MessageBoxForm"
         If Box Then Shown.Add(F.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(F))
-        If TypeOf S Is [Delegate] Then
-            CType(S, [Delegate]).DynamicInvoke(F)
-        ElseIf S Is Nothing Then
-            F.Close()
-        Else
-            For Each C As Control In F.Controls
-                If Box And TypeOf C Is Button AndAlso C.Text.Replace("&", "") = S Then CType(C, Button).PerformClick()
-                If Not Box And TypeOf C Is TextBox Then C.Text = S
-            Next
-            If Not Box Then F.AcceptButton.PerformClick()
-        End If
+        Try
+            If TypeOf S Is [Delegate] Then
+                CType(S, [Delegate]).DynamicInvoke(F)
+            ElseIf Box And S IsNot Nothing Then
+                F.Controls.OfType(Of Button)().First(Function(B) B.Text.Replace("&", "") = S).PerformClick()
+            ElseIf S IsNot Nothing Then
+                F.Controls.OfType(Of TextBox)().First().Text = S
+                F.AcceptButton.PerformClick()
+            End If
+        Catch Ex As Exception
+            Failed = If(Ex.InnerException, Ex)
+        End Try
+        If F.Visible And (S Is Nothing Or Failed IsNot Nothing) Then F.Close()
     End Sub
 
     ''' <summary>The check box captioned Text among a form's criteria.</summary>
@@ -463,6 +469,23 @@ Public Class ExerciseJobsTests
         Assert.StartsWith("Currently you may not delete the exercise because you do not own the Advanced Features Module.", Shown(1))
         Assert.Equal("Hamstring stretch", Value("Select Exercise_Description from Exercise"))
         Assert.Equal(1, Value("Select Count(*) from Exercise"))
+    End Sub
+
+    <Fact>
+    Public Sub ChangeDosageForThisProgramOnly()
+        Library(5, "Hamstring stretch")
+        FBase.Exercises = New CExercises
+        FBase.Exercises.AddExercise(5, "E")
+        FBase.Exercises.GetFromDB(False)
+        FBase.Exercises.RepopulateLB(FBase.LBSelect)
+        FBase.LBSelect.SelectedIndex = 0
+        Answering(AddressOf FBase.ABViewEdit.PerformClick,
+                  Sub(F As FmView)
+                      F.EnSets.Text = "4"
+                      F.PBOk.PerformClick()
+                  End Sub)
+        Assert.Equal(4, FBase.Exercises.GetExercise(0).Sets)
+        Assert.Equal(1, Value("Select Sets from Exercise_Text where Exercise_Counter = 5"))
     End Sub
 
 End Class
