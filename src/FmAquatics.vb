@@ -285,12 +285,11 @@ Public Class FmAquatics
         Dim Y As Integer
 
         ExerLine(Slot, Page) = IIf(CB.Checked, -1, VS.Value)
-        IM.Refresh()
-        If CB.Checked Then Exit Sub
-        Y = IM.Height * VS.Value \ 100
-        Using G As Graphics = IM.CreateGraphics()
-            G.DrawLine(New Pen(System.Drawing.Color.Blue, 2), 0, Y, IM.Width, Y)
-        End Using
+        ' The picture is loaded again and the line drawn into it, so it stays when the viewer repaints.
+        LoadPicture(Exercises.GetExercise(Slot + Page * 8).Picture, Slot)
+        If CB.Checked Or IM.Image Is Nothing Then Exit Sub
+        Y = IM.Image.Height * VS.Value \ 100
+        IM.Image.CreateGdiPlusGraphics().Graphics.DrawLine(New Pen(System.Drawing.Color.Blue, Math.Max(2, IM.Image.Height \ 100)), 0, Y, IM.Image.Width, Y)
     End Sub
 
     Private Sub PBHelp_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles PBHelp.Click

@@ -80,7 +80,7 @@ Public Class FmLeftRightCustom
     Private Sub GRList_RowColChange(ByVal sender As System.Object, ByVal e As C1.Win.C1TrueDBGrid.RowColChangeEventArgs) Handles GRList.RowColChange
         Dim F As New Leadtools.ImageProcessing.FlipCommand
 
-        If Exercises.GetExercise(CShort(Me.GRList.Row)).Picture = "" Then
+        If Not Exercises.IsExercise(CShort(Me.GRList.Row)) OrElse Exercises.GetExercise(CShort(Me.GRList.Row)).Picture = "" Then
             ImPic.Visible = False
 
         Else

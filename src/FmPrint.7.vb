@@ -2,10 +2,10 @@ Partial Friend Class FmPrint
     Inherits System.Windows.Forms.Form
 
     ''' <summary>
-    ''' Adds how long the program takes to the client comment (CExercises.CalcTime gives seconds).
+    ''' Adds how long the program takes to the client comment (CExercises.CalcTime gives seconds times 60).
     ''' </summary>
     Private Sub PBTime_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PBTime.Click
-        Dim Minutes As Long = Math.Round(Exercises.CalcTime() / 60)
+        Dim Minutes As Long = Math.Round(Exercises.CalcTime() / 3600)
 
         If Len(EnComment.Text) > 0 Then
             EnComment.Text &= vbCrLf
@@ -73,7 +73,6 @@ Partial Friend Class FmPrint
         Dim C As String = CmClient.Text
         Dim P As String = CmPractitioner.Text
 
-        If LoadFlag Then Exit Sub
         PopulateDropDowns()
         CmClient.Text = C
         CmPractitioner.Text = P

@@ -6,6 +6,8 @@ Public Class rptGrid
     Inherits CRptTable
     ' Set late-bound by CRptSettings.GetReport for the "Workout Grid w/BPM".
     Public BPM As Boolean = False
+    ' The heart rate to work at ("144 BPM"), asked for (FmGridBPM) when the grid with BPM is made.
+    Private Rate As String = ""
 
     Protected Overrides Sub Start()
         LbTitle.Text = "Workout Grid"
@@ -14,6 +16,11 @@ Public Class rptGrid
         If Not BPM Then
             Headings.RemoveAt(4)
             Widths.RemoveAt(4)
+        Else
+            Dim F As New FmGridBPM
+            F.ClientName = RptSettings.ClientName
+            F.ShowDialog()
+            Rate = "" & F.Answer
         End If
         AddColumns(0.0!, 0.4!, True)
     End Sub
@@ -22,6 +29,6 @@ Public Class rptGrid
         Dim Ex As CExercise = Items(R)
         ' Blank printing leaves the sets, repetitions and weight to be written in.
         If RptSettings.PrintBlanks Then Return New String() {ExerciseTitle(Ex)}
-        Return New String() {ExerciseTitle(Ex), Ex.Sets, Ex.Repetitions, Trim(Ex.Weight & " " & Ex.Weight_Units)}
+        Return New String() {ExerciseTitle(Ex), Ex.Sets, Ex.Repetitions, Trim(Ex.Weight & " " & Ex.Weight_Units), Rate}
     End Function
 End Class

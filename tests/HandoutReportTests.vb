@@ -90,8 +90,17 @@ Public Class HandoutReportTests
         Dim Settings As CRptSettings = TwoExercises()
         Settings.rptGridBPM = True : Settings.rptDateGrid = True : Settings.rptChartPic = True : Settings.rptChart = True
         Settings.GridStart = New Date(2020, 3, 2) : Settings.GridDays = 7
+        ' The grid with BPM asks for the heart rate (FmGridBPM): age 40 at 80% is 144.
+        Dim T As New System.Windows.Forms.Timer With {.Interval = 100}
+        AddHandler T.Tick, Sub()
+                               For Each F As Form In Application.OpenForms
+                                   If TypeOf F Is FmGridBPM Then T.Stop() : F.Controls.Find("EnAge", True)(0).Text = "40" : CType(F.Controls.Find("PBOk", True)(0), Button).PerformClick() : Exit For
+                               Next
+                           End Sub
+        T.Start()
         Dim Pages As PagesCollection = Printed(Settings, 4), Pics As Integer
-        Holds(Drawn(Pages(0)), "Workout Grid", "BPM", "Wall Squat" & vbLf & "2" & vbLf & "10", "Band Row" & vbLf & "3" & vbLf & "12" & vbLf & "elastic band")
+        T.Dispose()
+        Holds(Drawn(Pages(0)), "Workout Grid", "BPM", "Wall Squat" & vbLf & "2" & vbLf & "10", "Band Row" & vbLf & "3" & vbLf & "12" & vbLf & "elastic band" & vbLf & "144 BPM")
         Dim Dates As String = Drawn(Pages(1))
         Holds(Dates, "Date Grid", "Mon" & vbCrLf & "3/2", "Sun" & vbCrLf & "3/8", "Band Row" & vbLf & "3 x 12")
         Assert.DoesNotContain("3/9", Dates)

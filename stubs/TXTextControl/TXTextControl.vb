@@ -834,6 +834,14 @@ Namespace TXTextControl
                 Finally
                     doc.PrintController = Old
                 End Try
+            ElseIf Type.GetType("Mono.Runtime") IsNot Nothing Then
+                Dim Old As PrintController = doc.PrintController
+                doc.PrintController = New PointPrinter(If(Old, New StandardPrintController))
+                Try
+                    doc.Print()
+                Finally
+                    doc.PrintController = Old
+                End Try
             Else
                 doc.Print()
             End If
@@ -860,6 +868,35 @@ Namespace TXTextControl
                 If Index < Pages.Count Then Owner.DrawPage(e.Graphics, Area, Pages(Index), Index = 0)
                 Index += 1
                 e.HasMorePages = Index < Pages.Count
+            End Sub
+        End Class
+
+        ' Mono's printer takes the page's units (1/100 inch) as points; scaled to them, the text and
+        ' what the caller's own PrintPage handlers draw come out at their size.
+        Private Class PointPrinter
+            Inherits PrintController
+            Private ReadOnly Inner As PrintController
+
+            Public Sub New(ByVal inner As PrintController)
+                Me.Inner = inner
+            End Sub
+
+            Public Overrides Sub OnStartPrint(ByVal document As PrintDocument, ByVal e As PrintEventArgs)
+                Inner.OnStartPrint(document, e)
+            End Sub
+
+            Public Overrides Function OnStartPage(ByVal document As PrintDocument, ByVal e As PrintPageEventArgs) As Graphics
+                Dim G As Graphics = Inner.OnStartPage(document, e)
+                G.ScaleTransform(0.72F, 0.72F)
+                Return G
+            End Function
+
+            Public Overrides Sub OnEndPage(ByVal document As PrintDocument, ByVal e As PrintPageEventArgs)
+                Inner.OnEndPage(document, e)
+            End Sub
+
+            Public Overrides Sub OnEndPrint(ByVal document As PrintDocument, ByVal e As PrintEventArgs)
+                Inner.OnEndPrint(document, e)
             End Sub
         End Class
 
