@@ -43,6 +43,8 @@ Namespace DataDynamics.ActiveReports.Document
                     pd.PrintController = New StandardPrintController
                 End If
                 If Pages.Count = 0 Then Return True
+                ' The printer takes the paper the pages are laid out on (Letter unless the report says otherwise).
+                pd.DefaultPageSettings.PaperSize = New PaperSize("Report", CInt(Math.Min(Pages(0).Width, Pages(0).Height) * 100), CInt(Math.Max(Pages(0).Width, Pages(0).Height) * 100))
                 Dim index As Integer = 0
                 AddHandler pd.QueryPageSettings, Sub(s, e) e.PageSettings.Landscape = (Pages(index).Orientation = PageOrientation.Landscape)
                 AddHandler pd.PrintPage, Sub(s, e)
