@@ -124,9 +124,9 @@ Public MustInherit Class CRptBase
         If Exercises IsNot Nothing Then
             For i = 0 To Exercises.Count - 1
                 If Exercises.IsExercise(i) Then
-                    ' Names and texts in the language and with the names chosen for printing.
+                    ' Names as chosen for printing. Texts keep each exercise's language (FmPrint's
+                    ' language change leaves an exercise without a translation in its own).
                     Exercises.GetExercise(i).UseCommonName = RptSettings.Common
-                    Exercises.GetExercise(i).Language_Code = RptSettings.LanguageCode
                     Items.Add(Exercises.GetExercise(i))
                 End If
             Next
