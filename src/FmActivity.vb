@@ -15,8 +15,8 @@ Public Class FmActivity
     Private Sub FmActivity_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' Steps back one day less than the day of the month, so the 17th minus 16 days gives the
         ' 1st; the current time of day is kept.
-        Me.EnStart.Text = DateAdd(DateInterval.Day, DatePart(DateInterval.Day, Now) * -1 + 1, Now)
-        Me.EnEnd.Text = Now
+        Me.EnStart.Value = DateAdd(DateInterval.Day, DatePart(DateInterval.Day, Now) * -1 + 1, Now)
+        Me.EnEnd.Value = Now
 
         If GetReg("Kindred", "False") = "True" Then
             UserId = InputBox("Please enter the user id or facility number to see.", "User id", "")

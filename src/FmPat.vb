@@ -19,8 +19,8 @@ Friend Class FmPat
         FPractitioner.Enabled = False
         CMPractitioner.Enabled = False
         ' The default range covers the seven days up to now.
-        EnStart.Text = DateAdd(DateInterval.Day, -7, Now)
-        EnEnd.Text = Now
+        EnStart.Value = DateAdd(DateInterval.Day, -7, Now)
+        EnEnd.Value = Now
 
         'Populate dropdown boxes
         SQL = "Select distinct Practitioner_Name from History order by Practitioner_Name"

@@ -59,7 +59,7 @@ L0:
 			sfd.OverwritePrompt = True
 			sfd.Title = "Specify where to save the archive file:"
 			sfd.ValidateNames = True
-			sfd.ShowDialog()
+			If sfd.ShowDialog() <> DialogResult.OK Then Exit Sub
 			If sfd.FileName = "" Then
 				Exit Sub
 			End If
@@ -203,6 +203,8 @@ L0:
 				odp.Fill(ds, "Pyramids")
 				ds.ReadXml(oFileDlg.FileName, XmlReadMode.IgnoreSchema)
 				cb = New System.Data.OleDb.OleDbCommandBuilder(odp)
+				' Set is a reserved word, so the built insert brackets the column names.
+				cb.QuotePrefix = "[" : cb.QuoteSuffix = "]"
 				odp.InsertCommand = cb.GetInsertCommand
 				Try
 					odp.Update(ds, "Pyramids")
