@@ -8,9 +8,11 @@ R="$PWD/run"
 
 dotnet build src/Selvotro.vbproj -nologo -v q -clp:ErrorsOnly -o "$R"
 
-# Database from the schema script, the backup folder, the placeholder pictures (FmStart looks for Ex0018as.cmp, FmAddPic for Blank.cmp).
+# Database from the schema script, the backup folder with the shipped copy Restore Exercise/Protocol
+# read, the placeholder pictures (FmStart looks for Ex0018as.cmp, FmAddPic for Blank.cmp).
 [ -f "$R/velviza4.mdb" ] || sqlite3 "$R/velviza4.mdb" < src/Data/velviza4.sql
 mkdir -p "$R/backup"
+[ -f "$R/backup/velviza4.mdb" ] || cp "$R/velviza4.mdb" "$R/backup/"
 for P in src/Data/*.cmp; do [ -f "$R/${P##*/}" ] || cp "$P" "$R/"; done
 
 # ElteTo.ini beside the program points at the data; CheckUpdate is read before it is found, from

@@ -47,9 +47,9 @@ Namespace Global.System.Data.OleDb
             End Set
         End Property
 
-        Public Shadows ReadOnly Property Parameters As SqliteParameterCollection
+        Public Shadows ReadOnly Property Parameters As OleDbParameterCollection
             Get
-                Return Lite.Parameters
+                Return New OleDbParameterCollection(Lite.Parameters)
             End Get
         End Property
 
@@ -121,6 +121,29 @@ Namespace Global.System.Data.OleDb
         End Function
     End Class
 
+    ' The parameters as OleDb keeps them: each one added is appended, whatever its name, so every
+    ' "?" gets its own (SQLite's collection replaces a parameter added again under the same name).
+    Public Class OleDbParameterCollection
+        Private ReadOnly Lite As SqliteParameterCollection
+
+        Friend Sub New(ByVal Lite As SqliteParameterCollection)
+            Me.Lite = Lite
+        End Sub
+
+        Public ReadOnly Property Count As Integer
+            Get
+                Return Lite.Count
+            End Get
+        End Property
+
+        Public Function AddWithValue(ByVal Name As String, ByVal Value As Object) As SqliteParameter
+            Dim P As New SqliteParameter()
+            P.Value = Value
+            Lite.Add(P)
+            Return P
+        End Function
+    End Class
+
     Public Class OleDbDataAdapter
         Inherits Common.DbDataAdapter
 
@@ -149,7 +172,9 @@ Namespace Global.System.Data.OleDb
             DataAdapter = Adapter
         End Sub
 
+        ' A rebuilt command reuses its parameters: each binds by its new value's type, not the old one's.
         Protected Overrides Sub ApplyParameterInfo(ByVal parameter As Common.DbParameter, ByVal datarow As DataRow, ByVal statementType As StatementType, ByVal whereClause As Boolean)
+            parameter.DbType = DbType.Object
         End Sub
 
         Protected Overrides Function GetParameterName(ByVal parameterOrdinal As Integer) As String
