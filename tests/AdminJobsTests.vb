@@ -231,9 +231,6 @@ Public Class AdminJobsTests
         Dim Folder As String = Start()
         Dim F As FmStart = LoginScreen()
         F.StartFMBase()
-        ' The dialogs open in the program's backup folder, which the test host has not; Mono's
-        ' dialog then falls back to the desktop folder.
-        Environment.SetEnvironmentVariable("XDG_DESKTOP_DIR", Folder)
         Answer(AddressOf FBase.ABBackup.PerformClick, PickFile(Folder & "backup/Monday.mdb"), Click("OK"))
         FBase.ABLogout.PerformClick()
         Assert.True(F.Visible)
@@ -245,7 +242,6 @@ Public Class AdminJobsTests
         F.StartFMBase()
         Answer(AddressOf FBase.ABRestore.PerformClick, PickFile(Folder & "backup/Monday.mdb"), Click("Yes"), Click("OK"))
         Assert.Equal({"True", Folder & "backup/Monday.mdb"}, {GetReg("Restore", ""), GetReg("RestoreDir", "")})
-        Environment.SetEnvironmentVariable("XDG_DESKTOP_DIR", Nothing)
         FBase.Dispose()
         Done(Folder)
     End Sub

@@ -24,6 +24,8 @@ Public Module TestEnv
         End Using
         DBMPath = Folder
         PicPath = Folder
+        ' Mono's file dialogs open in the last folder used, or in the desktop folder when that is gone.
+        Environment.SetEnvironmentVariable("XDG_DESKTOP_DIR", Directory.CreateDirectory(Path.GetTempPath() & "selvotro-desktop").FullName)
         Licensed(Program)
         DB.Close()
         DB.ConnectionString = "Provider=Microsoft.Jet.OLEDB.4.0; Data Source=" & DBMPath & "velviza4.mdb;"
