@@ -28,6 +28,7 @@ Public Class CSaveTab
         Dim strField As String = ""
         Dim iTmp As Integer = 0
         Dim Iterator As Integer
+        S = S.Replace("[", "").Replace("]", "")     ' CSearchGroup brackets the names; the form above has none
         For Iterator = iTmp To Len(C) - 1
             ' Letters and underscores build a field name. Any other character ends it, so a name
             ' at the very end of C is processed only if another character follows it.

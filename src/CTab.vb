@@ -1565,11 +1565,11 @@ ErrorHandler:
             ' names mode with PH 400 and TWidth 800: 3 rows × 6 columns = 18.
             SPicNumber = (PH \ 115)
             If SPicNumber < 1 Then SPicNumber = 1
-            ImWidth = TWidth \ 115 * SPicNumber
+            ImWidth = (TWidth \ 115) * SPicNumber
         Else
             SPicNumber = (PH \ 100)
             If SPicNumber < 1 Then SPicNumber = 1
-            ImWidth = TWidth \ 100 * SPicNumber
+            ImWidth = (TWidth \ 100) * SPicNumber
         End If
         PicCount = ImWidth
         If Search Then

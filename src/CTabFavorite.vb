@@ -702,11 +702,11 @@ Public Class CTabFavorite
         If FullBorder Then 'Get border spaces
             R = H \ 115
             If R < 1 Then R = 1
-            C = CWidth \ 115 * R
+            C = (CWidth \ 115) * R
         Else
             R = H \ 100
             If R < 1 Then R = 1
-            C = CWidth \ 100 * R
+            C = (CWidth \ 100) * R
         End If
         PicCount = C
         If FullBorder Then

@@ -125,7 +125,7 @@ Public Class CTabInfo3
     Exercises = Exers
     TP = New CTabControlCustom.custom_TabPage
     TP.TabForeColor = Color.Maroon
-    TP.Name = "TPInfo"
+    TP.Name = "TPInfo3"   'CTabs finds a tab by its page name, so each info tab has its own
     TP.Text = "Client Reimbursement   "  'Add the weird spaces to make the buttons scroll
     ' The page takes TB's display area at construction. AddText sizes the group from this height,
     ' and later sizes arrive through Resize.

@@ -38,7 +38,7 @@ Public Class CTabInfo4
         'create a tab control 
         TP = New CTabControlCustom.custom_TabPage
         TP.TabForeColor = Color.Green
-        TP.Name = "TPInfo"
+        TP.Name = "TPInfo4"
         TP.Text = "More Exercises from ElteTo   "
         ' The page takes the host's display rectangle so that AddText, which sizes labels from
         ' TP.Width, has a usable width before the first Resize call.

@@ -44,8 +44,8 @@ Public Class CTabInfo5
         'create a tab control 
         TP = New CTabControlCustom.custom_TabPage
         TP.TabForeColor = Color.Green
-        ' Same Name as the CTabInfo4 page, so TPName returns "TPInfo" for both tabs.
-        TP.Name = "TPInfo"
+        ' A name of its own: CTabs finds a tab by its page name.
+        TP.Name = "TPInfo5"
         ' Security.Title is read once, when the tab is built; a later change does not retitle
         ' the tab.
         TP.Text = "Learn How to Use " & Security.Title & "       "

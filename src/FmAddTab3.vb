@@ -39,7 +39,7 @@ Public Class FmAddTab3
         With CType(sender, CheckBox)
             Dim CB1 As CheckBox = Nothing
             Dim G1 As GroupBox
-            If .Tag = "Infant_Flag" Or .Tag = "Child_Flag" Or .Tag = "Yoga_Flag" Then
+            If .Tag = "[Infant_Flag]" Or .Tag = "[Child_Flag]" Or .Tag = "[Yoga_Flag]" Then
                 For Each G As Control In Me.Controls
                     ' Only exact GroupBox controls match this type-name test; derived types are
                     ' skipped.

@@ -22,7 +22,7 @@ Public Class FmAddTab4
         Dim Pediatric As CheckBox = Nothing
 
         ' Checkboxes with any other tag never change a group's enabled state.
-        If CB.Tag = "Infant_Flag" Or CB.Tag = "Child_Flag" Or CB.Tag = "Yoga_Flag" Or CB.Tag = "Pilates_Flag" Then
+        If CB.Tag = "[Infant_Flag]" Or CB.Tag = "[Child_Flag]" Or CB.Tag = "[Yoga_Flag]" Or CB.Tag = "[Pilates_Flag]" Then
 
             For Each Ctrl In Me.Controls
                 ' The exact type name is compared, so a subclass of GroupBox never matches.

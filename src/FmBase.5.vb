@@ -17,6 +17,9 @@ Partial Friend Class FmBase
         TX.Visible = False
         Controls.Add(TX)
         CTabs = New CTabs(TBMain, Me, Exercises, True)
+        ' Shown for a moment so that its window exists before its pages make theirs (Mono places a
+        ' page made inside a hidden tab control on no window); ShowList below hides it again.
+        TBMain2.Visible = True
         CTabs2 = New CTabs(TBMain2, Me, Exercises, True)
         CPicSelect = New CPicSelect(TBPage)
         CmPerPage.SelectedIndex = 3

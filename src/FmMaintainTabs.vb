@@ -186,11 +186,11 @@ Public Class FmMaintainTabs
 		' first A leaves B,A,C. The insert goes after the selection so the item above is copied
 		' before its old slot is removed.
 		LBTabs.Items.Insert(LBTabs.SelectedIndex + 1, LBTabs.Items.Item(LBTabs.SelectedIndex - 1))
-		LBTabs.Items.RemoveAt(LBTabs.SelectedIndex - 1)
+		I = LBTabs.SelectedIndex - 1
+		LBTabs.Items.RemoveAt(I)
 		
 		' SetOrder ends in RefreshTabs, which clears the list, so the selection is saved here and
-		' restored afterwards.
-		I = LBTabs.SelectedIndex
+		' restored afterwards (taken before the removal: Mono's list does not move it with the item).
 		SetOrder()
 		LBTabs.SelectedIndex = I
 	End Sub
@@ -210,9 +210,9 @@ Public Class FmMaintainTabs
 		
 		' Example: A,B,C with A selected. Inserting B at A's slot gives B,A,B,C, and removing the
 		' second B leaves B,A,C.
-		LBTabs.Items.Insert(LBTabs.SelectedIndex, LBTabs.Items.Item(LBTabs.SelectedIndex + 1))
-		LBTabs.Items.RemoveAt(LBTabs.SelectedIndex + 1)
-		I = LBTabs.SelectedIndex
+		I = LBTabs.SelectedIndex + 1
+		LBTabs.Items.Insert(I - 1, LBTabs.Items.Item(I))
+		LBTabs.Items.RemoveAt(I + 1)
 		SetOrder()
 		LBTabs.SelectedIndex = I
 	End Sub

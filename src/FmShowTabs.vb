@@ -22,7 +22,7 @@ Public Class FmShowTabs
             sQlstring = sQlstring & "ProFlag = True "        'retrieve only the active tabs
         ElseIf Security.Program = "E" Then   'if the expert version
             sQlstring = sQlstring & "ExpertFlag = True "        'retrieve only the active tabs
-        ElseIf Security.Program = "T" Then   'if the theraband version
+        ElseIf Security.Program = "T" Or Security.Program = "B" Then   'if the theraband version
             sQlstring = sQlstring & "TherabandFlag = True "        'retrieve only the active tabs
         End If
         sQlstring = sQlstring & "order by TabOrder"
@@ -76,7 +76,7 @@ Public Class FmShowTabs
                 sQlstring = sQlstring & "ProFlag <> 0 "
             ElseIf Security.Program = "E" Then   'if the expert version
                 sQlstring = sQlstring & "ExpertFlag <> 0 "
-            ElseIf Security.Program = "T" Then   'if the theraband version
+            ElseIf Security.Program = "T" Or Security.Program = "B" Then   'if the theraband version
                 sQlstring = sQlstring & "TherabandFlag <> 0 "   '-1 is True and could have been the default value coming from the access database for the SQL server server database
             End If
 
@@ -103,10 +103,12 @@ Public Class FmShowTabs
             Checked = LBTabs.GetItemChecked(LBTabs.SelectedIndex - 1)
             ' The neighbour is copied below the selected item, then the original above is removed.
             ' The selected item moves up one.
+            ' (Mono's list neither moves the selection with the item nor keeps the tick of a copy
+            ' whose twin is removed, so the index is taken first and the tick set last.)
             LBTabs.Items.Insert(LBTabs.SelectedIndex + 1, LBTabs.Items(LBTabs.SelectedIndex - 1))
-            LBTabs.SetItemChecked(LBTabs.SelectedIndex + 1, Checked)
-            LBTabs.Items.RemoveAt(LBTabs.SelectedIndex - 1)
-            i = LBTabs.SelectedIndex
+            i = LBTabs.SelectedIndex - 1
+            LBTabs.Items.RemoveAt(i)
+            LBTabs.SetItemChecked(i + 1, Checked)
             SetOrder()
             LBTabs.SelectedIndex = i
         End If
@@ -122,11 +124,11 @@ Public Class FmShowTabs
             ' The neighbour is copied above the selected item, then the original below is removed.
             ' The code relies on the selection following the selected item as rows are inserted
             ' before it.
-            Checked = LBTabs.GetItemChecked(LBTabs.SelectedIndex + 1)
-            LBTabs.Items.Insert(LBTabs.SelectedIndex, LBTabs.Items(LBTabs.SelectedIndex + 1))
-            LBTabs.SetItemChecked(LBTabs.SelectedIndex - 1, Checked)
-            LBTabs.Items.RemoveAt(LBTabs.SelectedIndex + 1)
-            i = LBTabs.SelectedIndex
+            i = LBTabs.SelectedIndex + 1
+            Checked = LBTabs.GetItemChecked(i)
+            LBTabs.Items.Insert(i - 1, LBTabs.Items(i))
+            LBTabs.Items.RemoveAt(i + 1)
+            LBTabs.SetItemChecked(i - 1, Checked)
             SetOrder()
             LBTabs.SelectedIndex = i
         End If

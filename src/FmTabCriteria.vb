@@ -37,7 +37,7 @@ Public Class FmTabCriteria
         Dim GB As GroupBox
         Chk = CType(sender, CheckBox)
         Changed = True
-        If (Chk.Tag = "Infant_Flag" Or Chk.Tag = "Child_Flag" Or Chk.Tag = "Yoga_Flag") And Not CBProtocol.Checked Then       'If child or infant protocol check box, uncheck pediatric group
+        If (Chk.Tag = "[Infant_Flag]" Or Chk.Tag = "[Child_Flag]" Or Chk.Tag = "[Yoga_Flag]") And Not CBProtocol.Checked Then       'If child or infant protocol check box, uncheck pediatric group
             For Each Ctl As Control In Controls
                 If Ctl.GetType.ToString = "System.Windows.Forms.GroupBox" Then
                     GB = CType(Ctl, GroupBox)
@@ -238,6 +238,7 @@ Public Class FmTabCriteria
     Private Function RemoveCriteria(ByVal S As String, ByVal C As String) As String
         Dim W As String = ""
         Dim CRange As Integer = 0
+        S = S.Replace("[", "").Replace("]", "")     'Terms are read as "Name = 0"; CSearchGroup brackets the names
         For X As Integer = CRange To Len(C) - 1
             If Char.IsLetter(C(X)) Or C(X) = "_" Then
                 W += C(X)

@@ -18,7 +18,7 @@ Public Class FmTabFilter
         CBX = sender
         Changed = True
 
-        If CBX.Tag = "Infant_Flag" Or CBX.Tag = "Child_Flag" Or CBX.Tag = "Yoga_Flag" Or CBX.Tag = "Pilates_Flag" Then
+        If CBX.Tag = "[Infant_Flag]" Or CBX.Tag = "[Child_Flag]" Or CBX.Tag = "[Yoga_Flag]" Or CBX.Tag = "[Pilates_Flag]" Then
             For Each C In Controls
                 If C.GetType.ToString = "System.Windows.Forms.GroupBox" Then
                     GB = CType(C, GroupBox)

@@ -104,7 +104,7 @@ L0:
 			Else
 				' The current exercise is saved before the queue moves, so the edits go to the
 				' record they were made on.
-				ViewSave(False, False)
+				ViewSave(False, True)
 				Changed = 0
 
 				DsTranslate.MoveNext()
