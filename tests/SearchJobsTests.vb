@@ -105,20 +105,21 @@ Public Class SearchJobsTests
     ''' </summary>
     Private Shared Function Said(ByVal Action As Action, ByVal ParamArray Answers() As String) As List(Of String)
         Dim Texts As New List(Of String), T As New Timer With {.Interval = 100}
-        AddHandler T.Tick, Sub()
-                               For Each Box As Form In Application.OpenForms
-                                   If Box.GetType().Name = "MessageBoxForm" AndAlso Box.Visible Then
-                                       Texts.Add(Box.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(Box))
-                                       Dim Answer As String = If(Texts.Count <= Answers.Length, Answers(Texts.Count - 1), "")
-                                       Dim B As Button = Box.Controls.OfType(Of Button).FirstOrDefault(Function(C) C.Text.Replace("&", "") = Answer)
-                                       If B Is Nothing Then Box.Close() Else B.PerformClick()
-                                       Exit For
-                                   End If
-                               Next
-                           End Sub
+        AddHandler T.Tick,
+            Sub()
+                Dim Box As Form = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(F) F.GetType().Name = "MessageBoxForm" AndAlso F.Visible)
+                If Box Is Nothing Then Exit Sub
+                Texts.Add(Box.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(Box))
+                Dim Answer As String = If(Texts.Count <= Answers.Length, Answers(Texts.Count - 1), "")
+                Dim B As Button = Box.Controls.OfType(Of Button).FirstOrDefault(Function(C) C.Text.Replace("&", "") = Answer)
+                If B Is Nothing Then Box.Close() Else B.PerformClick()
+            End Sub
         T.Start()
-        Action()
-        T.Dispose()
+        Try
+            Action()
+        Finally
+            T.Dispose()
+        End Try
         Return Texts
     End Function
 
@@ -130,13 +131,14 @@ Public Class SearchJobsTests
     ''' </summary>
     Private Shared Sub OnForm(Of T As Form)(ByVal Act As Action(Of T), Optional ByVal Named As String = Nothing)
         Dim Timer As New Timer With {.Interval = 100}
-        AddHandler Timer.Tick, Sub()
-                                   Dim F As T = Application.OpenForms.OfType(Of T).FirstOrDefault(Function(O) O.Visible AndAlso (Named Is Nothing OrElse O.GetType().Name = Named))
-                                   If F Is Nothing Then Exit Sub
-                                   Pending.Remove(Timer)
-                                   Timer.Dispose()
-                                   Act(F)
-                               End Sub
+        AddHandler Timer.Tick,
+            Sub()
+                Dim F As T = Application.OpenForms.OfType(Of T).FirstOrDefault(Function(O) O.Visible AndAlso (Named Is Nothing OrElse O.GetType().Name = Named))
+                If F Is Nothing Then Exit Sub
+                Pending.Remove(Timer)
+                Timer.Dispose()
+                Act(F)
+            End Sub
         Pending.Add(Timer)
         Timer.Start()
     End Sub
@@ -194,15 +196,16 @@ Public Class SearchJobsTests
         DC.Execute("Insert into Standard_Text (Text_Counter, Language_Code, Description, FileName) Values (7, 0, 'Knee care at home', 'PE00007')")
         Try
             Dim P As TabPage = Tab("Find")
-            Dim Found As Func(Of String, String, Object) = Function(Kind, Text)
-                                                              Find(P, "EnFind-1").Text = ""
-                                                              Radio(P, Kind).Checked = True
-                                                              Find(P, "EnFind-1").Text = Text
-                                                              Press(P, "PBSearch-1")
-                                                              Dim Tree As TreeView = Find(P, "TRProtocol-1")
-                                                              If Tree.Visible Then Return Tree.Nodes.Cast(Of TreeNode).Select(Function(N) N.Text & ": " & String.Join(", ", N.Nodes.Cast(Of TreeNode).Select(Function(I) I.Text))).ToArray()
-                                                              Return Names(Find(P, "LBSearch"))
-                                                          End Function
+            Dim Found As Func(Of String, String, Object) =
+                Function(Kind, Text)
+                    Find(P, "EnFind-1").Text = ""
+                    Radio(P, Kind).Checked = True
+                    Find(P, "EnFind-1").Text = Text
+                    Press(P, "PBSearch-1")
+                    Dim Tree As TreeView = Find(P, "TRProtocol-1")
+                    If Tree.Visible Then Return Tree.Nodes.Cast(Of TreeNode).Select(Function(N) N.Text & ": " & String.Join(", ", N.Nodes.Cast(Of TreeNode).Select(Function(I) I.Text))).ToArray()
+                    Return Names(Find(P, "LBSearch"))
+                End Function
             Assert.Equal({"Hamstring Stretch"}, Found("Anatomical Name", "stretch and not neck"))
             Assert.Equal({"Easy Squat"}, Found("Common Name", "squat"))
             Assert.Equal({"3 - Wall Push"}, Found("Exercise Number", "3"))
@@ -343,34 +346,40 @@ Public Class SearchJobsTests
     ''' exercises; Cancel ends the wizard at any step.
     ''' </summary>
     Private Shared Sub Wizard(ByVal Name As String, ByVal Criteria As String(), ByVal Group As String, ByVal ParamArray Members() As String)
-        OnForm(Of FmAddTab1)(Sub(A1)
-                                 A1.EnTabName.Text = Name
-                                 OnForm(Of FmAddTab2)(Sub(A2)
-                                                          A2.RBCheckBox.Checked = True
-                                                          OnForm(Of FmAddTab3)(Sub(A3)
-                                                                                   Tick(A3, Criteria)
-                                                                                   OnForm(Of FmAddTab5)(Sub(A5)
-                                                                                                            A5.RBCustom.Checked = True
-                                                                                                            OnForm(Of FmAddTab6)(Sub(A6)
-                                                                                                                                     A6.EnCriteria.Text = Group
-                                                                                                                                     OnForm(Of FmAddTab7)(Sub(A7)
-                                                                                                                                                              For Each M As String In Members
-                                                                                                                                                                  A7.LBList.SetItemChecked(A7.LBList.Items.IndexOf(M), True)
-                                                                                                                                                              Next
-                                                                                                                                                              A7.PBDone.PerformClick()
-                                                                                                                                                          End Sub)
-                                                                                                                                     A6.PBNext.PerformClick()
-                                                                                                                                 End Sub)
-                                                                                                            A5.PBNext.PerformClick()
-                                                                                                        End Sub)
-                                                                                   A3.PBNext.PerformClick()
-                                                                                   If A3.Visible Then A3.PBCancel.PerformClick()
-                                                                               End Sub)
-                                                          A2.PBNext.PerformClick()
-                                                      End Sub)
-                                 A1.PBNext.PerformClick()
-                                 If A1.Visible Then A1.PBCancel.PerformClick()
-                             End Sub)
+        OnForm(Of FmAddTab1)(
+            Sub(A1)
+                A1.EnTabName.Text = Name
+                OnForm(Of FmAddTab2)(
+                    Sub(A2)
+                        A2.RBCheckBox.Checked = True
+                        OnForm(Of FmAddTab3)(
+                            Sub(A3)
+                                Tick(A3, Criteria)
+                                OnForm(Of FmAddTab5)(
+                                    Sub(A5)
+                                        A5.RBCustom.Checked = True
+                                        OnForm(Of FmAddTab6)(
+                                            Sub(A6)
+                                                A6.EnCriteria.Text = Group
+                                                OnForm(Of FmAddTab7)(
+                                                    Sub(A7)
+                                                        For Each M As String In Members
+                                                            A7.LBList.SetItemChecked(A7.LBList.Items.IndexOf(M), True)
+                                                        Next
+                                                        A7.PBDone.PerformClick()
+                                                    End Sub)
+                                                A6.PBNext.PerformClick()
+                                            End Sub)
+                                        A5.PBNext.PerformClick()
+                                    End Sub)
+                                A3.PBNext.PerformClick()
+                                If A3.Visible Then A3.PBCancel.PerformClick()
+                            End Sub)
+                        A2.PBNext.PerformClick()
+                    End Sub)
+                A1.PBNext.PerformClick()
+                If A1.Visible Then A1.PBCancel.PerformClick()
+            End Sub)
     End Sub
 
     <Fact>
@@ -418,34 +427,39 @@ Public Class SearchJobsTests
         Open(Master:=True)
         Try
             Dim Messages As New List(Of String)
-            OnForm(Of FmMaintainTabs)(Sub(M)
-                                          OnForm(Of FMTabName)(Sub(N)
-                                                                   N.EnTabName.Text = "Neck Tab"
-                                                                   N.EnDescription.Text = "Neck exercises"
-                                                                   OnForm(Of FmTabFilter)(Sub(TF)
-                                                                                              ClickBox(TF, "CBCervical")
-                                                                                              OnForm(Of FmTabCriteria)(Sub(TC)
-                                                                                                                           Tick(TC, "CBStretch", "CBActive")
-                                                                                                                           TC.PBDone.PerformClick()
-                                                                                                                       End Sub)
-                                                                                              TF.PBNext.PerformClick()
-                                                                                          End Sub)
-                                                                   N.PBNext.PerformClick()
-                                                               End Sub)
-                                          M.PBAdd.PerformClick()
-                                          M.LBTabs.SelectedItem = "Neck Tab"
-                                          OnForm(Of FMTabName)(Sub(N)
-                                                                   N.EnTabName.Text = "Neck Exercises"
-                                                                   N.PBOK.PerformClick()
-                                                               End Sub)
-                                          M.PBEdit.PerformClick()
-                                          M.LBTabs.SelectedItem = "Neck Exercises"
-                                          M.PBUp.PerformClick()
-                                          M.PBUp.PerformClick()
-                                          M.LBTabs.SelectedItem = "Find"
-                                          Messages.AddRange(Said(AddressOf M.PBEdit.PerformClick))
-                                          M.PBCancel.PerformClick()
-                                      End Sub)
+            OnForm(Of FmMaintainTabs)(
+                Sub(M)
+                    OnForm(Of FMTabName)(
+                        Sub(N)
+                            N.EnTabName.Text = "Neck Tab"
+                            N.EnDescription.Text = "Neck exercises"
+                            OnForm(Of FmTabFilter)(
+                                Sub(TF)
+                                    ClickBox(TF, "CBCervical")
+                                    OnForm(Of FmTabCriteria)(
+                                        Sub(TC)
+                                            Tick(TC, "CBStretch", "CBActive")
+                                            TC.PBDone.PerformClick()
+                                        End Sub)
+                                    TF.PBNext.PerformClick()
+                                End Sub)
+                            N.PBNext.PerformClick()
+                        End Sub)
+                    M.PBAdd.PerformClick()
+                    M.LBTabs.SelectedItem = "Neck Tab"
+                    OnForm(Of FMTabName)(
+                        Sub(N)
+                            N.EnTabName.Text = "Neck Exercises"
+                            N.PBOK.PerformClick()
+                        End Sub)
+                    M.PBEdit.PerformClick()
+                    M.LBTabs.SelectedItem = "Neck Exercises"
+                    M.PBUp.PerformClick()
+                    M.PBUp.PerformClick()
+                    M.LBTabs.SelectedItem = "Find"
+                    Messages.AddRange(Said(AddressOf M.PBEdit.PerformClick))
+                    M.PBCancel.PerformClick()
+                End Sub)
             FBase.ABMaintainTabs.PerformClick()
             Assert.Equal({"Base tabs may not be edited. Only their position may be changed."}, Messages)
             Assert.Equal({"38|Neck Exercises|Neck exercises|([Cervical_Flag] <> 0)|9"}, Rows("Select TabId, Name, Description, Criteria, TabOrder from Tabs where TabId = 38"))
@@ -456,11 +470,12 @@ Public Class SearchJobsTests
             Press(P, "PBSearch38")
             Assert.Equal({"Neck Stretch"}, Names(Find(P, "LBSearch38")))
 
-            OnForm(Of FmMaintainTabs)(Sub(M)
-                                          M.LBTabs.SelectedItem = "Neck Exercises"
-                                          Messages = Said(AddressOf M.PBDelete.PerformClick, "Yes")
-                                          M.PBCancel.PerformClick()
-                                      End Sub)
+            OnForm(Of FmMaintainTabs)(
+                Sub(M)
+                    M.LBTabs.SelectedItem = "Neck Exercises"
+                    Messages = Said(AddressOf M.PBDelete.PerformClick, "Yes")
+                    M.PBCancel.PerformClick()
+                End Sub)
             FBase.ABMaintainTabs.PerformClick()
             Assert.Equal({"Are you sure you want to delete this tab?"}, Messages)
             Assert.Empty(Rows("Select TabId from Tabs where TabId = 38 union all Select TabId from TabCriteria where TabId = 38"))
@@ -535,15 +550,16 @@ Public Class SearchJobsTests
         Open()
         Try
             Dim Selected As Object = Nothing
-            OnForm(Of FmShowTabs)(Sub(S)
-                                      S.LBTabs.SetItemChecked(S.LBTabs.Items.IndexOf("Functional Arms"), False)
-                                      S.LBTabs.SelectedItem = "Body Area"
-                                      S.PBUp.PerformClick()
-                                      S.LBTabs.SelectedItem = "Find"
-                                      S.PBDown.PerformClick()
-                                      Selected = S.LBTabs.SelectedItem
-                                      S.PBOk.PerformClick()
-                                  End Sub)
+            OnForm(Of FmShowTabs)(
+                Sub(S)
+                    S.LBTabs.SetItemChecked(S.LBTabs.Items.IndexOf("Functional Arms"), False)
+                    S.LBTabs.SelectedItem = "Body Area"
+                    S.PBUp.PerformClick()
+                    S.LBTabs.SelectedItem = "Find"
+                    S.PBDown.PerformClick()
+                    Selected = S.LBTabs.SelectedItem
+                    S.PBOk.PerformClick()
+                End Sub)
             FBase.ABShowTabs.PerformClick()
             Assert.Equal("Find", Selected)
             Assert.Equal({"All", "Favorites", "Find", "Protocols", "Ed. Topics", "Client History", "Body Area", "Functional Legs", "More Exercises from ElteTo"}, Titles())
@@ -576,11 +592,12 @@ Public Class SearchJobsTests
         Open("B")
         Try
             Dim Listed As String() = Nothing
-            OnForm(Of FmShowTabs)(Sub(S)
-                                      Listed = S.LBTabs.Items.Cast(Of String).ToArray()
-                                      S.LBTabs.SetItemChecked(S.LBTabs.Items.IndexOf("Biofreeze® Info"), False)
-                                      S.PBOk.PerformClick()
-                                  End Sub)
+            OnForm(Of FmShowTabs)(
+                Sub(S)
+                    Listed = S.LBTabs.Items.Cast(Of String).ToArray()
+                    S.LBTabs.SetItemChecked(S.LBTabs.Items.IndexOf("Biofreeze® Info"), False)
+                    S.PBOk.PerformClick()
+                End Sub)
             Said(AddressOf FBase.ABShowTabs.PerformClick)
             Assert.Contains("Client Reimbursement", Listed)
             Assert.DoesNotContain("Biofreeze® Info", Titles())
