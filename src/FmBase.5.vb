@@ -408,7 +408,7 @@ Partial Friend Class FmBase
     ''' <summary>
     ''' Empties the program in place: the tab sets hold the same Exercises object.
     ''' </summary>
-    Friend Sub ClearSelect()
+    Public Sub ClearSelect()
         LBSelect.Items.Clear()
         Exercises.ClearData()
         ClientId = 0

@@ -121,10 +121,10 @@ Friend Class FmPatEd
         End If
 
         ' Keeps the last four digits and puts the language code in front. Example: ViewStand 172,
-        ' language 2 gives "0000172", then "0172", then "PE20172.TX".
+        ' language 2 gives "0000172", then "0172", then "PE20172.tx", the name CTopic prints it by.
         FileName = "0000" & Trim(Str(Math.Abs(ViewStand)))
         FileName = LangNew & Mid(FileName, Len(FileName) - 3, 4)
-        FileName = "PE" & FileName & ".TX"
+        FileName = "PE" & FileName & ".tx"
         Me.FileName = PicPath & FileName
         If Dir(Me.FileName) = "" Then
             Ans = MsgBox("This Education Topic does not exist for this language. Would you like to add it?", MsgBoxStyle.YesNo, Security.Title)

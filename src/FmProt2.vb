@@ -82,9 +82,10 @@ Friend Class FmProt2
             Exit Sub
         End If
         Exercises.MoveUp(LBSelect.SelectedIndex)
-        LBSelect.Items.Insert(LBSelect.SelectedIndex - 1, LBSelect.Text)
-        Dim I As Double = LBSelect.SelectedIndex - 2
-        LBSelect.Items.RemoveAt(LBSelect.SelectedIndex)
+        ' The index is taken before the insert: not every list box moves its selection with it.
+        Dim I As Double = LBSelect.SelectedIndex - 1
+        LBSelect.Items.Insert(I, LBSelect.Text)
+        LBSelect.Items.RemoveAt(I + 2)
         LBSelect.SelectedIndex = I
     End Sub
     Private Sub LBSelect_DragDrop(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles LBSelect.DragDrop
@@ -110,7 +111,7 @@ Friend Class FmProt2
     Private Sub PBOk_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles PBOk.Click
         Close()
     End Sub
-    Friend Sub ClearSelect()
+    Public Sub ClearSelect()
         LBSelect.Items.Clear()
     End Sub
     Private Sub FmProt2_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles MyBase.Closing

@@ -835,8 +835,20 @@ Namespace TXTextControl
                     doc.PrintController = Old
                 End Try
             Else
-                doc.Print()
+                ' Mono's printer draws the Display unit as points, so there the page is given in
+                ' points: what the handlers place from the page bounds lands on the paper.
+                If Type.GetType("Mono.Runtime") IsNot Nothing Then AddHandler doc.QueryPageSettings, AddressOf InPoints
+                Try
+                    doc.Print()
+                Finally
+                    RemoveHandler doc.QueryPageSettings, AddressOf InPoints
+                End Try
             End If
+        End Sub
+
+        Private Shared Sub InPoints(ByVal sender As Object, ByVal e As QueryPageSettingsEventArgs)
+            Dim P As PaperSize = e.PageSettings.PaperSize
+            e.PageSettings.PaperSize = New PaperSize(P.PaperName, CInt(P.Width * 0.72), CInt(P.Height * 0.72))
         End Sub
 
         Private Class PrintJob
