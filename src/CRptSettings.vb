@@ -465,4 +465,29 @@ Public Class CRptSettings
 
     End Function
 
+    ''' <summary>
+    ''' Writes the chosen reports to FileName as a PDF, with the education topics after them; a
+    ''' program of topics only is made of the topics alone. Returns the topics' own file, written
+    ''' beside FileName to be merged, or "" when there is none.
+    ''' </summary>
+    Public Function ExportPDF(ByVal FileName As String, ByRef TX As TXTextControl.TextControl) As String
+        Dim FilePDFTopic As String = ""
+
+        If HasReport() Then
+            Dim pdf As New DataDynamics.ActiveReports.Export.Pdf.PdfExport
+            pdf.Export(GetReport().Document, FileName)
+            If Exercises.HasTopic() Then
+                FilePDFTopic = FileName.Substring(0, FileName.Length - 4) & "Topic.pdf"
+                Exercises.ExportTopics(FilePDFTopic, False, TX)
+                Dim fileList As New List(Of Byte())
+                fileList.Add(IO.File.ReadAllBytes(FileName))
+                fileList.Add(IO.File.ReadAllBytes(FilePDFTopic))
+                IO.File.WriteAllBytes(FileName, CPdfMerger.MergeFiles(fileList))
+            End If
+        ElseIf Exercises.HasTopic() Then
+            Exercises.ExportTopics(FileName, False, TX)
+        End If
+        Return FilePDFTopic
+    End Function
+
 End Class

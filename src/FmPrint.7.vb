@@ -96,7 +96,6 @@ Partial Friend Class FmPrint
     Private Sub PBExport_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PBExport.Click
         Dim Dlg As New SaveFileDialog
         Dim rptSettings As CRptSettings
-        Dim FilePDFTopic As String
 
         If Security.Demo Then
             If Not Exercises.IsValidDemoExercises Then Exit Sub
@@ -110,20 +109,7 @@ Partial Friend Class FmPrint
         If Not Exercises.HasExercise() Then RBNone.Checked = True
         rptSettings = GetRptSettings()
         rptSettings.ExportFlag = True
-        If rptSettings.HasReport() Then
-            Dim pdf As New DataDynamics.ActiveReports.Export.Pdf.PdfExport
-            pdf.Export(rptSettings.GetReport().Document, Dlg.FileName)
-            If Exercises.HasTopic() Then
-                FilePDFTopic = Dlg.FileName.Substring(0, Dlg.FileName.Length - 4) & "Topic.pdf"
-                Exercises.ExportTopics(FilePDFTopic, False, TX)
-                Dim fileList As New List(Of Byte())
-                fileList.Add(IO.File.ReadAllBytes(Dlg.FileName))
-                fileList.Add(IO.File.ReadAllBytes(FilePDFTopic))
-                IO.File.WriteAllBytes(Dlg.FileName, CPdfMerger.MergeFiles(fileList))
-            End If
-        ElseIf Exercises.HasTopic() Then
-            Exercises.ExportTopics(Dlg.FileName, False, TX)
-        End If
+        rptSettings.ExportPDF(Dlg.FileName, TX)
         If Not CBDoNotSave.Checked Then
             SaveHistoryInformation()
             Exercises.SaveHistory(CBBlanks.Checked)

@@ -43,29 +43,12 @@ Friend Class FmProgress
     End Sub
 
     ''' <summary>
-    ''' Writes the chosen reports to FilePDF, with the education topics after them, as FmPrint
-    ''' does for SavePDFDirectory. A program of topics only is made of the topics alone.
+    ''' Writes the program to FilePDF as FmPrint exports it; the topics' own file is not kept.
     ''' </summary>
     Private Sub ExportProgram()
-        Dim Exercises As CExercises = rptSettings.Exercises
-        Dim FilePDFTopic As String
+        Dim FilePDFTopic As String = rptSettings.ExportPDF(FilePDF, TX)
 
-        If rptSettings.HasReport() Then
-            Dim pdf As New DataDynamics.ActiveReports.Export.Pdf.PdfExport
-            pdf.Export(rptSettings.GetReport().Document, FilePDF)
-        End If
-
-        If Not rptSettings.HasReport() And Exercises.HasTopic() Then
-            Exercises.ExportTopics(FilePDF, False, TX)
-        ElseIf Exercises.HasTopic() Then
-            FilePDFTopic = FilePDF.Substring(0, FilePDF.Length - 4) & "Topic.pdf"
-            Exercises.ExportTopics(FilePDFTopic, False, TX)
-            Dim fileList As New List(Of Byte())
-            fileList.Add(IO.File.ReadAllBytes(FilePDF))
-            fileList.Add(IO.File.ReadAllBytes(FilePDFTopic))
-            IO.File.WriteAllBytes(FilePDF, CPdfMerger.MergeFiles(fileList))
-            IO.File.Delete(FilePDFTopic)
-        End If
+        If FilePDFTopic <> "" Then IO.File.Delete(FilePDFTopic)
     End Sub
 
     Private Function GetMessage() As MailMessage
