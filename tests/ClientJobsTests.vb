@@ -336,15 +336,6 @@ Public Class ClientJobsTests
         FBase.Dispose()
     End Sub
 
-    Private Shared Function Find(ByVal Parent As Control, ByVal Name As String) As Control
-        For Each C As Control In Parent.Controls
-            If C.Name = Name Then Return C
-            Dim Inner As Control = Find(C, Name)
-            If Inner IsNot Nothing Then Return Inner
-        Next
-        Return Nothing
-    End Function
-
     Private Shared Sub DoubleClick(ByVal C As Control)
         GetType(Control).GetMethod("OnDoubleClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(C, {EventArgs.Empty})
     End Sub

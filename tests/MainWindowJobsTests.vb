@@ -1,5 +1,4 @@
 Imports System.Linq
-Imports System.Reflection
 
 ' The main window as the start opens it: its search tabs, the print list and its buttons, the two
 ' screens, the toolbar, and handing the program to the print screen.
@@ -32,19 +31,6 @@ Public Class MainWindowJobsTests
         FStart.Dispose()
     End Sub
 
-    Private Function Find(ByVal Parent As Control, ByVal Name As String) As Control
-        For Each C As Control In Parent.Controls
-            If C.Name = Name Then Return C
-            Dim Inner As Control = Find(C, Name)
-            If Inner IsNot Nothing Then Return Inner
-        Next
-        Return Nothing
-    End Function
-
-    Private Sub Raise(ByVal Target As Object, ByVal Method As String, ByVal Args As Object)
-        Target.GetType().GetMethod(Method, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(Target, {Args})
-    End Sub
-
     ''' <summary>Searches the Body Area tab for stretches and double clicks the found rows given.</summary>
     Private Sub Pick(ByVal ParamArray Rows() As Integer)
         Dim TP As TabPage = FBase.TBMain.SelectedTab
@@ -66,27 +52,6 @@ Public Class MainWindowJobsTests
 
     Private Function Counters() As Integer()
         Return Enumerable.Range(0, FBase.Exercises.Count).Select(Function(I) CInt(FBase.Exercises.GetExercise(I).Exercise_Counter)).ToArray()
-    End Function
-
-    ''' <summary>Runs Action, closes the message box it shows and returns that box's text.</summary>
-    Private Function AnswerMessageBox(ByVal Action As Action) As String
-        Dim Text As String = Nothing
-        Dim T As New System.Windows.Forms.Timer
-        T.Interval = 100
-        AddHandler T.Tick, Sub()
-                               For Each F As Form In Application.OpenForms
-                                   If F.GetType().Name = "MessageBoxForm" Then
-                                       T.Stop()
-                                       Text = F.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(F)
-                                       F.Close()
-                                       Exit For
-                                   End If
-                               Next
-                           End Sub
-        T.Start()
-        Action()
-        T.Dispose()
-        Return Text
     End Function
 
     <Fact>

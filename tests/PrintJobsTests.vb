@@ -119,7 +119,7 @@ Public Class PrintJobsTests
     ''' <summary>FmMsg asking what the band exercise uses: a red band.</summary>
     Private Shared Function RedBand() As Tuple(Of String, Action(Of Form))
         Return [On]("FmMsg", Sub(U)
-                                 CType(Ctl(U, "CmUse"), ComboBox).SelectedItem = "red"
+                                 CType(Find(U, "CmUse"), ComboBox).SelectedItem = "red"
                                  Click(U, "PBOk")
                              End Sub)
     End Function
@@ -131,22 +131,18 @@ Public Class PrintJobsTests
         Throw New InvalidOperationException("No button " & Caption)
     End Sub
 
-    Private Shared Function Ctl(ByVal F As Form, ByVal Name As String) As Control
-        Return F.Controls.Find(Name, True)(0)
-    End Function
-
     Private Shared Sub Click(ByVal F As Form, ByVal Name As String)
-        CType(Ctl(F, Name), Button).PerformClick()
+        CType(Find(F, Name), Button).PerformClick()
     End Sub
 
     Private Shared Sub Client(ByVal P As Form, ByVal Name As String, ByVal IssuedBy As String)
-        Ctl(P, "CmClient").Text = Name
-        Ctl(P, "CmPractitioner").Text = IssuedBy
+        Find(P, "CmClient").Text = Name
+        Find(P, "CmPractitioner").Text = IssuedBy
     End Sub
 
     ''' <summary>The grid of FmPrint's tab, as the user sees it.</summary>
     Private Shared Function Grid(ByVal P As Form) As DataGridView
-        Return CType(Ctl(P, "Grid1").Controls(0), DataGridView)
+        Return CType(Find(P, "Grid1").Controls(0), DataGridView)
     End Function
 
     ''' <summary>Rows of a query, their fields joined by "|".</summary>
@@ -198,9 +194,9 @@ Public Class PrintJobsTests
             Through(Sub() F.ShowDialog(FBase), [On]("FmPrint", Sub(P)
                 ' 2 x 10 with 5 seconds hold, and 3 x 12: 106 seconds.
                 Click(P, "PBTime")
-                Assert.Equal("This program will take approximately 2 minutes to complete.", Ctl(P, "EnComment").Text)
+                Assert.Equal("This program will take approximately 2 minutes to complete.", Find(P, "EnComment").Text)
 
-                CType(Ctl(P, "RBLeft"), RadioButton).Checked = True
+                CType(Find(P, "RBLeft"), RadioButton).Checked = True
                 Assert.True(E.GetExercise(0).Left And E.GetExercise(1).Left)
                 Assert.Equal("Pull the band with your right hand.", E.GetExercise(1).Exercise_Text)
 
@@ -227,7 +223,7 @@ Public Class PrintJobsTests
         Try
             Through(Sub() F.ShowDialog(FBase), [On]("FmPrint", Sub(P)
                 Client(P, "Pat Printjob", "Dr. Lee")
-                CType(Ctl(P, "CBDateGrid"), CheckBox).Checked = False
+                CType(Find(P, "CBDateGrid"), CheckBox).Checked = False
                 Click(P, "PBExport")
             End Sub), [On]("DialogForm", Sub(D)
                 ' The save dialog offers the client's name; the user types a path.
@@ -260,15 +256,15 @@ Public Class PrintJobsTests
                 P.Close()
             End Sub), [On]("FmAquatics", Sub(A)
                 ' The water line at 30% on the squat; none on the row.
-                Dim Bar As VScrollBar = Ctl(A, "VS1")
+                Dim Bar As VScrollBar = Find(A, "VS1")
                 Bar.Value = 30
                 GetType(ScrollBar).GetMethod("OnScroll", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Bar, {New ScrollEventArgs(ScrollEventType.EndScroll, 30)})
-                CType(Ctl(A, "CB2"), CheckBox).Checked = True
-                Dim Pic As Bitmap = CType(Ctl(A, "IM1"), Leadtools.WinForms.RasterImageViewer).Image.ConvertToGdiPlusImage()
+                CType(Find(A, "CB2"), CheckBox).Checked = True
+                Dim Pic As Bitmap = CType(Find(A, "IM1"), Leadtools.WinForms.RasterImageViewer).Image.ConvertToGdiPlusImage()
                 Assert.Equal(Color.Blue.ToArgb(), Pic.GetPixel(5, Pic.Height * 30 \ 100).ToArgb())
                 Click(A, "PBNext")
             End Sub), [On]("FmLeftRightCustom", Sub(C)
-                Dim V As DataGridView = CType(Ctl(C, "GRList").Controls(0), DataGridView)
+                Dim V As DataGridView = CType(Find(C, "GRList").Controls(0), DataGridView)
                 Assert.Equal("Right", V.Rows(1).Cells(1).Value)
                 V.Rows(1).Cells(1).Value = "Left"
                 Click(C, "PBOk")
@@ -292,10 +288,10 @@ Public Class PrintJobsTests
         Try
             Through(Sub() FBase.PBPrint.PerformClick(), RedBand(), [On]("FmPrint", Sub(P)
                 Client(P, "Pat Printjob", "Dr. Lee")
-                CType(Ctl(P, "RBExercise1"), RadioButton).Checked = True
-                CType(Ctl(P, "CBDateGrid"), CheckBox).Checked = False
-                CType(Ctl(P, "CBChartPic"), CheckBox).Checked = False
-                CType(Ctl(P, "CBWorkout"), CheckBox).Checked = True
+                CType(Find(P, "RBExercise1"), RadioButton).Checked = True
+                CType(Find(P, "CBDateGrid"), CheckBox).Checked = False
+                CType(Find(P, "CBChartPic"), CheckBox).Checked = False
+                CType(Find(P, "CBWorkout"), CheckBox).Checked = True
                 Click(P, "PBPrint")
             End Sub))
             ' One exercise a page, then the workout grid.
@@ -325,11 +321,11 @@ Public Class PrintJobsTests
         Dim F As New FmPrint With {.Exercises = E}
         Try
             Through(Sub() F.ShowDialog(FBase), [On]("FmPrint", Sub(P)
-                Assert.Equal("Pat Printjob", Ctl(P, "CmClient").Text)
-                Assert.Equal("Dana Lee", Ctl(P, "CmPractitioner").Text)
+                Assert.Equal("Pat Printjob", Find(P, "CmClient").Text)
+                Assert.Equal("Dana Lee", Find(P, "CmPractitioner").Text)
                 Click(P, "PBPreview")
             End Sub), [On]("FmPreview", Sub(V)
-                Dim Strip As ToolStrip = Ctl(V, "VR").Controls.OfType(Of ToolStrip)().First()
+                Dim Strip As ToolStrip = Find(V, "VR").Controls.OfType(Of ToolStrip)().First()
                 Assert.Equal("Page 1 of 3", Strip.Items(5).Text)
                 Strip.Items(2).PerformClick()
             End Sub), PrintDialog())
@@ -359,9 +355,9 @@ Public Class PrintJobsTests
                 Client(P, "Pat Printjob", "Dr. Lee")
                 Click(P, "PBEmail")
             End Sub), [On]("FmEmail", Sub(M)
-                Assert.Equal("Your Exercise Program from: Dr. Lee", Ctl(M, "EnSubject").Text)
-                Ctl(M, "EnFromEmail").Text = "lee@clinic.example"
-                Ctl(M, "EnAddress").Text = "pat@client.example"
+                Assert.Equal("Your Exercise Program from: Dr. Lee", Find(M, "EnSubject").Text)
+                Find(M, "EnFromEmail").Text = "lee@clinic.example"
+                Find(M, "EnAddress").Text = "pat@client.example"
                 Click(M, "PBTo")
                 Click(M, "PBEmail")
             End Sub))
@@ -418,9 +414,9 @@ Public Class PrintJobsTests
             Through(Sub() F.ShowDialog(FBase), [On]("FmPrint", Sub(P)
                 ' A new issuer is offered for the list.
                 Client(P, "Pat Printjob", "Dr. New")
-                Ctl(P, "CmPractitioner").Focus()
+                Find(P, "CmPractitioner").Focus()
                 Application.DoEvents()
-                Ctl(P, "CmClient").Focus()
+                Find(P, "CmClient").Focus()
                 Application.DoEvents()
                 ' The Sets heading sets every exercise's sets.
                 Dim V As DataGridView = Grid(P)
@@ -434,7 +430,7 @@ Public Class PrintJobsTests
                 V.NotifyCurrentCellDirty(True)
                 P.Close()
             End Sub), Box("Yes"), [On]("FmGrid", Sub(G)
-                Ctl(G, "EnNum").Text = "4"
+                Find(G, "EnNum").Text = "4"
                 Click(G, "PBOk")
             End Sub), [On]("FmPyramids", Sub(Y) Click(Y, "PBOk")), Box())
             Assert.Equal({"This practitioner name does not exist in the list.  Do you wish to add it to the list?", "Exercise Program Saved"}, Said)
@@ -461,20 +457,20 @@ Public Class PrintJobsTests
                 Client(P, "Pat Printjob", "Dr. Lee")
                 Click(P, "PBStock")
                 Click(P, "PBTargetHeartRate")
-                Assert.Equal("This program will take approximately 2 minutes to complete." & vbCrLf & "Ice after exercising." & vbCrLf & "While exercising maintain a heart rate of " & Math.Round((220 - DateDiff("yyyy", #1/1/1960#, Today)) * 0.7) & " beats per minute.", Ctl(P, "EnComment").Text)
+                Assert.Equal("This program will take approximately 2 minutes to complete." & vbCrLf & "Ice after exercising." & vbCrLf & "While exercising maintain a heart rate of " & Math.Round((220 - DateDiff("yyyy", #1/1/1960#, Today)) * 0.7) & " beats per minute.", Find(P, "EnComment").Text)
                 P.Close()
             End Sub), [On]("FmStockList", Sub(L) Click(L, "PBAdd")), [On]("FmStockAdd", Sub(A)
-                Ctl(A, "EnDescription").Text = "Ice"
-                Ctl(A, "EnComment").Text = "Ice after exercising."
-                CType(Ctl(A, "CBDefault"), CheckBox).Checked = True
+                Find(A, "EnDescription").Text = "Ice"
+                Find(A, "EnComment").Text = "Ice after exercising."
+                CType(Find(A, "CBDefault"), CheckBox).Checked = True
                 Click(A, "PBOk")
             End Sub), [On]("FmStockList", Sub(L)
-                CType(Ctl(L, "LBList"), ListBox).SelectedIndex = 0
+                CType(Find(L, "LBList"), ListBox).SelectedIndex = 0
                 Click(L, "PBSelect")
             End Sub), [On]("FmTargetHeart", Sub(H)
                 ' The age comes from the client's birth date.
-                Assert.Equal(CStr(DateDiff("yyyy", #1/1/1960#, Today)), Ctl(H, "EnAge").Text)
-                CType(Ctl(H, "RB70"), RadioButton).Checked = True
+                Assert.Equal(CStr(DateDiff("yyyy", #1/1/1960#, Today)), Find(H, "EnAge").Text)
+                CType(Find(H, "RB70"), RadioButton).Checked = True
                 Click(H, "PBCalc")
                 Click(H, "PBOk")
             End Sub))
@@ -501,20 +497,20 @@ Public Class PrintJobsTests
         Try
             Through(Sub() F.ShowDialog(FBase), [On]("FmPrint", Sub(P)
                 Client(P, "Pat Printjob", "Dr. Lee")
-                CType(Ctl(P, "CMLanguage"), ComboBox).SelectedItem = "Spanish"
+                CType(Find(P, "CMLanguage"), ComboBox).SelectedItem = "Spanish"
                 Assert.Equal("dos veces al día", Grid(P).Rows(1).Cells(4).Value)
-                CType(Ctl(P, "CBPics"), CheckBox).Checked = True
-                CType(Ctl(P, "RBExercise4"), RadioButton).Checked = True
-                CType(Ctl(P, "CBDateGrid"), CheckBox).Checked = False
-                CType(Ctl(P, "CBChartPic"), CheckBox).Checked = False
-                CType(Ctl(P, "CBWorkoutBPM"), CheckBox).Checked = True
+                CType(Find(P, "CBPics"), CheckBox).Checked = True
+                CType(Find(P, "RBExercise4"), RadioButton).Checked = True
+                CType(Find(P, "CBDateGrid"), CheckBox).Checked = False
+                CType(Find(P, "CBChartPic"), CheckBox).Checked = False
+                CType(Find(P, "CBWorkoutBPM"), CheckBox).Checked = True
                 Click(P, "PBPreview")
                 P.Close()
             End Sub), Box("Yes"), Box(), [On]("FmWMsg", Sub(W) W.Close()), [On]("FmGridBPM", Sub(B)
-                Ctl(B, "EnAge").Text = "40"
+                Find(B, "EnAge").Text = "40"
                 Click(B, "PBOk")
             End Sub), [On]("FmPreview", Sub(V)
-                Text = ReportTests.PdfText(CType(Ctl(V, "VR"), DataDynamics.ActiveReports.Viewer.Viewer).Document)
+                Text = ReportTests.PdfText(CType(Find(V, "VR"), DataDynamics.ActiveReports.Viewer.Viewer).Document)
                 V.Close()
             End Sub))
             Assert.Equal({"The default text has been modified for Band Row.  Not all language versions of the text match.  Do you still wish to print the exercise in another language?", "No Language Information found for all of the exercises."}, Said)
@@ -561,13 +557,13 @@ Public Class PrintJobsTests
         Try
             Through(Sub() FBase.ABPrintNumbers.PerformClick(), [On]("FmNumbers", Sub(N)
                 For Each Numbers As String In {"101, 1O2", "101, 999", "102, 101"}
-                    Ctl(N, "EnNumbers").Text = Numbers
+                    Find(N, "EnNumbers").Text = Numbers
                     Click(N, "PBPrint")
                 Next
-                Ctl(N, "EnNumbers").Text = "102"
+                Find(N, "EnNumbers").Text = "102"
                 Click(N, "PBQuickPrint")
             End Sub), Box(), Box(), RedBand(), [On]("FmPrint", Sub(P)
-                Assert.Equal("Workout (2 Exercises)", CType(Ctl(P, "TBProgram"), TabControl).TabPages(1).Text)
+                Assert.Equal("Workout (2 Exercises)", CType(Find(P, "TBProgram"), TabControl).TabPages(1).Text)
                 Assert.Equal("Band Row", Grid(P).Rows(0).Cells(0).Value)
                 P.Close()
             End Sub), RedBand(), PrintDialog())
@@ -597,7 +593,7 @@ Public Class PrintJobsTests
                 Client(P, "Pat Printjob", "Dr. Lee")
                 Click(P, "PBEmail")
                 ' Cancelling the print dialog prints and saves nothing.
-                CType(Ctl(P, "CBPrintDialog"), CheckBox).Checked = True
+                CType(Find(P, "CBPrintDialog"), CheckBox).Checked = True
                 Click(P, "PBPrint")
                 Assert.True(P.Visible)
                 P.Close()

@@ -45,10 +45,6 @@ Public Class SearchJobsTests
         DB.Close()
     End Sub
 
-    Private Shared Function Find(ByVal Parent As Control, ByVal Name As String) As Control
-        Return Parent.Controls.Find(Name, True).FirstOrDefault()
-    End Function
-
     ''' <summary>Selects the main window's tab of that title and returns its page.</summary>
     Private Shared Function Tab(ByVal Title As String) As TabPage
         FBase.TBMain.SelectedTab = FBase.TBMain.TabPages.Cast(Of TabPage).First(Function(P) P.Text.Trim() = Title)
@@ -83,10 +79,6 @@ Public Class SearchJobsTests
     ''' <summary>A click on a check box as the user makes it: it turns over and raises Click.</summary>
     Private Shared Sub ClickBox(ByVal Parent As Control, ByVal Name As String)
         Raise(Find(Parent, Name), "OnClick", EventArgs.Empty)
-    End Sub
-
-    Private Shared Sub Raise(ByVal Target As Object, ByVal Method As String, ByVal Args As Object)
-        Target.GetType().GetMethod(Method, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(Target, {Args})
     End Sub
 
     ''' <summary>Opens a list's context menu on its selected row and clicks the item at Path.</summary>

@@ -16,15 +16,6 @@ Public Class SearchTabTests
         Return TB
     End Function
 
-    Private Function Find(ByVal Parent As Control, ByVal Name As String) As Control
-        For Each C As Control In Parent.Controls
-            If C.Name = Name Then Return C
-            Dim Inner As Control = Find(C, Name)
-            If Inner IsNot Nothing Then Return Inner
-        Next
-        Return Nothing
-    End Function
-
     ''' <summary>An exercise with its first picture and its English text, and the given flags set.</summary>
     Private Sub AddExercise(ByVal Counter As Integer, ByVal Name As String, ByVal ParamArray Flags() As String)
         Dim S As String = "Insert into Exercise (Exercise_Counter, Exercise_Code, Exercise_Short_Description, Exercise_Description, CommonName"

@@ -76,4 +76,15 @@ Public Module TestEnv
         T.Dispose()
         Return Text
     End Function
+
+    ''' <summary>The control named Name anywhere inside Parent, or Nothing.</summary>
+    Public Function Find(ByVal Parent As Control, ByVal Name As String) As Control
+        Dim Found As Control() = Parent.Controls.Find(Name, True)
+        Return If(Found.Length > 0, Found(0), Nothing)
+    End Function
+
+    ''' <summary>Calls the protected event method Method (OnClick, OnMouseDown, ...) of Target with Args.</summary>
+    Public Sub Raise(ByVal Target As Object, ByVal Method As String, ByVal Args As Object)
+        Target.GetType().GetMethod(Method, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Target, {Args})
+    End Sub
 End Module

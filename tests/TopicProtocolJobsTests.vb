@@ -72,10 +72,6 @@ Public Class TopicProtocolJobsTests
         Return LB.Items.Cast(Of Object)().Select(Function(O) O.ToString()).ToArray()
     End Function
 
-    Private Shared Function Find(ByVal P As Control, ByVal Name As String) As Control
-        Return P.Controls.Find(Name, True).FirstOrDefault()
-    End Function
-
     ''' <summary>Clicks a check box, a list row (double-click) or a button as the mouse does.</summary>
     Private Shared Sub Click(ByVal C As Control, Optional ByVal Event_ As String = "OnClick")
         C.GetType().GetMethod(Event_, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(C, {EventArgs.Empty})
