@@ -486,7 +486,7 @@ Public Class CAudit
             SQLQ &= "and UserId = '" & DBQuote(UserId.Trim) & "' "
         End If
         If Office <> "" Then
-            SQLQ &= "and Office = '" & DBQuote(Office.Trim) & "' "
+            SQLQ &= "and Office_Code = '" & DBQuote(Office.Trim) & "' "
         End If
         SQLQ &= " order by CreateDate DESC "
         Data.Open(SQLQ, DB, "")

@@ -48,17 +48,15 @@ Public Class CSearchGroups
         AreaHeight = H
 
         ' The tab's own filter and exclusions are kept for GetSearchCriteria.
-        If DsTabs.DataTable.Columns.Contains("TabId") Then
-            For Each DR In DsTabs.DataTable.Select("TabId = " & TabId)
-                If DsTabs.DataTable.Columns.Contains("Criteria") AndAlso Not IsDBNull(DR("Criteria")) Then TabCriteria = Trim(DR("Criteria"))
-                If DsTabs.DataTable.Columns.Contains("ExclusiveCriteria") AndAlso Not IsDBNull(DR("ExclusiveCriteria")) Then TabExclusive = Trim(DR("ExclusiveCriteria"))
-                ' CSearchDropDown lists only the criteria TabCriteria gives a tab, so drop-downs
-                ' are for tab pages of tabs from the Tabs table.
-                If DsTabs.DataTable.Columns.Contains("DropDownFlag") AndAlso TypeOf Parent Is TabPage And TabId > -1 Then
-                    _boxSearch = IsDBNull(DR("DropDownFlag")) OrElse Not CBool(DR("DropDownFlag"))
-                End If
-            Next
-        End If
+        For Each DR In DsTabs.DataTable.Select("TabId = " & TabId)
+            If Not IsDBNull(DR("Criteria")) Then TabCriteria = Trim(DR("Criteria"))
+            If Not IsDBNull(DR("ExclusiveCriteria")) Then TabExclusive = Trim(DR("ExclusiveCriteria"))
+            ' CSearchDropDown lists only the criteria TabCriteria gives a tab, so drop-downs
+            ' are for tab pages of tabs from the Tabs table.
+            If TypeOf Parent Is TabPage And TabId > -1 Then
+                _boxSearch = IsDBNull(DR("DropDownFlag")) OrElse Not CBool(DR("DropDownFlag"))
+            End If
+        Next
 
         For Each CategoryId As Short In Categories(TabId)
             If Not _boxSearch Then

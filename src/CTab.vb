@@ -1051,6 +1051,10 @@ Public Class CTab
             SSearch = SSearch & " and (Office_Code = 'MASTER' or Office_Code = '" & _
             Replace(GetReg("Office", "MASTER"), "'", "''") & "') "
 
+        ElseIf GetReg("Matrix", "False") = "True" Then
+
+            SSearch = SSearch & " and Office_Code in (" & GetMatrixOffice() & ") "
+
 
         End If
 

@@ -452,7 +452,7 @@ Public Class CTabClient
         'Change the exercise names as necessary 
         If FBase._ABSearchName_0.Checked = True Then _
         NameType = "A" _
-        Else : NameType = "C"
+        Else NameType = "C"
 
     End Sub
     Private Sub RBDate_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
@@ -1439,7 +1439,7 @@ L0:
                 If Not IsDBNull(DS.Fields("CommonName").Value) Then J = DS.Fields("CommonName").Value
                 If NameType = "C" And Len(J) > 1 Then _
                 J = DS.Fields("CommonName").Value _
-                Else : J = DS.Fields("Exercise_Description").Value
+                Else J = DS.Fields("Exercise_Description").Value
 
                 'Name search
                 T = DS.Fields("Exercise_Code").Value & CStr(DS.Fields("Exercise_Counter").Value) _
@@ -1597,7 +1597,7 @@ L0:
             'Might or might not have a common name
             If IsDBNull(DS.Fields("CommonName").Value) Then _
           J = "" _
-            Else : J = DS.Fields("CommonName").Value
+            Else J = DS.Fields("CommonName").Value
 
             ' Common names are used only in common-name mode and only when longer than one
             ' character. Otherwise the anatomical description is used. The same rule sets the name
@@ -1626,7 +1626,7 @@ L0:
 
             If Location = -1 Then _
             FBase.LBSelect.SelectedIndex = FBase.LBSelect.Items.Count - 1 _
-            Else : FBase.LBSelect.SelectedIndex = CInt(Location)
+            Else FBase.LBSelect.SelectedIndex = CInt(Location)
 
             'Reset selected picture tag
             FBase.CPicSelect.BuildPage(-1)
@@ -1675,7 +1675,7 @@ L0:
             'Parent is the one passed 
             If P1 = 0 Then _
             HistoryKey = TR.SelectedNode.Parent.Tag _
-            Else : HistoryKey = S.Substring(P1)
+            Else HistoryKey = S.Substring(P1)
 
             'Move the history item
             MoveHistoryItem(T, Location, HistoryKey)
@@ -1691,7 +1691,7 @@ L0:
             While Not DS.EOF
                 If CBool(DS.Fields("Standard_Flag").Value) Then _
                   MoveHistoryItem("P" & CStr(DS.Fields("Exercise_Counter").Value), Location, CInt(S)) _
-                  Else : MoveHistoryItem(DS.Fields("Exercise_Code").Value & _
+                  Else MoveHistoryItem(DS.Fields("Exercise_Code").Value & _
                   CStr(DS.Fields("Exercise_Counter").Value), Location, CInt(S))
                 DS.MoveNext()
             End While
@@ -1730,7 +1730,7 @@ L0:
         H = TP.Height - PBSearch.Top - 10
         If W > H Then _
         W = H _
-        Else : H = W
+        Else H = W
 
         'Remove all but the letter and the number
         T = T.Substring(InStr(T, "|"))
@@ -1828,7 +1828,7 @@ L0:
             'Exercise in the IMList
             If IMList.SelectedItems.Count = 0 Then _
             I = Nothing _
-            Else : I = IMList.SelectedItems(0)
+            Else I = IMList.SelectedItems(0)
 
             If I Is Nothing Then
                 MsgBox("An exercise must be selected to view.", MsgBoxStyle.OkOnly, Security.Title)

@@ -40,6 +40,7 @@ On Error GoTo err_Renamed
 				ID = InputBox("Enter the number of the exercise you want to start with.", Security.Title)
 				If Not IsNumber(ID) Then
 					MsgBox("A valid number must be entered.", MsgBoxStyle.OkOnly, Security.Title)
+					Close()
 					Exit Sub
 				End If
 				sql = "Select Exercise_Counter From Exercise where Exercise_Code = 'E' "

@@ -197,7 +197,7 @@ Partial Friend Class FmView
     Dim Ctr As MsgBoxResult
     ' Edits to "E" exercises in these registry modes at a non-MASTER office never reach the disk.
     ' They are only warned about or copied into Exercise.
-    If Changed And (GetReg("Matrix", "False") = "True" Or GetReg("Kindred", "False") = "True" Or GetReg("Physio", "False") = "True") And GetReg("Office", "MASTER") <> "MASTER" And Exercise.Exercise_Code = "E" Then
+    If Changed And (GetReg("Matrix", "False") = "True" Or GetReg("Kindred", "False") = "True" Or GetReg("Physio", "False") = "True") And GetReg("Office", "MASTER") <> "MASTER" AndAlso Exercise.Exercise_Code = "E" Then
       If ForceSaveFlag = True Then
         Ctr = MsgBox("Changes may not be saved to the original exercises.", MsgBoxStyle.OkCancel, Security.Title)
         If Ctr = MsgBoxResult.Cancel Then e.Cancel = True : Exit Sub

@@ -110,8 +110,10 @@ Friend Class FmEPRestore
                     TRec2.MoveNext()
                 End If
                 If (TRec.EOF And Not TRec2.EOF) Then
-                    Me.LBList.Items.Add(Trim(CStr(TRec2.Fields("Exercise_Short_Description").Value)) & " - " & Trim(CStr(TRec2.Fields("Exercise_Description").Value)) & Space(100) & Str(TRec2.Fields(0).Value))
-                    Exit While
+                    While Not TRec2.EOF
+                        Me.LBList.Items.Add(Trim(CStr(TRec2.Fields("Exercise_Short_Description").Value)) & " - " & Trim(CStr(TRec2.Fields("Exercise_Description").Value)) & Space(100) & Str(TRec2.Fields(0).Value))
+                        TRec2.MoveNext()
+                    End While
                 End If
             End While
         End If 'End if choice was Exercise

@@ -195,9 +195,11 @@ ERR_PBAdd_Click:
         DC.Execute(STMT)
         STMT = "Delete from Practitioner Where Practitioner_Code = " & CStr(DsPractitioner.Fields("Practitioner_Code").value)
         DC.Execute(STMT)
-        ' The recordset is reloaded so it keeps matching the list once the item is removed.
+        ' The recordset is reloaded in name order and the list refilled from it, so list index N
+        ' stays record N.
         DsPractitioner.Requery()
-        LBPract.Items.RemoveAt(LBPract.SelectedIndex)
+        LBPract.Items.Clear()
+        FmPract_Load(Me, New System.EventArgs())
         System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.Default
         DeleteFlag = False
     End Sub

@@ -259,6 +259,11 @@ Friend Class FmProt2
         Exercises.Reorder()
         Exercises.RepopulateLB(LBSelect)
     End Sub
+    Private Sub TB_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles TB.SelectedIndexChanged
+        If CTabs Is Nothing Or TB.SelectedTab Is Nothing Then Exit Sub
+        CTabs.RefreshMenu()
+        CTabs.LBFocus()
+    End Sub
     Private Sub LBSelect_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles LBSelect.SelectedIndexChanged
         ' With no selection, or with a row that has no picture, the empty frame is shown in place
         ' of the viewer.

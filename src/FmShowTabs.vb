@@ -25,7 +25,7 @@ Public Class FmShowTabs
         ElseIf Security.Program = "T" Or Security.Program = "B" Then   'if the theraband version
             sQlstring = sQlstring & "TherabandFlag = True "        'retrieve only the active tabs
         End If
-        sQlstring = sQlstring & "order by TabOrder"
+        sQlstring = sQlstring & "order by " & IIf(Security.Program = "B", "TabOrder2", "TabOrder")
 
         DsTabs.Open((sQlstring), DB, "", False)
         LBTabs.Items.Clear()
@@ -149,7 +149,7 @@ Public Class FmShowTabs
                 DsTabs.MoveNext()
             Loop
             Dim sQlstring As String
-            sQlstring = "Update Tabs Set TabOrder = " & j & " where TabId = "
+            sQlstring = "Update Tabs Set " & IIf(Security.Program = "B", "TabOrder2", "TabOrder") & " = " & j & " where TabId = "
             sQlstring = sQlstring & DsTabs.Fields("TabId").Value
             DC.Execute((sQlstring))
             j = j + 1               'increment tab order number

@@ -130,14 +130,19 @@ Public Class AdminJobsTests
         Dim P As New FmPract
         P.Show()
         Answer(AddressOf P.PBAdd.PerformClick, Staff("Dana Cole", "dana@clinic.example"))
+        Answer(AddressOf P.PBAdd.PerformClick, Staff("Adams, Kim", ""))
         P.LBPract.SelectedIndex = 1
         Assert.Equal("If you decide to enter an email address it must be valid.",
                      Answer(AddressOf P.PBEdit.PerformClick, Staff("Dana Cole-Smith", "bad"), Click("OK"), Staff(Nothing, "dana@smith.example"))(1))
-        Assert.Equal({"Therapist", "Dana Cole-Smith"}, P.LBPract.Items.Cast(Of String))
+        Assert.Equal({"Therapist", "Dana Cole-Smith", "Adams, Kim"}, P.LBPract.Items.Cast(Of String))
         Assert.Equal({"Dana Cole-Smith dana@smith.example"}, Rows("Select Practitioner_Name || ' ' || Email from Practitioner where Practitioner_Code = 3"))
         P.LBPract.SelectedIndex = 0
         Answer(AddressOf P.PBDelete.PerformClick, Click("Yes"))
-        Assert.Equal({"Dana Cole-Smith"}, Rows("Select Practitioner_Name from Practitioner"))
+        ' After a delete the list follows the staff's name order, so the one selected is the one deleted.
+        P.LBPract.SelectedItem = "Dana Cole-Smith"
+        Answer(AddressOf P.PBDelete.PerformClick, Click("Yes"))
+        Assert.Equal({"Adams, Kim"}, P.LBPract.Items.Cast(Of String))
+        Assert.Equal({"Adams, Kim"}, Rows("Select Practitioner_Name from Practitioner"))
         P.Dispose()
         Done(Folder)
     End Sub
@@ -187,16 +192,20 @@ Public Class AdminJobsTests
         Dim L As New FmList
         L.Show()
         L.CmList.SelectedIndex = 1
+        Answer(AddressOf L.PBAdd.PerformClick, ListItem("Weeks"))
+        L.LBList.SelectedIndex = 0
+        Assert.Equal({"This list item may not be deleted."}, Answer(AddressOf L.PBDelete.PerformClick, Click("OK")))
+        L.LBList.SelectedIndex = 2
+        Answer(AddressOf L.PBDelete.PerformClick, Click("Yes"))
+        Assert.Empty(Rows("Select Code from ListCode where ListCode = 7 and Description = 'Weeks'"))
         Answer(AddressOf L.PBAdd.PerformClick, ListItem("Fortnights"))
         L.CmLanguage.SelectedIndex = 1
         L.LBList.SelectedIndex = 2
         Answer(AddressOf L.PBEdit.PerformClick, ListItem("Quincenas"))
         Assert.Equal({"seconds (not translated)", "minutes (not translated)", "Quincenas"}, L.LBList.Items.Cast(Of String))
-        L.LBList.SelectedIndex = 0
-        Assert.Equal({"This list item may not be deleted."}, Answer(AddressOf L.PBDelete.PerformClick, Click("OK")))
-        L.LBList.SelectedIndex = 2
-        Answer(AddressOf L.PBDelete.PerformClick, Click("Yes"))
-        Assert.Empty(Rows("Select Code from ListCode where ListCode = 7 and Description in ('Fortnights', 'Quincenas')"))
+        ' Closing reloads the program's drop-down lists.
+        L.Close()
+        Assert.NotNull(DsTime.Find("Description = 'Quincenas'"))
         L.Dispose()
         Done(Folder)
     End Sub
@@ -284,7 +293,8 @@ Public Class AdminJobsTests
     Public Sub UpdateCheckAsksTheUpdateHostThroughTheProxy()
         Dim Folder As String = Start()
         Dim Requests As New List(Of String)
-        Dim Version As String = Application.ProductVersion
+        ' The version published as the About box shows it, this program's own.
+        Dim Version As String = "5.091"
         Dim Server As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
         Server.Start()
         Dim T As New Threading.Thread(Sub()
@@ -307,7 +317,7 @@ Public Class AdminJobsTests
         Environment.SetEnvironmentVariable("http_proxy", "http://127.0.0.1:" & CType(Server.LocalEndpoint, Net.IPEndPoint).Port & "/")
         Net.WebRequest.DefaultWebProxy = Net.WebRequest.GetSystemWebProxy()
         Assert.Equal({"You already have the latest version."}, Answer(AddressOf FBase.ABCheckForUpdate.PerformClick, Click("OK")))
-        Version = Version & ".1"
+        Version = "5.092"
         Assert.Equal({"A new version is available on the internet. Would you like to upgrade your software?"}, Answer(AddressOf FBase.ABCheckForUpdate.PerformClick, Click("No")))
         Assert.Equal("GET http://www.updates.example/demo/proupg.txt HTTP/1.1", Requests(0))
         Environment.SetEnvironmentVariable("http_proxy", Proxy)
@@ -400,12 +410,6 @@ Public Class AdminJobsTests
         Return Folder
     End Function
 
-    Private Shared Sub Done(ByVal Folder As String)
-        DB.Close()
-        GlobalMaster = False
-        Directory.Delete(Folder, True)
-    End Sub
-
     ' The start screen with its login panel, as FmStart shows it when a login is required.
     Private Shared Function LoginScreen() As FmStart
         Dim F As New FmStart
@@ -460,18 +464,6 @@ Public Class AdminJobsTests
         Cmd.CommandText = SQL
         Cmd.ExecuteNonQuery()
     End Sub
-
-    Private Shared Function Rows(ByVal SQL As String) As List(Of String)
-        Dim Cmd As Object = DB.CreateCommand()
-        Dim Found As New List(Of String)
-        Cmd.CommandText = SQL
-        Using R As IDataReader = Cmd.ExecuteReader()
-            While R.Read()
-                Found.Add(R.GetValue(0).ToString())
-            End While
-        End Using
-        Return Found
-    End Function
 
     ''' <summary>
     ''' Runs Action and answers, one after another, the modal windows it brings to the top (message

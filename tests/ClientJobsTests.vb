@@ -101,16 +101,30 @@ Public Class ClientJobsTests
     <Fact>
     Public Sub DoubleClickedProgramIsCopiedIntoThePrintList()
         MainWindow()
+        ' The topic Knee care, picked from the Ed. Topics tab into the program.
+        DC.Execute("Insert into Standard_Text (Text_Counter, Language_Code, Description, FileName, Orthopedics_Flag) Values (7, 0, 'Knee care', 'PE00007', True)")
+        FBase.CTabs.SetTab("Ed. Topics")
+        Raise(Find(FBase.TBMain.SelectedTab, "CB10"), "OnClick", EventArgs.Empty)
+        Dim Topics As ListBox = FBase.TBMain.SelectedTab.Controls.OfType(Of ListBox)().Single()
+        Topics.SelectedIndex = 0
+        DoubleClick(Topics)
         SaveProgram("Smith", "Wall", "Heel")
         DC.Execute("Update History_Detail Set Sets = 3, Repetitions = 12 where Exercise_Counter = 2")
         Dim TR As TreeView = SearchClient("Smith")
         TR.SelectedNode = TR.Nodes(0)
         DoubleClick(TR)
 
-        Assert.Equal({"Wall push-up", "Heel raise"}, FBase.LBSelect.Items.Cast(Of String)())
+        Assert.Equal({"Wall push-up", "Heel raise", "Knee care"}, FBase.LBSelect.Items.Cast(Of String)())
+        Assert.True(FBase.Exercises.IsTopic(2))
         ' Each exercise comes with the values it was given in that program.
         Assert.Equal(3, CInt(FBase.Exercises.GetExercise(1).Sets))
         Assert.Equal(12, CInt(FBase.Exercises.GetExercise(1).Repetitions))
+
+        ' One item of the program alone.
+        FBase.PBClear.PerformClick()
+        TR.SelectedNode = TR.Nodes(0).Nodes(1)
+        DoubleClick(TR)
+        Assert.Equal({"Heel raise"}, FBase.LBSelect.Items.Cast(Of String)())
         FBase.Dispose()
     End Sub
 
@@ -235,6 +249,8 @@ Public Class ClientJobsTests
         DC.Execute("Insert into Exercise (Exercise_Counter, Exercise_Code, Exercise_Short_Description, Exercise_Description, Stretch_Flag) Values (1300, 'P', 'Knee Rehab', 'after surgery', True)")
         DC.Execute("Insert into Protocol (Protocol_Counter, Exercise_Counter, Exercise_Code, Exercise_Seq, Standard_Flag) Values (1300, 2, 'E', 0, False)")
         DC.Execute("Insert into Protocol (Protocol_Counter, Exercise_Counter, Exercise_Code, Exercise_Seq, Standard_Flag) Values (1300, 1, 'E', 1, False)")
+        DC.Execute("Insert into Protocol (Protocol_Counter, Exercise_Counter, Exercise_Code, Exercise_Seq, Standard_Flag) Values (1300, 5, 'P', 2, True)")
+        DC.Execute("Insert into Standard_Text (Text_Counter, Description) Values (5, 'Back care')")
         Dim Lines As List(Of String) = Nothing
         OnDialog(Of FmReport)(Sub(F)
                                   CType(Find(F, "CBStretch"), CheckBox).Checked = True
@@ -243,7 +259,7 @@ Public Class ClientJobsTests
                               End Sub)
         FBase.ABProtocolSum.PerformClick()
 
-        Assert.Equal({"Protocol Summary", "No. Protocol", "1300 Knee Rehab - after surgery", "2 Heel raise", "1 Wall push-up"}, Lines.Take(5))
+        Assert.Equal({"Protocol Summary", "No. Protocol", "1300 Knee Rehab - after surgery", "2 Heel raise", "1 Wall push-up", "Topic: Back care"}, Lines.Take(6))
         FBase.Dispose()
     End Sub
 
@@ -264,6 +280,31 @@ Public Class ClientJobsTests
         Assert.EndsWith(" - Exercise Program saved for Smith.", Listed(0))
         Assert.Contains(Lines, Function(L) L.EndsWith(" Exercise Program saved for Smith."))
         Assert.DoesNotContain(Lines, Function(L) L.Contains("Jones"))
+        FBase.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub AuditLogAtAKindredSiteListsTheEntriesOfTheFacilityNumberGiven()
+        MainWindow()
+        For Each Office As String In {"1234", "5678"}
+            SetReg("Office", Office)
+            Audit.Add("Program saved at " & Office & ".")
+        Next
+        SetReg("Kindred", "True")
+        Dim Listed As String() = Nothing
+        OnDialog(Of Form)(Sub(Box)
+                              Box.Controls.OfType(Of TextBox)().First().Text = "1234"
+                              Box.Controls.OfType(Of Button)().First(Function(B) B.Text = "OK").PerformClick()
+                          End Sub, "Form")
+        OnDialog(Of FmActivity)(Sub(F)
+                                    F.EnStart.Value = F.EnStart.Value.AddDays(-1)
+                                    Listed = F.LBActivity.Items.Cast(Of String)().ToArray()
+                                    F.Close()
+                                End Sub)
+        FBase.ABActivityLog.PerformClick()
+
+        Assert.Single(Listed)
+        Assert.EndsWith(" - Program saved at 1234.", Listed(0))
         FBase.Dispose()
     End Sub
 
@@ -338,18 +379,6 @@ Public Class ClientJobsTests
 
     Private Shared Sub DoubleClick(ByVal C As Control)
         GetType(Control).GetMethod("OnDoubleClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(C, {EventArgs.Empty})
-    End Sub
-
-    ''' <summary>Runs Act on the first shown form of type T.</summary>
-    Private Shared Sub OnDialog(Of T As Form)(ByVal Act As Action(Of T))
-        Dim Timer As New System.Windows.Forms.Timer With {.Interval = 100}
-        AddHandler Timer.Tick, Sub()
-                                   Dim Open As T = Application.OpenForms.OfType(Of T)().FirstOrDefault(Function(F) F.Visible)
-                                   If Open Is Nothing Then Exit Sub
-                                   Timer.Dispose()
-                                   Act(Open)
-                               End Sub
-        Timer.Start()
     End Sub
 
     ''' <summary>The text lines of the preview Action opens, runs of spaces made one, blank lines left out.</summary>

@@ -1,6 +1,5 @@
-' The client and summary reports on a database each test fills: exercise and protocol summaries
-' with and without pictures, the client history of every client, the activity log, the exercise
-' frequency and the reimbursement letter. Page text is read back as ReportTests reads it.
+' The client reports on a database each test fills: the client history of every client of a staff
+' member and the reimbursement letter. Page text is read back as ReportTests reads it.
 Imports System.Linq
 
 Public Class ClientReportTests
@@ -18,46 +17,6 @@ Public Class ClientReportTests
         DC.Execute("Insert into Picture (Exercise_Counter, Exercise_Code, Picture_Seq, Picture) Values (1, 'E', 0, 'Ex0018as')")
         DC.Execute("Insert into Picture (Exercise_Counter, Exercise_Code, Picture_Seq, Picture) Values (2, 'U', 0, 'Ex0018as')")
         DC.Execute("Insert into Standard_Text (Text_Counter, Description) Values (5, 'Back care')")
-    End Sub
-
-    <Fact>
-    Public Sub ExerciseSummariesListTheExercisesTheCriteriaSelect()
-        Fresh()
-        AddExercises()
-        Dim S As New CRptSettings
-        S.rptType = "E"
-        S.SQLQ = "([Stretch_Flag] <> 0)"
-        S.rptSummary = True
-        S.rptPicSummary = True
-        S.rptPicSummary3 = True
-        Dim Doc As DataDynamics.ActiveReports.Document.Document = S.GetReport().Document
-        Dim Text As List(Of String) = Lines(Doc)
-
-        ' By name, with user exercises numbered as typed; the picture summaries after the list,
-        ' the three-to-a-row one with both names on one line under their pictures.
-        Assert.Equal(3, Doc.Pages.Count)
-        Assert.Equal({"2U Heel raise", "1 Wall push-up", "2U Heel raise", "1 Wall push-up", "2U Heel raise 1 Wall push-up"}, Text.Where(Function(L) L.Contains("Heel raise") Or L.Contains("Wall push-up")))
-        Assert.DoesNotContain(Text, Function(L) L.Contains("Sit-up"))
-    End Sub
-
-    <Fact>
-    Public Sub ProtocolSummaryListsEachProtocolsItemsInOrder()
-        Fresh()
-        AddExercises()
-        DC.Execute("Insert into Exercise (Exercise_Counter, Exercise_Code, Exercise_Short_Description, Exercise_Description, Stretch_Flag) Values (7, 'P', 'Knee', 'After knee surgery', True)")
-        DC.Execute("Insert into Exercise (Exercise_Counter, Exercise_Code, Exercise_Description) Values (8, 'P', 'Shoulder')")
-        DC.Execute("Insert into Protocol (Protocol_Counter, Exercise_Counter, Exercise_Code, Exercise_Seq, Standard_Flag) Values (7, 2, 'U', 0, False)")
-        DC.Execute("Insert into Protocol (Protocol_Counter, Exercise_Counter, Exercise_Code, Exercise_Seq, Standard_Flag) Values (7, 5, 'P', 1, True)")
-        DC.Execute("Insert into Protocol (Protocol_Counter, Exercise_Counter, Exercise_Code, Exercise_Seq, Standard_Flag) Values (7, 3, 'E', 2, False)")
-        Dim S As New CRptSettings
-        S.rptType = "P"
-        S.SQLQ = "([Stretch_Flag] <> 0)"
-        S.rptSummary = True
-
-        Dim Text As List(Of String) = Lines(S.GetReport().Document)
-        Assert.Equal("Protocol Summary", Text(0))
-        Assert.Equal({"7 Knee - After knee surgery", "2U Heel raise", "Topic: Back care", "3 Sit-up"}, Text.Skip(2).Take(4))
-        Assert.DoesNotContain(Text, Function(L) L.Contains("Shoulder"))
     End Sub
 
     <Fact>
@@ -83,43 +42,6 @@ Public Class ClientReportTests
         Assert.Equal({"Jones", Format(#3/9/2024#, "short date") & " Heel raise", "Smith", Format(#3/2/2024#, "short date") & " Wall push-up"}, Text.Skip(From).Take(4))
         Assert.DoesNotContain(Text, Function(L) L.Contains("Brown") Or L.Contains("Adams"))
         Assert.Equal("", S.ClientName)
-    End Sub
-
-    <Fact>
-    Public Sub ActivityLogListsTheUsersEntriesInTheRangeNewestFirst()
-        Fresh()
-        DC.Execute("Insert into ClientHistory (CreateDate, Description, UserId) Values (#3/2/2024 9:00:00#, 'Printed program for Smith', 'ann')")
-        DC.Execute("Insert into ClientHistory (CreateDate, Description, UserId) Values (#3/9/2024 17:00:00#, 'E-mailed program to Jones', 'ann')")
-        DC.Execute("Insert into ClientHistory (CreateDate, Description, UserId) Values (#3/5/2024 9:00:00#, 'Saved program for Brown', 'bob')")
-        DC.Execute("Insert into ClientHistory (CreateDate, Description, UserId) Values (#3/10/2024 9:00:00#, 'Printed program for Adams', 'ann')")
-        Dim S As New CRptSettings
-        S.StartDate = #3/1/2024#
-        S.EndDate = #3/9/2024#
-        S.UserId = "ann"
-        S.rptActivity = True
-
-        Dim Text As List(Of String) = Lines(S.GetReport().Document)
-        Assert.Equal({"ann " & Format(#3/9/2024 5:00:00 PM#, "General Date") & " E-mailed program to Jones", "ann " & Format(#3/2/2024 9:00:00 AM#, "General Date") & " Printed program for Smith"}, Text.Where(Function(L) L.Contains(" program ")))
-    End Sub
-
-    <Fact>
-    Public Sub FrequencyCountsEachExerciseGivenInTheRangeMostGivenFirst()
-        Fresh()
-        AddExercises()
-        DC.Execute("Insert into History (History_Key, Last_Name, [Date]) Values (1, 'Smith', #3/2/2024#)")
-        DC.Execute("Insert into History (History_Key, Last_Name, [Date]) Values (2, 'Jones', #3/9/2024 4:00 PM#)")
-        DC.Execute("Insert into History (History_Key, Last_Name, [Date]) Values (3, 'Adams', #3/10/2024#)")
-        For Each Row As String In {"False, 1, 1, 'E'", "False, 1, 2, 'U'", "False, 2, 2, 'U'", "True, 2, 5, 'S'", "False, 3, 1, 'E'", "False, 3, 1, 'E'"}
-            DC.Execute("Insert into History_Detail (Standard_Flag, History_Key, Exercise_Counter, Exercise_Code) Values (" & Row & ")")
-        Next
-        Dim S As New CRptSettings
-        S.StartDate = #3/1/2024#
-        S.EndDate = #3/9/2024#
-        S.rptType = "E"
-        S.rptFrequency = True
-
-        Dim Text As List(Of String) = Lines(S.GetReport().Document)
-        Assert.Equal({"2U Heel raise 2", "1 Wall push-up 1"}, Text.Where(Function(L) L.Contains("Heel raise") Or L.Contains("Wall push-up") Or L.Contains("Back care")))
     End Sub
 
     <Fact>

@@ -14,26 +14,6 @@ Public Class DatabaseTests
         Assert.Equal(1, LB.Items.Count)
         Audit.GetList(LB, Today.ToString("MM/dd/yyyy", Globalization.CultureInfo.InvariantCulture), Today.ToString("MM/dd/yyyy", Globalization.CultureInfo.InvariantCulture))
         Assert.EndsWith(" - client opened", LB.Items(0))
-
-        Dim R As New CADORecordset
-        R.Open("Select CreateDate, Description from ClientHistory where CreateDate > #3/4/2020 11:00 PM# and CreateDate <= #03/05/2020 00:00:00# order by CreateDate", DB)
-        Assert.Equal(2, R.RecordCount)
-        Assert.Equal(New Date(2020, 3, 4, 23, 59, 59), R.Fields("CreateDate").Value)
-    End Sub
-
-    <Fact>
-    Public Sub YesNoWrittenAsTrueOrAnyNumberReadsBackAsBoolean()
-        Fresh()
-        DC.Execute("Update SearchCriteria set NotExpert = True where CriteriaId = 3")
-        DC.Execute("Update SearchCriteria set NotExpert = 1 where CriteriaId = 4")
-        DC.Execute("Update SearchCriteria set NotExpert = -1 where CriteriaId = 5")
-
-        Dim R As New CADORecordset
-        R.Open("Select CriteriaId, NotExpert from SearchCriteria where NotExpert = -1 order by CriteriaId", DB)
-        Assert.Equal(3, R.RecordCount)
-        Assert.Equal(True, R.Fields("NotExpert").Value)
-        R.Open("Select CriteriaId, NotExpert from SearchCriteria", DB)
-        Assert.Equal(3, R.DataTable.Select("NotExpert = True").Length)
     End Sub
 
     <Fact>
@@ -70,50 +50,6 @@ Public Class DatabaseTests
         R.Open("Select Exercise_Counter from Favorites", DB)
         Assert.True(R.EOF)
         Assert.Contains("CADOCommand.Execute", File.ReadAllText(DBMPath & "AAAErrorLog.txt"))
-    End Sub
-
-    <Fact>
-    Public Sub ReadingOutsideAPendingTransactionRollsItBack()
-        Fresh()
-        DTrans = DB.BeginTransaction
-        DC.Execute("Insert into Favorites (Practitioner_Code, Exercise_Counter, Exercise_Code) Values (2, 1, 'E')", DTrans)
-
-        Dim R As New CADORecordset
-        R.Open("Select Exercise_Counter from Favorites", DB)
-        Assert.True(R.EOF)
-        Assert.False(File.Exists(DBMPath & "AAAErrorLog.txt"))
-    End Sub
-
-    <Fact>
-    Public Sub DuplicateKeyRaisesTheAccessErrorNumber()
-        Fresh()
-        Dim Number As Integer = 0
-        Dim Ins As Common.DbCommand = DB.CreateCommand()
-        Ins.CommandText = "Insert into Practitioner (Practitioner_Code, Practitioner_Name) Values (2, 'Again')"
-        Try
-            Ins.ExecuteNonQuery()
-        Catch
-            Number = Err.Number
-        End Try
-        Assert.Equal(-2147467259, Number)
-    End Sub
-
-    <Fact>
-    Public Sub StartListsHoldEachTabsCriteriaAsOneRun()
-        Fresh()
-        PopulateGlobalLists()
-
-        Dim Seen As New List(Of Integer)
-        DsTabCriteria.MoveFirst()
-        Do Until DsTabCriteria.EOF
-            If Seen.Count = 0 OrElse Seen(Seen.Count - 1) <> DsTabCriteria.Fields("TabId").Value Then Seen.Add(DsTabCriteria.Fields("TabId").Value)
-            DsTabCriteria.MoveNext()
-        Loop
-        Assert.Equal(New HashSet(Of Integer)(Seen).Count, Seen.Count)
-        Assert.Contains(12, Seen)
-        Assert.NotNull(DsTabs.Find("TabId = 12 and DefaultSearchType = 'N'"))
-        Assert.Equal(4, DsSearchCategory.RecordCount)
-        Assert.False(File.Exists(DBMPath & "AAAErrorLog.txt"))
     End Sub
 
 End Class

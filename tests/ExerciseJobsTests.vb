@@ -316,6 +316,14 @@ Public Class ExerciseJobsTests
     End Sub
 
     <Fact>
+    Public Sub ReviewTranslationsRefusesAStartThatIsNotANumber()
+        Library(5, "Hamstring stretch")
+        Answering(AddressOf FBase.ABReviewTranslations.PerformClick, "abc", "OK")
+        Assert.Equal({"A valid number must be entered."}, Shown)
+        Assert.Empty(Application.OpenForms.OfType(Of FmView)())
+    End Sub
+
+    <Fact>
     Public Sub TranslationStatisticsCountWordsLeftAndDone()
         Library(2944, "Hamstring stretch")
         Library(2945, "Calf stretch")

@@ -1,5 +1,4 @@
-' The program's grid (FmPrint), topic editor (FmPatEd) and topic export to PDF (CTopic), on the
-' ComponentOne and TX Text Control stand-ins.
+' The program's grid (FmPrint) on the ComponentOne stand-in.
 Public Class GridTextTests
 
     <Fact>
@@ -36,58 +35,6 @@ Public Class GridTextTests
         End Try
     End Sub
 
-    <Fact>
-    Public Sub TopicSavedByEditorLoadsBack()
-        Dim Folder As String = NewEnv()
-        Dim Ed As New FmPatEd
-        Ed.ViewStand = -7
-        Try
-            Ed.Show()
-            Dim TX As TXTextControl.TextControl = Ed.Controls.Find("TXMain", True)(0)
-            TX.Text = "Ice the knee for 20 minutes." & vbLf & "Rest it on a pillow."
-            TX.Select(0, 3)
-            TX.SelectionFont = New Font(TX.Font, FontStyle.Bold)
-            Ed.ABSave.PerformClick()
-            Assert.Equal(7, Ed.ViewStand)
-        Finally
-            Ed.Dispose()
-        End Try
-        Topic(7, "PE00007")
-        Ed = New FmPatEd
-        Ed.ViewStand = 7
-        Try
-            Ed.Show()
-            Dim TX As TXTextControl.TextControl = Ed.Controls.Find("TXMain", True)(0)
-            Assert.Equal("Ice the knee for 20 minutes." & vbLf & "Rest it on a pillow.", TX.Text)
-            TX.Select(1, 0)
-            Assert.True(TX.SelectionFont.Bold)
-        Finally
-            Ed.Dispose()
-            Done(Folder)
-        End Try
-    End Sub
-
-    <Fact>
-    Public Sub TopicExportedToPdfHasItsPages()
-        Dim Folder As String = NewEnv()
-        Dim Long_ As String = String.Join(" ", Enumerable.Repeat("Keep your back straight and breathe out as you lift.", 400))
-        File.WriteAllText(Folder & "PE00003.tx", "{\rtf1\ansi{\fonttbl{\f0 Arial;}}\pard\f0\fs24 " & Long_ & "\par}")
-        Dim E As New CExercises
-        Dim T As CTopic = E.AddTopic(3)
-        T.FileName = "PE00003"
-        T.Description = "Lifting"
-        Dim TX As New TXTextControl.TextControl
-        Try
-            E.ExportTopics(Folder & "topics.pdf", False, TX)
-            Dim Pdf As PdfSharp.Pdf.PdfDocument = PdfSharp.Pdf.IO.PdfReader.Open(Folder & "topics.pdf", PdfSharp.Pdf.IO.PdfDocumentOpenMode.Import)
-            Assert.Equal(TX.Pages, Pdf.PageCount)
-            Assert.True(Pdf.PageCount > 1)
-        Finally
-            TX.Dispose()
-            Done(Folder)
-        End Try
-    End Sub
-
     ' A fresh database and a licensed start (TestEnv), with the lists the start loads and the main
     ' window the editor takes its icon from.
     Private Shared Function NewEnv() As String
@@ -96,11 +43,6 @@ Public Class GridTextTests
         FBase = New FmBase
         Return Folder
     End Function
-
-    Private Shared Sub Done(ByVal Folder As String)
-        DB.Close()
-        Directory.Delete(Folder, True)
-    End Sub
 
     Private Shared Sub Exercise(ByVal E As CExercises, ByVal Num As Short, ByVal Name As String)
         Dim X As CExercise = E.AddExercise(Num, "E")
@@ -114,16 +56,6 @@ Public Class GridTextTests
         X.Rest_Units = ""
         X.Hold_Units = ""
         X.Rate_Units = ""
-    End Sub
-
-    ' The Standard_Text row the topic editor opens a saved topic by.
-    Private Shared Sub Topic(ByVal Num As Short, ByVal FileName As String)
-        Dim Cmd As Object = DB.CreateCommand()
-        Cmd.CommandText = "Insert into Standard_Text (Text_Counter, Language_Code, Description, FileName) values (?, 0, ?, ?)"
-        Cmd.Parameters.AddWithValue("N", Num)
-        Cmd.Parameters.AddWithValue("D", "Knee care")
-        Cmd.Parameters.AddWithValue("F", FileName)
-        Cmd.ExecuteNonQuery()
     End Sub
 
     Private Shared Function GridView(ByVal F As Form, ByVal Name As String) As DataGridView

@@ -50,16 +50,6 @@ Public Class ImagingTests
         End Try
     End Sub
 
-    ''' <summary>The control named Name (or, when it has no name, showing Name) anywhere inside Parent.</summary>
-    Private Function Find(ByVal Parent As Control, ByVal Name As String) As Control
-        For Each C As Control In Parent.Controls
-            If C.Name = Name OrElse (C.Name = "" AndAlso C.Text = Name) Then Return C
-            Dim Inner As Control = Find(C, Name)
-            If Inner IsNot Nothing Then Return Inner
-        Next
-        Return Nothing
-    End Function
-
     <Fact>
     Public Sub ThumbnailTakesTheShapeOfItsNameAndDarkensGreys()
         Using B As New Bitmap(300, 150), G As Graphics = Graphics.FromImage(B), Grey As New SolidBrush(Color.FromArgb(128, 128, 128))
@@ -173,7 +163,7 @@ Public Class ImagingTests
             ' Protocols found on the Find tab; picking one shows its exercises as thumbnails.
             Dim TP As TabPage = FBase.TBMain.TabPages("TPFind")
             FBase.TBMain.SelectedTab = TP
-            CType(Find(TP, "Protocols"), RadioButton).Checked = True
+            TP.Controls.OfType(Of GroupBox)().SelectMany(Function(G) G.Controls.OfType(Of RadioButton)()).First(Function(R) R.Text = "Protocols").Checked = True
             Dim TR As TreeView = Find(TP, "TRProtocol-1")
             Find(TP, "EnFind-1").Text = "Knee"
             CType(Find(TP, "PBSearch-1"), Button).PerformClick()

@@ -44,12 +44,6 @@ Public Class PrintJobsTests
         Said.Clear()
     End Function
 
-    Private Shared Sub Done()
-        FBase.Dispose()
-        HL7 = Nothing
-        DB.Close()
-    End Sub
-
     ''' <summary>Runs Trigger; each step acts on the next form of its type name that opens meanwhile.</summary>
     Private Shared Sub Through(ByVal Trigger As Action, ByVal ParamArray Steps() As Tuple(Of String, Action(Of Form)))
         ' A timer a step: Mono ticks no timer again while its own tick waits on a dialog.
@@ -143,18 +137,6 @@ Public Class PrintJobsTests
     ''' <summary>The grid of FmPrint's tab, as the user sees it.</summary>
     Private Shared Function Grid(ByVal P As Form) As DataGridView
         Return CType(Find(P, "Grid1").Controls(0), DataGridView)
-    End Function
-
-    ''' <summary>Rows of a query, their fields joined by "|".</summary>
-    Private Shared Function Rows(ByVal Sql As String) As List(Of String)
-        Dim R As New CADORecordset, L As New List(Of String)
-        R.Open(Sql, DB)
-        Do While Not R.EOF
-            L.Add(String.Join("|", Enumerable.Range(0, R.Fields.Count).Select(Function(I) CStr(R.Fields(I).Value))))
-            R.MoveNext()
-        Loop
-        R.Close()
-        Return L
     End Function
 
     ''' <summary>

@@ -38,13 +38,6 @@ Public Class SearchJobsTests
         DC.Execute("Insert into Exercise_Text (Exercise_Counter, Exercise_Code, Language_Code, Exercise_Text, Update_Date) Values (" & Counter & ", 'E', 0, 'Do it slowly.', #01/02/2024#)")
     End Sub
 
-    Private Shared Sub Done()
-        Forget()
-        FBase.Dispose()
-        GlobalMaster = False
-        DB.Close()
-    End Sub
-
     ''' <summary>Selects the main window's tab of that title and returns its page.</summary>
     Private Shared Function Tab(ByVal Title As String) As TabPage
         FBase.TBMain.SelectedTab = FBase.TBMain.TabPages.Cast(Of TabPage).First(Function(P) P.Text.Trim() = Title)
@@ -115,38 +108,6 @@ Public Class SearchJobsTests
         Return Texts
     End Function
 
-    Private Shared ReadOnly Pending As New List(Of Timer)
-
-    ''' <summary>
-    ''' Acts on the next form of type T (and type name Named) that opens; a timer each, as Mono ticks
-    ''' no timer whose tick waits on a dialog. Forget drops those whose form never came.
-    ''' </summary>
-    Private Shared Sub OnForm(Of T As Form)(ByVal Act As Action(Of T), Optional ByVal Named As String = Nothing)
-        Dim Timer As New Timer With {.Interval = 100}
-        AddHandler Timer.Tick,
-            Sub()
-                Dim F As T = Application.OpenForms.OfType(Of T).FirstOrDefault(Function(O) O.Visible AndAlso (Named Is Nothing OrElse O.GetType().Name = Named))
-                If F Is Nothing Then Exit Sub
-                Pending.Remove(Timer)
-                Timer.Dispose()
-                Act(F)
-            End Sub
-        Pending.Add(Timer)
-        Timer.Start()
-    End Sub
-
-    Private Shared Sub Forget()
-        Pending.ForEach(Sub(T) T.Dispose())
-        Pending.Clear()
-    End Sub
-
-    Private Shared Function Rows(ByVal SQL As String) As String()
-        Dim RS As New CADORecordset
-        RS.Open(SQL, DB, "", False)
-        Rows = RS.DataTable.Rows.Cast(Of DataRow).Select(Function(R) String.Join("|", R.ItemArray)).ToArray()
-        RS.Close()
-    End Function
-
     '--------------------------------------------------------------------------------------------
     ' Finding exercises.
 
@@ -204,6 +165,26 @@ Public Class SearchJobsTests
             Assert.Equal({"Knee - Knee rehab: Squat, Knee care at home"}, Found("Protocols", "knee"))
             Assert.Equal({"Knee care at home"}, Found("Education Topics", "knee"))
             Assert.Equal({"A valid number must be entered for the search to function."}, Said(Sub() Found("Exercise Number", "three")))
+        Finally
+            Done()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub FiltersMenuOfAMatrixSiteChoosesTheOfficesSearched()
+        Open()
+        SetReg("Matrix", "True")
+        SetReg("Office", "EAST")
+        Ex(6, "Clinic Stretch", "Stretch_Flag")
+        DC.Execute("Update Exercise Set Office_Code = 'EAST' where Exercise_Counter = 6")
+        Try
+            Dim P As TabPage = Tab("All")
+            Tick(P, "CBStretch")
+            Press(P, "PBSearch-5")
+            Assert.Equal({"Clinic Stretch", "Hamstring Stretch", "Neck Stretch"}, Names(Find(P, "LBSearch-5")))
+            FBase.ABClinic.PerformClick()
+            Press(P, "PBSearch-5")
+            Assert.Equal({"Hamstring Stretch", "Neck Stretch"}, Names(Find(P, "LBSearch-5")))
         Finally
             Done()
         End Try
@@ -314,7 +295,7 @@ Public Class SearchJobsTests
             Field("EnAElastic").Text = "12.50"
             Directory.CreateDirectory(PdfFolder)
             Dim Before As String() = Directory.GetFiles(PdfFolder)
-            OnForm(Of Form)(Sub(D) D.Controls.OfType(Of Button).First(Function(B) B.Text = "OK").PerformClick(), "DialogForm")
+            OnDialog(Of Form)(Sub(D) D.Controls.OfType(Of Button).First(Function(B) B.Text = "OK").PerformClick(), "DialogForm")
             CType(Field("PBPrint"), Button).PerformClick()
             Dim Letter As String = ""
             For Wait As Integer = 1 To 120
@@ -338,22 +319,22 @@ Public Class SearchJobsTests
     ''' exercises; Cancel ends the wizard at any step.
     ''' </summary>
     Private Shared Sub Wizard(ByVal Name As String, ByVal Criteria As String(), ByVal Group As String, ByVal ParamArray Members() As String)
-        OnForm(Of FmAddTab1)(
+        OnDialog(Of FmAddTab1)(
             Sub(A1)
                 A1.EnTabName.Text = Name
-                OnForm(Of FmAddTab2)(
+                OnDialog(Of FmAddTab2)(
                     Sub(A2)
                         A2.RBCheckBox.Checked = True
-                        OnForm(Of FmAddTab3)(
+                        OnDialog(Of FmAddTab3)(
                             Sub(A3)
                                 Tick(A3, Criteria)
-                                OnForm(Of FmAddTab5)(
+                                OnDialog(Of FmAddTab5)(
                                     Sub(A5)
                                         A5.RBCustom.Checked = True
-                                        OnForm(Of FmAddTab6)(
+                                        OnDialog(Of FmAddTab6)(
                                             Sub(A6)
                                                 A6.EnCriteria.Text = Group
-                                                OnForm(Of FmAddTab7)(
+                                                OnDialog(Of FmAddTab7)(
                                                     Sub(A7)
                                                         For Each M As String In Members
                                                             A7.LBList.SetItemChecked(A7.LBList.Items.IndexOf(M), True)
@@ -419,16 +400,16 @@ Public Class SearchJobsTests
         Open(Master:=True)
         Try
             Dim Messages As New List(Of String)
-            OnForm(Of FmMaintainTabs)(
+            OnDialog(Of FmMaintainTabs)(
                 Sub(M)
-                    OnForm(Of FMTabName)(
+                    OnDialog(Of FMTabName)(
                         Sub(N)
                             N.EnTabName.Text = "Neck Tab"
                             N.EnDescription.Text = "Neck exercises"
-                            OnForm(Of FmTabFilter)(
+                            OnDialog(Of FmTabFilter)(
                                 Sub(TF)
                                     ClickBox(TF, "CBCervical")
-                                    OnForm(Of FmTabCriteria)(
+                                    OnDialog(Of FmTabCriteria)(
                                         Sub(TC)
                                             Tick(TC, "CBStretch", "CBActive")
                                             TC.PBDone.PerformClick()
@@ -439,7 +420,7 @@ Public Class SearchJobsTests
                         End Sub)
                     M.PBAdd.PerformClick()
                     M.LBTabs.SelectedItem = "Neck Tab"
-                    OnForm(Of FMTabName)(
+                    OnDialog(Of FMTabName)(
                         Sub(N)
                             N.EnTabName.Text = "Neck Exercises"
                             N.PBOK.PerformClick()
@@ -462,7 +443,7 @@ Public Class SearchJobsTests
             Press(P, "PBSearch38")
             Assert.Equal({"Neck Stretch"}, Names(Find(P, "LBSearch38")))
 
-            OnForm(Of FmMaintainTabs)(
+            OnDialog(Of FmMaintainTabs)(
                 Sub(M)
                     M.LBTabs.SelectedItem = "Neck Exercises"
                     Messages = Said(AddressOf M.PBDelete.PerformClick, "Yes")
@@ -542,7 +523,7 @@ Public Class SearchJobsTests
         Open()
         Try
             Dim Selected As Object = Nothing
-            OnForm(Of FmShowTabs)(
+            OnDialog(Of FmShowTabs)(
                 Sub(S)
                     S.LBTabs.SetItemChecked(S.LBTabs.Items.IndexOf("Functional Arms"), False)
                     S.LBTabs.SelectedItem = "Body Area"
@@ -584,15 +565,17 @@ Public Class SearchJobsTests
         Open("B")
         Try
             Dim Listed As String() = Nothing
-            OnForm(Of FmShowTabs)(
+            OnDialog(Of FmShowTabs)(
                 Sub(S)
                     Listed = S.LBTabs.Items.Cast(Of String).ToArray()
                     S.LBTabs.SetItemChecked(S.LBTabs.Items.IndexOf("Biofreeze® Info"), False)
+                    S.LBTabs.SelectedItem = "Thera-Band® Info"
+                    S.PBUp.PerformClick()
                     S.PBOk.PerformClick()
                 End Sub)
             Said(AddressOf FBase.ABShowTabs.PerformClick)
             Assert.Contains("Client Reimbursement", Listed)
-            Assert.DoesNotContain("Biofreeze® Info", Titles())
+            Assert.Equal({"Client Reimbursement", "Thera-Band® Info", "Protocols"}, Titles().Take(3))
         Finally
             Done()
         End Try

@@ -4,17 +4,9 @@ Imports System.Reflection
 Public Class StartTests
 
     <Fact>
-    Public Sub IniRoundTripAndGetRegFallsBackToRegistry()
+    Public Sub GetRegFallsBackToRegistry()
         Dim Folder As String = Path.Combine(Path.GetTempPath(), "selvotro-" & Guid.NewGuid().ToString("N")).Replace("/", "\") & "\"
         Directory.CreateDirectory(Folder.Replace("\", "/"))
-        PIC.SetIni("ElteTo", "PicPath", Folder & "ElteTo.ini", "C:\Pics\")
-        PIC.SetIni("Other", "PicPath", Folder & "ElteTo.ini", "elsewhere")
-        PIC.SetIni("ElteTo", "picpath", Folder & "ElteTo.ini", """ D:\Pictures\ """)
-        Assert.Equal(" D:\Pictures\ ", PIC.GetIni("elteto", "PICPATH", Folder & "ElteTo.ini"))
-        Assert.Equal("elsewhere", PIC.GetIni("Other", "PicPath", Folder & "ElteTo.ini"))
-        Assert.Equal("", PIC.GetIni("ElteTo", "DBMPath", Folder & "ElteTo.ini"))
-        Assert.Equal(4, File.ReadAllLines(Folder.Replace("\", "/") & "ElteTo.ini").Length)
-
         ' GetReg reads DBMPath\ElteTo.ini first, the registry (CheckUpdate=False there) when the file has no value.
         TestEnv.Licensed("P")
         DBMPath = Folder

@@ -1,6 +1,8 @@
 ' Shared set-up of the tests: a fresh database made from the schema script the program ships, in a
 ' temporary folder the program's globals point at, and the state a licensed start leaves behind.
 ' The program keeps its state in globals, so tests run one at a time.
+Imports System.Linq
+
 <Assembly: CollectionBehavior(DisableTestParallelization:=True)>
 
 Public Module TestEnv
@@ -86,5 +88,48 @@ Public Module TestEnv
     ''' <summary>Calls the protected event method Method (OnClick, OnMouseDown, ...) of Target with Args.</summary>
     Public Sub Raise(ByVal Target As Object, ByVal Method As String, ByVal Args As Object)
         Target.GetType().GetMethod(Method, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Target, {Args})
+    End Sub
+
+    ''' <summary>The rows of a query, each row's fields joined by "|".</summary>
+    Public Function Rows(ByVal SQL As String) As String()
+        Dim RS As New CADORecordset
+        RS.Open(SQL, DB, "", False)
+        Rows = RS.DataTable.Rows.Cast(Of DataRow)().Select(Function(R) String.Join("|", R.ItemArray)).ToArray()
+        RS.Close()
+    End Function
+
+    Private ReadOnly Pending As New List(Of System.Windows.Forms.Timer)
+
+    ''' <summary>
+    ''' Acts on the next shown form of type T (and type name Named) that opens; a timer each, as
+    ''' Mono ticks no timer whose tick waits on a dialog. Forget drops those whose form never came.
+    ''' </summary>
+    Public Sub OnDialog(Of T As Form)(ByVal Act As Action(Of T), Optional ByVal Named As String = Nothing)
+        Dim Timer As New System.Windows.Forms.Timer With {.Interval = 100}
+        AddHandler Timer.Tick, Sub()
+                                   Dim F As T = Application.OpenForms.OfType(Of T)().FirstOrDefault(Function(O) O.Visible AndAlso (Named Is Nothing OrElse O.GetType().Name = Named))
+                                   If F Is Nothing Then Exit Sub
+                                   Pending.Remove(Timer)
+                                   Timer.Dispose()
+                                   Act(F)
+                               End Sub
+        Pending.Add(Timer)
+        Timer.Start()
+    End Sub
+
+    ''' <summary>Drops the OnDialog timers whose form never came.</summary>
+    Public Sub Forget()
+        Pending.ForEach(Sub(T) T.Dispose())
+        Pending.Clear()
+    End Sub
+
+    ''' <summary>Ends a test: the main window and the database close, Folder (when given) goes.</summary>
+    Public Sub Done(Optional ByVal Folder As String = Nothing)
+        Forget()
+        If FBase IsNot Nothing Then FBase.Dispose()
+        HL7 = Nothing
+        GlobalMaster = False
+        DB.Close()
+        If Folder IsNot Nothing Then Directory.Delete(Folder, True)
     End Sub
 End Module

@@ -61,13 +61,6 @@ Public Class TopicProtocolJobsTests
         DC.Execute("Update Protocol Set Comment = 'Go slowly.' where Protocol_Counter = " & N)
     End Sub
 
-    Private Shared Function Rows(ByVal Sql As String) As String()
-        Dim RS As New CADORecordset
-        RS.Open(Sql, DB, "", False)
-        Rows = RS.DataTable.Rows.Cast(Of DataRow)().Select(Function(R) String.Join("|", R.ItemArray.Select(Function(V) V.ToString()))).ToArray()
-        RS.Close()
-    End Function
-
     Private Shared Function Items(ByVal LB As ListBox) As String()
         Return LB.Items.Cast(Of Object)().Select(Function(O) O.ToString()).ToArray()
     End Function
@@ -285,7 +278,7 @@ Public Class TopicProtocolJobsTests
         Exercise(1, "Neck Stretch", "Stretch_Flag")
         Exercise(3, "Wall Push", "Resisted_Flag")
         KneeCare()
-        Protocol(1, "1/2/2020", 1, 0)
+        Protocol(1, "1/2/2020", 1)
         Dim Edited As String() = Nothing
         Through(Dialog(New FmProt1 With {.ProtNum = 1}),
                 [On](Of FmProt1)(Sub(F) F.PBExer.PerformClick()),
@@ -296,6 +289,12 @@ Public Class TopicProtocolJobsTests
                                      Click(Find(TP, "LBSearch12"), "OnDoubleClick")
                                      F.LBSelect.SelectedIndex = 1
                                      F.PBUp.PerformClick()
+                                     ' The topic from the editor's own Ed. Topics tab.
+                                     F.TB.SelectedTab = F.TB.TabPages.Cast(Of TabPage)().First(Function(P) P.Text.Trim() = "Ed. Topics")
+                                     Click(Find(F.TB.SelectedTab, "CB10"))
+                                     Dim Topics As ListBox = F.TB.SelectedTab.Controls.OfType(Of ListBox)().Single()
+                                     Topics.SelectedIndex = 0
+                                     Click(Topics, "OnDoubleClick")
                                      Edited = Items(F.LBSelect)
                                      F.PBOk.PerformClick()
                                  End Sub),
@@ -378,12 +377,16 @@ Public Class TopicProtocolJobsTests
         Exercise(2, "Wall Push", "Resisted_Flag")
         Protocol(1, "1/1/1900", 1, 2)
         Protocol(2, "1/1/1900", 2)
+        Protocol(3, "1/1/1900", 1)
+        Protocol(4, "1/1/1900", 2)
         DB.Close()
         File.Copy(Folder & "velviza4.mdb", Folder & "backup/velviza4.mdb")
         DB.Open()
-        ' The user changed protocol 1; protocol 2 is as shipped.
+        ' The user changed protocol 1 and deleted 3 and 4; protocol 2 is as shipped.
         DC.Execute("Update Exercise Set Exercise_Description = 'Mine', Update_Date = #1/2/2020# where Exercise_Counter = 1 and Exercise_Code = 'P'")
         DC.Execute("Delete from Protocol where Protocol_Counter = 1 and Exercise_Seq = 1")
+        DC.Execute("Delete from Exercise where Exercise_Counter > 2 and Exercise_Code = 'P'")
+        DC.Execute("Delete from Protocol where Protocol_Counter > 2")
         Dim Listed As String() = Nothing
         Dim Said As List(Of String) = Through(AddressOf FBase.ABRestoreProt.PerformClick,
                 [On](Of FmEPRestore)(Sub(F)
@@ -392,15 +395,17 @@ Public Class TopicProtocolJobsTests
                                      End Sub),
                 Press("OK"),
                 [On](Of FmEPRestore)(Sub(F)
-                                         F.LBList.SetSelected(0, True)
+                                         For I As Integer = 0 To F.LBList.Items.Count - 1
+                                             F.LBList.SetSelected(I, True)
+                                         Next
                                          F.PBRestore.PerformClick()
                                      End Sub),
                 Press("Yes"),
                 Press("OK"))
-        Assert.Equal({"Knee rehab - Mine"}, Listed)
+        Assert.Equal({"Knee rehab - Mine", "Knee rehab - After surgery", "Knee rehab - After surgery"}, Listed)
         Assert.Equal({"You must select at least one protocol in order to restore.", "All selected information will be overwritten with the orginal information.  Are you sure you wish to continue?", "Successfully restored data."}, Said)
-        Assert.Equal({"1|After surgery", "2|After surgery"}, Rows("Select Exercise_Counter, Exercise_Description from Exercise where Exercise_Code = 'P' order by 1"))
-        Assert.Equal({"1|1|0", "1|2|1", "2|2|0"}, Rows("Select Protocol_Counter, Exercise_Counter, Exercise_Seq from Protocol order by 1, 3"))
+        Assert.Equal({"1|After surgery", "2|After surgery", "3|After surgery", "4|After surgery"}, Rows("Select Exercise_Counter, Exercise_Description from Exercise where Exercise_Code = 'P' order by 1"))
+        Assert.Equal({"1|1|0", "1|2|1", "2|2|0", "3|1|0", "4|2|0"}, Rows("Select Protocol_Counter, Exercise_Counter, Exercise_Seq from Protocol order by 1, 3"))
         FBase.Dispose()
     End Sub
 

@@ -241,33 +241,11 @@ Namespace TXTextControl
         End Sub
     End Class
 
-    ' An inch ruler over the text.
+    ' The ruler over the text: an empty bar.
     Public Class RulerBar
         Inherits Control
-        Private Editor As TextControl
-
-        Public Sub New()
-            SetStyle(ControlStyles.OptimizedDoubleBuffer Or ControlStyles.ResizeRedraw, True)
-            BackColor = Color.White
-        End Sub
 
         Friend Sub Attach(ByVal editor As TextControl)
-            Me.Editor = editor
-            Invalidate()
-        End Sub
-
-        Protected Overrides Sub OnPaint(ByVal e As PaintEventArgs)
-            Dim Zoom As Single = If(Editor Is Nothing, 1.0F, Editor.ZoomFactor / 100.0F)
-            Dim Step8 As Single = 96.0F / 8 * Zoom
-            Dim I As Integer = 0
-            Do While I * Step8 < Width
-                Dim X As Single = I * Step8
-                Dim H As Integer = If(I Mod 8 = 0, Height \ 2, If(I Mod 4 = 0, Height \ 3, Height \ 5))
-                e.Graphics.DrawLine(Pens.Black, X, Height - H, X, Height)
-                If I Mod 8 = 0 AndAlso I > 0 Then e.Graphics.DrawString(CStr(I \ 8), Font, Brushes.Black, X + 1, 0)
-                I += 1
-            Loop
-            e.Graphics.DrawLine(Pens.Gray, 0, Height - 1, Width, Height - 1)
         End Sub
     End Class
 
@@ -358,7 +336,6 @@ Namespace TXTextControl
                 For Each Img As Image In Images.List
                     PlaceBox(Img)
                 Next
-                If mRulerBar IsNot Nothing Then mRulerBar.Invalidate()
             End Set
         End Property
 
