@@ -292,15 +292,16 @@ Public Class ClientJobsTests
         Next
         SetReg("Kindred", "True")
         Dim Listed As String() = Nothing
+        ' The facility number asked for as the log opens; changing a date lists its entries.
         OnDialog(Of Form)(Sub(Box)
                               Box.Controls.OfType(Of TextBox)().First().Text = "1234"
                               Box.Controls.OfType(Of Button)().First(Function(B) B.Text = "OK").PerformClick()
+                              OnDialog(Of FmActivity)(Sub(F)
+                                                          F.EnStart.Value = F.EnStart.Value.AddDays(-1)
+                                                          Listed = F.LBActivity.Items.Cast(Of String)().ToArray()
+                                                          F.Close()
+                                                      End Sub)
                           End Sub, "Form")
-        OnDialog(Of FmActivity)(Sub(F)
-                                    F.EnStart.Value = F.EnStart.Value.AddDays(-1)
-                                    Listed = F.LBActivity.Items.Cast(Of String)().ToArray()
-                                    F.Close()
-                                End Sub)
         FBase.ABActivityLog.PerformClick()
 
         Assert.Single(Listed)
