@@ -291,7 +291,7 @@ Public Class ClientJobsTests
             Audit.Add("Program saved at " & Office & ".")
         Next
         SetReg("Kindred", "True")
-        Dim Listed As String() = Nothing
+        Dim Listed As String() = Nothing, Lines As List(Of String) = Nothing
         ' The facility number asked for as the log opens; changing a date lists its entries.
         OnDialog(Of Form)(Sub(Box)
                               Box.Controls.OfType(Of TextBox)().First().Text = "1234"
@@ -299,6 +299,7 @@ Public Class ClientJobsTests
                               OnDialog(Of FmActivity)(Sub(F)
                                                           F.EnStart.Value = F.EnStart.Value.AddDays(-1)
                                                           Listed = F.LBActivity.Items.Cast(Of String)().ToArray()
+                                                          Lines = PreviewLines(AddressOf F.PBView.PerformClick)
                                                           F.Close()
                                                       End Sub)
                           End Sub, "Form")
@@ -306,6 +307,8 @@ Public Class ClientJobsTests
 
         Assert.Single(Listed)
         Assert.EndsWith(" - Program saved at 1234.", Listed(0))
+        Assert.Contains(Lines, Function(L) L.EndsWith(" Program saved at 1234."))
+        Assert.DoesNotContain(Lines, Function(L) L.Contains("5678"))
         FBase.Dispose()
     End Sub
 
