@@ -104,10 +104,7 @@ Public Class ClientJobsTests
         ' The topic Knee care, picked from the Ed. Topics tab into the program.
         DC.Execute("Insert into Standard_Text (Text_Counter, Language_Code, Description, FileName, Orthopedics_Flag) Values (7, 0, 'Knee care', 'PE00007', True)")
         FBase.CTabs.SetTab("Ed. Topics")
-        Raise(Find(FBase.TBMain.SelectedTab, "CB10"), "OnClick", EventArgs.Empty)
-        Dim Topics As ListBox = FBase.TBMain.SelectedTab.Controls.OfType(Of ListBox)().Single()
-        Topics.SelectedIndex = 0
-        DoubleClick(Topics)
+        PickTopic(FBase.TBMain.SelectedTab)
         SaveProgram("Smith", "Wall", "Heel")
         DC.Execute("Update History_Detail Set Sets = 3, Repetitions = 12 where Exercise_Counter = 2")
         Dim TR As TreeView = SearchClient("Smith")

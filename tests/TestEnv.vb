@@ -90,6 +90,14 @@ Public Module TestEnv
         Target.GetType().GetMethod(Method, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Target, {Args})
     End Sub
 
+    ''' <summary>On an Ed. Topics tab page: ticks Orthopedics and double-clicks the first topic listed into the program.</summary>
+    Public Sub PickTopic(ByVal Page As TabPage)
+        Raise(Find(Page, "CB10"), "OnClick", EventArgs.Empty)
+        Dim Topics As ListBox = Page.Controls.OfType(Of ListBox)().Single()
+        Topics.SelectedIndex = 0
+        Raise(Topics, "OnDoubleClick", EventArgs.Empty)
+    End Sub
+
     ''' <summary>The rows of a query, each row's fields joined by "|".</summary>
     Public Function Rows(ByVal SQL As String) As String()
         Dim RS As New CADORecordset

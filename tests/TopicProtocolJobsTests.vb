@@ -291,10 +291,7 @@ Public Class TopicProtocolJobsTests
                                      F.PBUp.PerformClick()
                                      ' The topic from the editor's own Ed. Topics tab.
                                      F.TB.SelectedTab = F.TB.TabPages.Cast(Of TabPage)().First(Function(P) P.Text.Trim() = "Ed. Topics")
-                                     Click(Find(F.TB.SelectedTab, "CB10"))
-                                     Dim Topics As ListBox = F.TB.SelectedTab.Controls.OfType(Of ListBox)().Single()
-                                     Topics.SelectedIndex = 0
-                                     Click(Topics, "OnDoubleClick")
+                                     PickTopic(F.TB.SelectedTab)
                                      Edited = Items(F.LBSelect)
                                      F.PBOk.PerformClick()
                                  End Sub),
