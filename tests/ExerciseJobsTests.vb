@@ -246,6 +246,35 @@ Public Class ExerciseJobsTests
         Assert.Equal("View/Edit Exercise - Standing hamstring stretch", V.Text)
     End Sub
 
+    ' A Matrix site's MASTER office moves an exercise up its facility tree from the criteria screen.
+    <Fact>
+    Public Sub PromoteMovesAnExerciseUpTheFacilityTree()
+        SetReg("Matrix", "True")
+        Facilities()
+        Library(5, "Hamstring stretch")
+        DC.Execute("Update Exercise Set Office_Code = 'EAST' where Exercise_Counter = 5")
+        Dim Offices As New List(Of String)
+        Answering(Sub() View(5).ShowDialog(),
+                  Sub(F As FmView)
+                      F.PBCriteria.PerformClick()
+                      F.PBCancel.PerformClick()
+                  End Sub,
+                  Sub(F As FmCriteria)
+                      Offices.Add(F.EnOffice.Text)
+                      F.PBPromote.PerformClick()
+                      Offices.Add(Value("Select Office_Code from Exercise where Exercise_Counter = 5"))
+                      F.PBPromote.PerformClick()
+                      Offices.Add(F.EnOffice.Text)
+                      F.PBPromote.PerformClick()
+                      F.EnOffice.Text = "EAST"
+                      F.PBPromoteTop.PerformClick()
+                      Offices.Add(F.EnOffice.Text)
+                      F.PBCancel.PerformClick()
+                  End Sub, "OK")
+        Assert.Equal({"EAST", "REGION", "CORP", "CORP"}, Offices)
+        Assert.Equal({"You are already at the top."}, Shown)
+    End Sub
+
     <Fact>
     Public Sub PictureDrawnOnAndBandDeletedIsSaved()
         Library(5, "Hamstring stretch")

@@ -175,14 +175,21 @@ Public Class SearchJobsTests
         Open()
         SetReg("Matrix", "True")
         SetReg("Office", "EAST")
+        Facilities()
         Ex(6, "Clinic Stretch", "Stretch_Flag")
+        Ex(7, "Region Stretch", "Stretch_Flag")
         DC.Execute("Update Exercise Set Office_Code = 'EAST' where Exercise_Counter = 6")
+        DC.Execute("Update Exercise Set Office_Code = 'REGION' where Exercise_Counter = 7")
         Try
             Dim P As TabPage = Tab("All")
             Tick(P, "CBStretch")
             Press(P, "PBSearch-5")
-            Assert.Equal({"Clinic Stretch", "Hamstring Stretch", "Neck Stretch"}, Names(Find(P, "LBSearch-5")))
+            Assert.Equal({"Clinic Stretch", "Hamstring Stretch", "Neck Stretch", "Region Stretch"}, Names(Find(P, "LBSearch-5")))
             FBase.ABClinic.PerformClick()
+            Press(P, "PBSearch-5")
+            Assert.Equal({"Hamstring Stretch", "Neck Stretch", "Region Stretch"}, Names(Find(P, "LBSearch-5")))
+            ' Professional adds the offices above the clinic.
+            FBase.ABProfessional.PerformClick()
             Press(P, "PBSearch-5")
             Assert.Equal({"Hamstring Stretch", "Neck Stretch"}, Names(Find(P, "LBSearch-5")))
         Finally

@@ -61,6 +61,30 @@ Public Class StartTests
         End Try
     End Sub
 
+    ' A Matrix start, once the licence is accepted, opens the site's database VelviZa3 and finds the
+    ' user's facility by the session's logon.
+    <Fact>
+    Public Sub MatrixStartNamesTheUsersFacilityAndOffice()
+        Dim Folder As String = Fresh()
+        Facilities()
+        DC.Execute("Insert into Associate (AssocId, FacilityId, UserLogon) Values (7, 3, '" & Environment.UserName & "')")
+        DC.Execute("Insert into AssocRights (AssocId, AssocCode) Values (7, 'm')")
+        DB.Close()
+        File.Move(Folder & "velviza4.mdb", Folder & "VelviZa3.mdb")
+        SetReg("Office", "EAST")
+        SetReg("MatrixDSN", "matrix")
+        Dim F As New FmStart
+        F.Timer1.Enabled = False
+        Try
+            GetType(FmStart).GetMethod("GetMatrixInfo", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(F, Nothing)
+            Assert.Equal("Exercise Pro V5 - East Clinic", Security.Title)
+            Assert.Equal("MASTER", GetReg("Office", ""))
+        Finally
+            F.Dispose()
+            Done(Folder)
+        End Try
+    End Sub
+
     Private Function FieldOf(ByVal O As Object, ByVal Name As String) As Object
         Return O.GetType().GetField(Name, BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(O)
     End Function

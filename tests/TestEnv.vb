@@ -98,6 +98,13 @@ Public Module TestEnv
         Raise(Topics, "OnDoubleClick", EventArgs.Empty)
     End Sub
 
+    ''' <summary>A Matrix site's facility tree in the open database: EAST (East Clinic) under REGION under CORP, the top.</summary>
+    Public Sub Facilities()
+        DC.Execute("Insert into Facility (FacilityId, FacilityName, GarvizaCode, ParentId) Values (1, 'Corporate', 'CORP', Null)")
+        DC.Execute("Insert into Facility (FacilityId, FacilityName, GarvizaCode, ParentId) Values (2, 'Region', 'REGION', 1)")
+        DC.Execute("Insert into Facility (FacilityId, FacilityName, GarvizaCode, ParentId) Values (3, 'East Clinic', 'EAST', 2)")
+    End Sub
+
     ''' <summary>The rows of a query, each row's fields joined by "|".</summary>
     Public Function Rows(ByVal SQL As String) As String()
         Dim RS As New CADORecordset

@@ -381,6 +381,25 @@ CREATE TABLE Client (
 );
 CREATE TABLE dbo_exercise (Exercise_Counter INT, HasVideo YESNO NOT NULL DEFAULT 0);
 
+-- A Matrix site's facility tree (ParentId empty at the top) and the users with their facility and
+-- rights (AssocCode M = MASTER, A = ADMIN), read from its SQL Server database VelviZa3; the site
+-- fills them.
+CREATE TABLE Facility (
+  FacilityId INT NOT NULL CONSTRAINT PK_Facility PRIMARY KEY,
+  FacilityName TEXT(255) COLLATE NOCASE,
+  GarvizaCode TEXT(50) COLLATE NOCASE,
+  ParentId INT
+);
+CREATE TABLE Associate (
+  AssocId INT NOT NULL CONSTRAINT PK_Associate PRIMARY KEY,
+  FacilityId INT NOT NULL,
+  UserLogon TEXT(255) COLLATE NOCASE
+);
+CREATE TABLE AssocRights (
+  AssocId INT NOT NULL,
+  AssocCode TEXT(1) COLLATE NOCASE
+);
+
 -- Seed rows: the plainest ones each edition's start and jobs read. Yes/No values are -1/0.
 
 -- Lists: 0 the sub lists, 6 weight units, 7 time units (Conversion divides a time into seconds),
