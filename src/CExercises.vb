@@ -62,6 +62,7 @@ Public Class CExercises
         New_Exs.Office_Code = Office_Code
         New_Exs.Email = Email
         New_Exs.ClientId = ClientId
+        New_Exs.ClientGuid = ClientGuid
         ' Each item is cloned, so the copy shares no item objects with this list.
         For X = 0 To List.Count - 1
             New_Exs.List.Add(List.Item(X).Clone)
@@ -300,7 +301,7 @@ Public Class CExercises
                     Fm.Weight = List.Item(Z).Weight
                     Fm.ShowDialog()
                     LastAnswer = Fm.msgAnswer
-                    If Left(LastAnswer, 1) = "C" Then Return False
+                    If Left(LastAnswer, 1) = "C" Then Fm.Dispose() : Return False
                     ' Only an answer starting with "A" records the code. Once 60 codes are
                     ' held, further exercises are still asked but are no longer recorded.
                     If Left(LastAnswer, 1) = "A" And Y < 60 Then
@@ -312,6 +313,7 @@ Public Class CExercises
                     ' Example: "A10" gives weight "10".
                     List.Item(Z).Weight = Right(LastAnswer, Len(LastAnswer) - 1)
                     List.Item(Z).Weight_Units = Fm.Weight_Units
+                    Fm.Dispose()
                 End If
             End If
         Next
@@ -481,6 +483,8 @@ Public Class CExercises
             Debug.WriteLine(ex.Message)
             WriteEvent("CExercises.SaveHistory: " & ex.Message)
             MsgBox("Error in Save History - " & ex.Message, MsgBoxStyle.OkOnly, Security.Title)
+            DTrans.Rollback()
+            Return 0
         End Try
 
         ' Each item is saved with its list index as its position, in the same transaction as
@@ -511,6 +515,9 @@ Public Class CExercises
         Try
             DTrans.Commit()
         Catch ex As Exception
+            WriteEvent("CExercises.SaveHistory: " & ex.Message)
+            MsgBox("Error in Save History - " & ex.Message, MsgBoxStyle.OkOnly, Security.Title)
+            Return 0
         End Try
 
         ' Returns one more than the key just written.
@@ -559,6 +566,7 @@ Public Class CExercises
             End If
             Ds.MoveNext()
         Loop
+        Ds.Close()
 
     End Sub
     Public Sub PrintTopics(ByRef Tx As TXTextControl.TextControl)
