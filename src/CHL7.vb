@@ -52,8 +52,8 @@ Public Class CHL7
         Dim sMsg, FullPath As String
         Dim OutStream As StreamWriter
         FullPath = GetReg("SaveHL7Directory", "")
-        ' An empty setting makes Substring throw here, outside the Try; "C:\HL7" becomes
-        ' "C:\HL7\".
+        ' An empty setting means no HL7 output; "C:\HL7" becomes "C:\HL7\".
+        If FullPath = "" Then Exit Sub
         If FullPath.Substring(FullPath.Length - 1) <> "\" Then
             FullPath += "\"
         End If
@@ -63,7 +63,7 @@ Public Class CHL7
             OutStream = New StreamWriter(FullPath, False)
             ' Field positions come from counted pipes; adding or removing one shifts later fields
             ' for the receiver.
-            sMsg = "MSH|^~\&||^" & PracticeId & "|||20100105||ORU^R01|1|P|2.3|"
+            sMsg = "MSH|^~\&||^" & PracticeId & "|||" & Now.ToString("yyyyMMdd", System.Globalization.CultureInfo.InvariantCulture) & "||ORU^R01|1|P|2.3|"
             OutStream.WriteLine(sMsg)
             sMsg = "PID|||" & PatientId & "||" & PatientLastName & "^" & PatientFirstName & "||" & PatientDOB
             OutStream.WriteLine(sMsg)
@@ -75,6 +75,7 @@ Public Class CHL7
             OutStream.Close()
         Catch
             Debug.WriteLine("Error in HL7 GenerateMsg")
+            MsgBox("Error in HL7 GenerateMsg - " & Err.Description, MsgBoxStyle.OkOnly, Security.Title)
         End Try
     End Sub
 End Class

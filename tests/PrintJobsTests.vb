@@ -315,6 +315,7 @@ Public Class PrintJobsTests
             Assert.Equal(Format(Now, "yyyyMMdd") & "2Pat Printjob.pdf", Path.GetFileName(Pdf))
             Assert.Contains("Issued by: Dana Lee", ReportTests.PdfText(Pdf))
             Dim Msg As String() = File.ReadAllLines(Path.Combine(Folder, "NextGenMsg.txt"))
+            Assert.Equal("MSH|^~\&||^P1|||" & Format(Now, "yyyyMMdd") & "||ORU^R01|1|P|2.3|", Msg(0))
             Assert.Equal("PID|||77||Printjob^Pat||19700101", Msg(1))
             Assert.Equal("OBX|1|RP|||" & Folder & "\" & Path.GetFileName(Pdf) & "^^AP^PDF", Msg(3))
             Assert.Single(Rows("Select History_Key from History"))
