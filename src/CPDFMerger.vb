@@ -51,6 +51,6 @@ Public NotInheritable Class CPdfMerger
             document.Close()
         End Try
 
-        Return stream.GetBuffer()
+        Return stream.ToArray()
     End Function
 End Class
