@@ -120,7 +120,7 @@ Public Class CPicSelect
             Rows = CShort(PerPage \ 3)
         Else 'Per page = 24
             Cols = 6
-            Rows = CShort(PerPage \ 2)
+            Rows = CShort(PerPage \ 6)
         End If
     End Sub
 
@@ -268,6 +268,7 @@ Public Class CPicSelect
 
                     L_font = New Font("Arial", 8)
                     Grf.DrawString(Exercises.GetTopic(CShort(CInt(Img.Tag))).Description, L_font, Brushes.Black, bounds)
+                    L_font.Dispose()
                     Img.Image = M
                     Grf.Dispose()
                     TTip.SetToolTip(Img, Exercises.GetTopic(CShort(CInt(Img.Tag))).Description)
@@ -628,6 +629,7 @@ Public Class CPicSelect
         P = TB.SelectedTab.PointToClient(P)
         To_Exercise = GetExercise(P.X, P.Y, TB.SelectedTab)
         If e.Data.GetData(DataFormats.Text).ToString.Substring(0, 1) = "M" Then
+            If Not Short.TryParse(e.Data.GetData(DataFormats.Text).ToString.Substring(1), Fr_Exercise) Then Exit Sub
             'From the picture list - change the order of stuff
             Fr_Exercise = CShort(CInt(e.Data.GetData(DataFormats.Text).ToString.Substring(1)))
 
@@ -675,8 +677,11 @@ Public Class CPicSelect
                     End If
                 End If
             End If
+            ' BuildPage opens the page holding Pos - 1, so a move to a lower index or an insert passes the next slot.
+            If To_Exercise <> -1 And To_Exercise < Fr_Exercise Then To_Exercise += 1S
         Else
             FBase.CTabs2.MoveSearchRow(e.Data.GetData(DataFormats.Text).ToString, To_Exercise)
+            If To_Exercise <> -1 Then To_Exercise += 1S
         End If
         ' Rebuilds the tabs and opens the page of the target. A -1 target goes to the last page.
         BuildPage(To_Exercise)
