@@ -211,8 +211,10 @@ Public Class CRptSettings
             rpt.Exercises = Exercises
             ' Runs after the picture chart, so turning Pictures off here comes after that chart is
             ' already built.
+            Dim pics As Boolean = Pictures
             rpt.rptSettings.Pictures = False
             InsertPages(Page, rptCombined, rpt)
+            Pictures = pics
         End If
         If rptSite = True Then
             rpt = New rptSite
@@ -278,7 +280,7 @@ Public Class CRptSettings
         Catch
             S = GetSetting("Management Maker", "ManagementMaker", "PicPath", "")
             If System.IO.File.Exists(S & Logo) Then
-                System.IO.File.Copy(S & Logo, PicPath & Logo)
+                If Not System.IO.File.Exists(PicPath & Logo) Then System.IO.File.Copy(S & Logo, PicPath & Logo)
                 Try
                     img = pic.Load(PicPath & Logo)
                 Catch ex As Exception
@@ -394,10 +396,12 @@ Public Class CRptSettings
         Dim i As Integer = 0
 
         ' Three copies of the text at y = 250, 500 and 750, using em size 100 and regular style.
+        Dim ff As New FontFamily("Arial")
         Do Until i > 2
-            p.AddString("Student Use Only", New FontFamily("Arial"), 0, 100, New Point(1, (i + 1) * 250), StringFormat.GenericTypographic)
+            p.AddString("Student Use Only", ff, 0, 100, New Point(1, (i + 1) * 250), StringFormat.GenericTypographic)
             i += 1
         Loop
+        ff.Dispose()
 
         If CP.Orientation = DataDynamics.ActiveReports.Document.PageOrientation.Landscape Then
             ' 100 pixels per inch of an 11 x 8.5 inch page, matching the size passed to DrawImage
@@ -419,7 +423,11 @@ Public Class CRptSettings
         g.RotateTransform(-45)
         g.SmoothingMode = Drawing2D.SmoothingMode.HighQuality
         ' Only the outline is drawn, in gray, so page content stays readable under it.
-        g.DrawPath(New System.Drawing.Pen(System.Drawing.Color.Gray, 1), p)
+        Dim Pn As New System.Drawing.Pen(System.Drawing.Color.Gray, 1)
+        g.DrawPath(Pn, p)
+        Pn.Dispose()
+        g.Dispose()
+        p.Dispose()
 
         If CP.Orientation = DataDynamics.ActiveReports.Document.PageOrientation.Landscape Then
             ' Stretches the bitmap over the whole page, in inches.
@@ -455,13 +463,14 @@ Public Class CRptSettings
         rptPicSummary2 = False
         rptPicSummary3 = False
         rptFrequency = False
+        rptActivity = False
     End Sub
     Public Function HasReport() As Boolean
         ' Lists the same flags as ResetReports and GetReport.
         If rptExercises1 Or rptExercises2 Or rptExercises3 Or rptExercises4 Or rptExercises6 Or rptExercises9 Or _
             rptExercises12 Or rptExercises40 Or rptAerobics Or rptDateGrid Or rptChartPic Or rptChart Or rptGrid Or _
             rptGridBPM Or rptGridBlank Or rptSite Or rptCover Or rptClientHistory Or rptSummary Or rptPicSummary Or _
-            rptPicSummary2 Or rptPicSummary3 Or rptFrequency Then Return True Else Return False
+            rptPicSummary2 Or rptPicSummary3 Or rptFrequency Or rptActivity Then Return True Else Return False
 
     End Function
 
