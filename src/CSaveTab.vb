@@ -57,8 +57,8 @@ Public Class CSaveTab
                             S = S.Remove(InStr(S, strField) - 1, Len(strField) + 9)
                         End If
                     End If
-                    strField = ""
                 End If
+                strField = ""
             End If
         Next
         Return S
