@@ -91,6 +91,11 @@ Public Class CSearchDropDown
             RS2.MoveNext()
         Loop
 
+        If TmpMax + SystemInformation.VerticalScrollBarWidth > ComboBox1.Width Then
+            ComboBox1.Width = TmpMax + SystemInformation.VerticalScrollBarWidth
+        End If
+        G.Dispose()
+
         ComboBox1.SelectedIndex = 0
 
         RS2.Close()
