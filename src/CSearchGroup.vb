@@ -68,7 +68,7 @@ Public Class CSearchGroup
         DRComparer = New DataRowComparer()
         Array.Sort(DR, DRComparer)
 
-        If DR.GetUpperBound(0) = 0 Then
+        If DR.GetUpperBound(0) <= 0 Then
             GetSize.Width = 0
             GetSize.Height = 0
         Else
@@ -99,9 +99,8 @@ Public Class CSearchGroup
             GetSize.Width = MaxL
             GetSize.Height = MaxH
 
-            G.Dispose()
-
         End If
+        G.Dispose()
 
     End Function
 
