@@ -124,12 +124,10 @@ Public Class CTab
             End If
 
         Else
-            ' Thumbnail controls are named "A0" upward. The last two characters give the slot,
-            ' e.g. "A12" gives 12, and "A5" gives "A5", which is not a number, so it falls back to
-            ' the last character, 5. Row = StartCounter + slot, e.g. 18 + 5 = 23. This holds only
-            ' for names up to two digits.
+            ' Thumbnail controls are named "A0" upward. The characters after the "A" give the slot,
+            ' e.g. "A12" gives 12 and "A5" gives 5. Row = StartCounter + slot, e.g. 18 + 5 = 23.
             Dim S As String = sender.SourceControl.Name()
-            S = S.Substring(Len(S) - 2, 2)
+            S = S.Substring(1)
             If Not IsNumber(S) Then S = S.Substring(Len(S) - 1, 1)
             Dim Index As Integer = StartCounter + CInt(S)
             DsExercises.MoveFirst()
@@ -162,7 +160,7 @@ Public Class CTab
             RowId = LB.SelectedIndex
         Else
             Dim S As String = MenuItem.GetContextMenu().SourceControl.Name()
-            S = S.Substring(Len(S) - 2, 2)
+            S = S.Substring(1)
             If Not IsNumber(S) Then S = S.Substring(Len(S) - 1, 1)
             RowId = StartCounter + CInt(S)
         End If
@@ -198,7 +196,7 @@ Public Class CTab
             RowId = LB.SelectedIndex
         Else
             Dim S As String = MenuItem.GetContextMenu().SourceControl.Name()
-            S = S.Substring(Len(S) - 2, 2)
+            S = S.Substring(1)
             If Not IsNumber(S) Then S = S.Substring(Len(S) - 1, 1)
             RowId = StartCounter + CInt(S)
         End If
@@ -249,7 +247,7 @@ Public Class CTab
             RowId = LB.SelectedIndex
         Else
             Dim CtlName As String = MMenuItem.GetContextMenu().SourceControl.Name()
-            CtlName = CtlName.Substring(Len(CtlName) - 2, 2)
+            CtlName = CtlName.Substring(1)
             If Not IsNumber(CtlName) Then CtlName = CtlName.Substring(Len(CtlName) - 1, 1)
             RowId = StartCounter + CInt(CtlName)
         End If
@@ -270,13 +268,20 @@ Public Class CTab
             S = DsExercises.Fields("Exercise_Description").Value
 
             ' This drops the first character of both names and assumes each still starts with the
-            ' "*" added below.
+            ' "*" added below. A null common name (left by a bookmark set on Client History) stays
+            ' null.
             S = S.Substring(1, Len(S) - 1)
             Update = "Update Exercise set Exercise_Description = '" & Replace(S, "'", "''")
 
-            S = DsExercises.Fields("CommonName").Value
-            S = S.Substring(1, Len(S) - 1)
-            Update = Update & "', CommonName = '" & Replace(S, "'", "''") & "' where "
+            Update = Update & "', CommonName = "
+            If IsDBNull(DsExercises.Fields("CommonName").Value) Then
+                Update = Update & "Null"
+            Else
+                S = DsExercises.Fields("CommonName").Value
+                S = S.Substring(1, Len(S) - 1)
+                Update = Update & "'" & Replace(S, "'", "''") & "'"
+            End If
+            Update = Update & " where "
             Update = Update & "Exercise_Counter = " & DsExercises.Fields("Exercise_Counter").Value
             Update = Update & " and Exercise_Code = '" & Replace(DsExercises.Fields("Exercise_Code").Value.ToString, "'", "''") & "'"
 
@@ -982,7 +987,7 @@ Public Class CTab
         SCriteria = "and ("
 
         ' Example: Module0 = 2 and Module1 = 5 give "and (Module2 = -1 or Module5 = -1)". The
-        ' trailing " or " is cut off at the end.
+        ' trailing " or " is cut off at the end. With no module allowed it is "and (False)".
         If Module0 = -1 Then
             For I = 0 To 25
                 ' With no locked module set, every owned module, or every module in demo, is
@@ -997,6 +1002,7 @@ Public Class CTab
             If Module2 <> -1 Then SCriteria = SCriteria & "Module" & Trim(Module2) & " = -1 or "
         End If
 
+        If SCriteria = "and (" Then Return "and (False)"
         ModuleSearchCriteria = SCriteria.Substring(0, Len(SCriteria) - 4) & ")"
 
     End Function
@@ -1237,10 +1243,11 @@ Public Class CTab
             DemoMessage()
         Else
             ' Numeric strings are used as the row index as they are. Otherwise the first character
-            ' is dropped, e.g. "A7" gives 7.
+            ' is dropped, e.g. "A7" gives 7. Other text, e.g. dropped from another program, is
+            ' ignored.
             If IsNumeric(S) Then
                 MoveSearchRow(CInt(S), Location)
-            Else
+            ElseIf IsNumeric(Mid(S, 2)) Then
                 MoveSearchRow(CInt(S.Substring(1, Len(S) - 1)), Location)
             End If
         End If
@@ -1281,7 +1288,11 @@ Public Class CTab
         MoveEx.Repetitions = 0
 
         If NameType = "C" And PIC.DBLen(DsExercises.Fields("CommonName").Value) > 1 Then
-            BForm.LBSelect.Items.Add(DsExercises.Fields("CommonName").Value)
+            If Location = -1 Then
+                BForm.LBSelect.Items.Add(DsExercises.Fields("CommonName").Value)
+            Else
+                BForm.LBSelect.Items.Insert(Location, DsExercises.Fields("CommonName").Value)
+            End If
         Else
             If Location = -1 Then
                 BForm.LBSelect.Items.Add(DsExercises.Fields(0).Value)
@@ -1366,7 +1377,7 @@ ErrorHandler:
             ' 19.
             Index = 1
             Do Until Index = PicCount + 1
-                If ImPic.Item(Index).BorderStyle = 0 Then
+                If ImPic.Item(Index).BorderStyle = 0 And ImPic.Item(Index).Visible Then
                     SelRow = Index + StartCounter - 1 'is what Bookmark needs
                     Exit Do
                 End If
@@ -1434,9 +1445,9 @@ ErrorHandler:
         Dim PicName As String
 
         If e.Button = MouseButtons.Left And e.Clicks = 1 Then
-            ' For "A7" the last two characters are not numeric, so only "7" is used. The drag data
+            ' The slot is the number after the leading "A", e.g. "A7" gives 7. The drag data
             ' is StartCounter + slot.
-            PicName = eventSender.Name.SubString(Len(eventSender.Name) - 2, 2)
+            PicName = eventSender.Name.SubString(1)
             If IsNumeric(PicName) Then
                 eventSender.DoDragDrop(CStr(StartCounter + CInt(PicName)), DragDropEffects.Copy)
             Else
@@ -1468,7 +1479,7 @@ ErrorHandler:
         ' list.
         If e.Button = System.Windows.Forms.MouseButtons.Right Then Exit Sub
 
-        K = eventSender.Name.SubString(Len(eventSender.Name) - 2, 2)
+        K = eventSender.Name.SubString(1)
         If IsNumeric(K) Then
             MoveSearchRow(StartCounter + CInt(K))
         Else
@@ -1484,7 +1495,7 @@ ErrorHandler:
         'This code captures the exercise using the spacebar or the enter key.
         Dim S As String
         If eventArgs.KeyCode = 13 Or eventArgs.KeyCode = 32 Then
-            S = eventSender.Name.SubString(Len(eventSender.Name) - 2, 2)
+            S = eventSender.Name.SubString(1)
 
             If IsNumeric(S) Then
                 MoveSearchRow(StartCounter + CInt(S))
@@ -1613,6 +1624,10 @@ ErrorHandler:
             End Try
 
             If IsDBNull(DsExercises.Fields("Picture").Value) Then
+                PicHeight = ImHeight
+                ImH = ImW
+                ImL = TTop + Countx * (ImHeight + LH) + XCount * (Countx + 1)
+                ImLeft = ImT * ImW + Margin * (ImT + 1) + BR
             ElseIf DsExercises.Fields("Alignment").Value = "H" Then
                 ImH = ImW
                 ' A landscape picture is 5/8 as high as it is wide and centred vertically. For
@@ -1658,6 +1673,8 @@ ErrorHandler:
                         PIC.LoadPic(RPic, PicPath & DsExercises.Fields("Picture").Value & ".cmp")
                     Catch
                     End Try
+                Else
+                    .Image = Nothing
                 End If
 
                 .Visible = True
@@ -1720,9 +1737,10 @@ ErrorHandler:
                             ' and a red frame drawn into the image itself. PBView_Click finds the
                             ' chosen picture by BorderStyle 0, so the two must stay in step.
                             ' Drawing fails when no image is loaded, and that failure is ignored.
-                            Dim cmpgraph As RasterImageGdiPlusGraphicsContainer = im.Image.CreateGdiPlusGraphics
-                            Dim gr As System.Drawing.Graphics = cmpgraph.Graphics
-                            gr.DrawRectangle(System.Drawing.Pens.White, 0, 0, im.Width - 1, im.Height - 1)
+                            Using cmpgraph As RasterImageGdiPlusGraphicsContainer = im.Image.CreateGdiPlusGraphics
+                                Dim gr As System.Drawing.Graphics = cmpgraph.Graphics
+                                gr.DrawRectangle(System.Drawing.Pens.White, 0, 0, im.Width - 1, im.Height - 1)
+                            End Using
                         Catch
                         End Try
 
@@ -1731,18 +1749,23 @@ ErrorHandler:
                     ' BorderStyle 0 is the selection marker that PBView_Click searches for. Only
                     ' one visible picture should carry it.
                     im.BorderStyle = 0
-                    Dim cmpgraph As RasterImageGdiPlusGraphicsContainer = im.Image.CreateGdiPlusGraphics
-                    Dim gr As System.Drawing.Graphics
-                    gr = cmpgraph.Graphics
-                    gr.DrawRectangle(System.Drawing.Pens.Red, 0, 0, im.Width - 1, im.Height - 1)
+                    Try
+                        Using cmpgraph As RasterImageGdiPlusGraphicsContainer = im.Image.CreateGdiPlusGraphics
+                            Dim gr As System.Drawing.Graphics
+                            gr = cmpgraph.Graphics
+                            gr.DrawRectangle(System.Drawing.Pens.Red, 0, 0, im.Width - 1, im.Height - 1)
+                        End Using
+                    Catch
+                    End Try
                 ElseIf im.BorderStyle = 0 Then
                     im.BorderStyle = 1
                     Try
 
-                        Dim cmpgraph As RasterImageGdiPlusGraphicsContainer = im.Image.CreateGdiPlusGraphics
-                        Dim gr As System.Drawing.Graphics
-                        gr = cmpgraph.Graphics
-                        gr.DrawRectangle(System.Drawing.Pens.White, 0, 0, im.Width - 1, im.Height - 1)
+                        Using cmpgraph As RasterImageGdiPlusGraphicsContainer = im.Image.CreateGdiPlusGraphics
+                            Dim gr As System.Drawing.Graphics
+                            gr = cmpgraph.Graphics
+                            gr.DrawRectangle(System.Drawing.Pens.White, 0, 0, im.Width - 1, im.Height - 1)
+                        End Using
                     Catch
                     End Try
                 End If
@@ -1762,6 +1785,7 @@ ErrorHandler:
     Private Sub PBPrev_Click(ByVal eventSender As Object, ByVal eventArgs As EventArgs)
         SelectPicture()
         StartCounter = StartCounter - PicCount
+        If StartCounter < 0 Then StartCounter = 0
         PopulatePictures(StartCounter)
         If StartCounter = 0 Then
             eventSender.Enabled = False

@@ -7,9 +7,14 @@ Imports System.IO
 Namespace Leadtools.Codecs
 
 	Public Class RasterCodecs
+		Implements IDisposable
 
 		''' <summary>Nothing to prepare here.</summary>
 		Public Shared Sub Startup()
+		End Sub
+
+		''' <summary>Holds nothing to free.</summary>
+		Public Sub Dispose() Implements IDisposable.Dispose
 		End Sub
 
 		Public Function Load(ByVal fileName As String) As RasterImage

@@ -104,6 +104,7 @@ Namespace Leadtools
 
 	''' <summary>Gives a GDI+ Graphics that draws straight into the image's pixels.</summary>
 	Public Class RasterImageGdiPlusGraphicsContainer
+		Implements IDisposable
 		Private ReadOnly _graphics As System.Drawing.Graphics
 
 		Friend Sub New(ByVal image As RasterImage)
@@ -115,9 +116,14 @@ Namespace Leadtools
 				Return _graphics
 			End Get
 		End Property
+
+		Public Sub Dispose() Implements IDisposable.Dispose
+			_graphics.Dispose()
+		End Sub
 	End Class
 
 	Public Class RasterImage
+		Implements IDisposable
 		Private _bitmap As Bitmap
 		Private _bitsPerPixel As Integer
 		Private _viewPerspective As RasterViewPerspective = RasterViewPerspective.TopLeft
@@ -157,6 +163,10 @@ Namespace Leadtools
 			End Using
 			Return B
 		End Function
+
+		Public Sub Dispose() Implements IDisposable.Dispose
+			_bitmap.Dispose()
+		End Sub
 
 		Friend ReadOnly Property Bitmap() As Bitmap
 			Get
