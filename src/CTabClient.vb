@@ -105,7 +105,8 @@ Public Class CTabClient
     ''' <summary>
     ''' Runs as the menu opens on the tree, the viewer or the image list. SelectAll(False) clears
     ''' the image list first, so a selected item later always means the menu was opened on that
-    ''' item. ABUser_Click and ABBookmark_Click rely on this to tell the two sources apart.
+    ''' item. ABUser_Click, ABFavorite_Click and ABBookmark_Click rely on this to tell the two
+    ''' sources apart.
     ''' </summary>
     Private Sub MMSelect_Popup(ByVal sender As Object, ByVal e As System.EventArgs)
 
@@ -185,22 +186,21 @@ Public Class CTabClient
 
         'Add picture to selected users favorites
 
-        'Make sure all other images are de-selected
-        IMList.SelectAll(False)
-
         'Get exercise code and counter and add it to favorites
         Dim T, C As String
-        If sender.sourcecontrol.name = IMList.Name Then
+        If Menu.SourceControl.Name = IMList.Name Then
 
             'IMList is source
-            Dim P As Point = IMList.PointToClient(Control.MousePosition())
             Dim I As Leadtools.WinForms.RasterImageListItem
-            I = IMList.HitTest(P.X, P.Y)
+            I = IMList.SelectedItems.Item(0)
             T = I.Tag.Substring(0, InStr(I.Tag, "|") - 1)
         Else
             'Tree is source
             T = TR.SelectedNode.Tag.Substring(0, InStr(TR.SelectedNode.Tag, "|") - 1)
         End If
+
+        'Make sure all other images are de-selected
+        IMList.SelectAll(False)
 
         ' Any failure of the insert below is caught and dropped, so the user sees no message.
         C = "Insert into Favorites (Practitioner_Code, Exercise_Counter, Exercise_Code, UserId) "
@@ -337,10 +337,15 @@ Public Class CTabClient
                 ' Drops the first character of each field, which is the "*" that added the
                 ' bookmark.
                 T1 = T1.Substring(1)
-                S = S & DBQuote(T1) & "', CommonName = '"
-                T1 = CStr(RS.Fields("CommonName").value)
-                T1 = T1.Substring(1)
-                S = S & DBQuote(T1) & "' where Exercise_Counter = " & Exer.ToString
+                S = S & DBQuote(T1) & "', CommonName = "
+                If IsDBNull(RS.Fields("CommonName").value) Then
+                    S = S & "Null"
+                Else
+                    T1 = CStr(RS.Fields("CommonName").value)
+                    T1 = T1.Substring(1)
+                    S = S & "'" & DBQuote(T1) & "'"
+                End If
+                S = S & " where Exercise_Counter = " & Exer.ToString
                 S = S & " and Exercise_Code = '" & Ex & "'"
             Else
                 Exit Sub
@@ -819,6 +824,7 @@ Public Class CTabClient
         F = New FmPrint
         F.Exercises = E
         F.ShowDialog(FBase)
+        F.Dispose()
 
     End Sub
 
@@ -1299,6 +1305,7 @@ L0:
         On Error GoTo L0
 
         TR.Nodes.Clear()
+        PBActivate.Enabled = False
 
         'Quick search on head, then quick search on detail
         D1 = CDate(EnStart.Text)
@@ -1436,7 +1443,7 @@ L0:
             DS.Open(C2, DB)
             Do While Not DS.EOF
                 'Sub node
-                If Not IsDBNull(DS.Fields("CommonName").Value) Then J = DS.Fields("CommonName").Value
+                If IsDBNull(DS.Fields("CommonName").Value) Then J = "" Else J = DS.Fields("CommonName").Value
                 If NameType = "C" And Len(J) > 1 Then _
                 J = DS.Fields("CommonName").Value _
                 Else J = DS.Fields("Exercise_Description").Value
@@ -1635,6 +1642,7 @@ L0:
             ' collection's own listing.
             Exercises.RepopulateLB(FBase.LBSelect)
         End If
+        DS.Close()
 
         'Set the focus on the control we came from
         TR.Focus()
@@ -1878,7 +1886,7 @@ L0:
         If Not _initialized Then Exit Sub
 
         'Adjust vertical spacing
-        If TP.Width > 700 Then
+        If R.Width > 700 Then
             PBDelete.Top = PBSearch.Top
             PBDelete.Left = PBSearch.Left + PBSearch.Width + 1
             PBActivate.Top = PBReprint.Top
@@ -1975,13 +1983,14 @@ L0:
         Dim DS As New CADORecordset
         Dim C As String
         Dim Found As Boolean = False
+        Dim Q As String = IIf(GetReg("Matrix", "False") = "True" Or GetReg("SQLServer", "False") = "True", "'", "#")
 
         CmClient.Items.Clear()
-        C = "Select Distinct Last_Name from History where Date >= #"
+        C = "Select Distinct Last_Name from History where Date >= " & Q
         C = C & EnStart.Value.ToString("MM/dd/yyyy", _
-          System.Globalization.CultureInfo.GetCultureInfo("en-US").DateTimeFormat) & "# and Date <= #"
+          System.Globalization.CultureInfo.GetCultureInfo("en-US").DateTimeFormat) & Q & " and Date <= " & Q
         C = C & EnEnd.Value.ToString("MM/dd/yyyy", _
-          System.Globalization.CultureInfo.GetCultureInfo("en-US").DateTimeFormat) & " 11:59:59 PM# "
+          System.Globalization.CultureInfo.GetCultureInfo("en-US").DateTimeFormat) & " 11:59:59 PM" & Q & " "
         C = C & "order by Last_Name "
         DS.Open(C, DB)
 

@@ -134,6 +134,8 @@ Public Class ClientJobsTests
         Dim TP As Control = TR.Parent
         CType(Find(TP, "PBActivate"), Button).PerformClick()
         Assert.Equal(0, TR.Nodes.Count)
+        ' With no program left to select, Activate can't be pressed again.
+        Assert.False(CType(Find(TP, "PBActivate"), Button).Enabled)
         Assert.Equal(1, Count("Select count(*) from History where Inactive = True"))
 
         CType(Find(TP, "RBInactive"), RadioButton).Checked = True
