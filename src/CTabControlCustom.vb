@@ -19,7 +19,13 @@ Partial Public Class CTabControlCustom
         ' Without OwnerDrawFixed, OnDrawItem is never called.
         Me.DrawMode = Windows.Forms.TabDrawMode.OwnerDrawFixed
         Me.SetStyle(ControlStyles.OptimizedDoubleBuffer Or ControlStyles.AllPaintingInWmPaint, True)
+        AddHandler Me.Disposed, AddressOf DisposeDrawingResources
 
+    End Sub
+
+    Private Sub DisposeDrawingResources(ByVal sender As Object, ByVal e As System.EventArgs)
+        SFormat.Dispose()
+        BoldFont.Dispose()
     End Sub
 
     Const WM_HSCROLL = &H114
