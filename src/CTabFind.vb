@@ -136,6 +136,7 @@ Public Class CTabFind
                     ABView.Enabled = True
                     ABBookmark.Enabled = True
                     ABFavorite.Enabled = True
+                    If IT.Tag.Substring(0, 1) = "P" Then ABBookmark.Enabled = False : ABFavorite.Enabled = False : Exit Sub
 
 
                     DS = New CADORecordset
@@ -144,6 +145,7 @@ Public Class CTabFind
                            "Exercise_Code = '" & ExId.Substring(0, 1) & "'"
                     DS.Open(Work, DB, CStr(0), False)
                     If DS.EOF Then
+                        DS.Close()
                         Exit Sub
                     End If
                     If DS.Fields(0).Value.substring(0, 1) = "*" Then
@@ -152,7 +154,7 @@ Public Class CTabFind
                     DS.Close()
                 End If
             Else
-                If TR.SelectedNode Is Nothing OrElse InStr(CType(TR.SelectedNode.Tag, String), "|") = 0 Then
+                If TR.SelectedNode Is Nothing OrElse InStr(CType(TR.SelectedNode.Tag, String), "|") = 0 OrElse CType(TR.SelectedNode.Tag, String).Substring(0, 1) = "P" Then
                     If TR.SelectedNode Is Nothing Then
                         ABView.Enabled = False
                     Else
@@ -248,12 +250,12 @@ Public Class CTabFind
             If LB.Visible Then
                 I = LB.SelectedIndex
             Else
-                For F = 1 To PicCount
-                    If ImPic(F).BorderStyle = 0 Then
-                        I = F + StartCounter - 1
-                        Exit For
-                    End If
-                Next F
+                S1 = ABF.GetContextMenu().SourceControl.Name
+                S1 = S1.Substring(Len(S1) - 2, 2)
+                If Not IsNumber(S1) Then
+                    S1 = S1.Substring(Len(S1) - 1, 1)
+                End If
+                I = StartCounter + CInt(S1)
             End If
             DsExercises.MoveFirst()
             For F = 0 To I - 1
@@ -321,12 +323,12 @@ Public Class CTabFind
                 I = LB.SelectedIndex
 
             Else
-                For F = 1 To PicCount
-                    If ImPic(F).BorderStyle = 0 Then
-                        I = F + StartCounter - 1
-                        Exit For
-                    End If
-                Next F
+                S = ABB.GetContextMenu().SourceControl.Name
+                S = S.Substring(Len(S) - 2, 2)
+                If Not IsNumber(S) Then
+                    S = S.Substring(Len(S) - 1, 1)
+                End If
+                I = StartCounter + CInt(S)
             End If
             DsExercises.MoveFirst()
             For F = 0 To I - 1
@@ -360,10 +362,15 @@ Public Class CTabFind
                 S1 = "Update Exercise Set Exercise_Description = '"
                 S = CType(DS.Fields("Exercise_Description").value, String)
                 S = S.Substring(1)
-                S1 = S1 & S.Replace("'", "''") & "', CommonName = '"
-                S = CType(DS.Fields("CommonName").value, String)
-                S = S.Substring(1)
-                S1 = S1 & S.Replace("'", "''") & "' where Exercise_Counter = " & CStr(ExCntr)
+                S1 = S1 & S.Replace("'", "''") & "', CommonName = "
+                If IsDBNull(DS.Fields("CommonName").value) Then
+                    S1 = S1 & "Null"
+                Else
+                    S = CType(DS.Fields("CommonName").value, String)
+                    S = S.Substring(1)
+                    S1 = S1 & "'" & S.Replace("'", "''") & "'"
+                End If
+                S1 = S1 & " where Exercise_Counter = " & CStr(ExCntr)
                 S1 = S1 & " and Exercise_Code = '" & ExCode & "'"
             Else
                 Exit Sub
@@ -383,6 +390,7 @@ Public Class CTabFind
 
     Private Sub ABViewEdit_Click(ByVal sender As Object, ByVal e As EventArgs)
 
+        If Not LB.Visible And Not TR.Visible Then SelectPicture(CType(sender, MenuItem).GetContextMenu().SourceControl)
         PBView_Click(Me, Nothing)
 
     End Sub
@@ -694,6 +702,9 @@ Public Class CTabFind
                 ModuleSearchCriteria = ModuleSearchCriteria & "Module" & Trim(CStr(I)) & " = True or "
             End If
         Next
+        If ModuleSearchCriteria = "and (" Then
+            Return "and (False)"
+        End If
         Return ModuleSearchCriteria.Substring(0, Len(ModuleSearchCriteria) - 4) & ")"
     End Function
 
@@ -705,7 +716,7 @@ Public Class CTabFind
         EN.Text = DeQuote(EN.Text, False)
 
         S = "Select Text_Counter, Description, FileName, Office_Code from Standard_Text where "
-        S = S & "Language_Code = 0 And " & FreeTextSQL("Description", EN.Text) & " order by Description"
+        S = S & "Language_Code = 0 And (" & FreeTextSQL("Description", EN.Text) & ") order by Description"
 
         LB.Items.Clear()
         If (DsExercises Is Nothing) Then DsExercises = New CADORecordset
@@ -1066,6 +1077,7 @@ Public Class CTabFind
 
             ViewForm.ViewStand = CShort(S.Substring(1, InStr(S, "|") - 2))
             ViewForm.ShowDialog()
+            ViewForm.Dispose()
             FixFPU()
             Search()
 
@@ -1129,6 +1141,7 @@ Public Class CTabFind
                 FmPatEd = New FmPatEd
                 FmPatEd.ViewStand = CShort(DsExercises.Fields("Text_Counter").Value)
                 FmPatEd.ShowDialog()
+                FmPatEd.Dispose()
                 Search()
             Else
                 ViewExercise = New FmView
@@ -1578,6 +1591,7 @@ ErrorHandler:
 
         TP.Name = IIf(TabId < 0, "TPFind", "TP" & DS.Fields("Name").Value)
         TP.Text = IIf(TabId < 0, "Find", DS.Fields("Name").Value)
+        DS.Close()
         TP.Width = TB.DisplayRectangle.Width
         TP.Height = TB.DisplayRectangle.Height
         TP.Tag = CStr(TabId)
@@ -1697,7 +1711,11 @@ ErrorHandler:
             End If
 
         Else
-            Cex = Exercises.AddExercise(CShort(DsExercises.Fields("Exercise_Counter").Value), DsExercises.Fields("Exercise_Code").Value, IIf(NameType = "C", True, False), -1)
+            If Location = -1 Then
+                Cex = Exercises.AddExercise(CShort(DsExercises.Fields("Exercise_Counter").Value), DsExercises.Fields("Exercise_Code").Value, IIf(NameType = "C", True, False), -1)
+            Else
+                Cex = Exercises.InsertExercise(CShort(DsExercises.Fields("Exercise_Counter").Value), DsExercises.Fields("Exercise_Code").Value, Location, IIf(NameType = "C", True, False), -1)
+            End If
             Cex.Picture = DsExercises.Fields("Picture").Value & ".cmp"
             Cex.Alignment = DsExercises.Fields("Alignment").Value
             Cex.Exercise_Description = ""
@@ -1718,13 +1736,13 @@ ErrorHandler:
             End If
         End If
         If Location = -1 Then
-            BForm.LBSelect.SelectedIndex = FBase.LBSelect.Items.Count - 1
+            BForm.LBSelect.SelectedIndex = BForm.LBSelect.Items.Count - 1
         Else
             BForm.LBSelect.SelectedIndex = Location
         End If
 
         FBase.CPicSelect.BuildPage(-1)
-        Exercises.CheckOrder(FBase.LBSelect)
+        Exercises.CheckOrder(BForm.LBSelect)
         LB.Focus()
 
         Exit Sub
@@ -1778,13 +1796,13 @@ ErrHandler:
             DS.Open(SQL, DB, 0.ToString, False)
 
             If Location = -1 Then
-                FBase.LBSelect.Items.Add(DS.Fields("Description").Value)
+                BForm.LBSelect.Items.Add(DS.Fields("Description").Value)
                 Ct = Exercises.AddTopic(CShort(DS.Fields("Text_Counter").Value))
-                FBase.LBSelect.SelectedIndex = FBase.LBSelect.Items.Count - 1
+                BForm.LBSelect.SelectedIndex = BForm.LBSelect.Items.Count - 1
             Else
-                FBase.LBSelect.Items.Insert(Location, DS.Fields("Description").Value)
+                BForm.LBSelect.Items.Insert(Location, DS.Fields("Description").Value)
                 Ct = Exercises.InsertTopic(CShort(DS.Fields("Text_Counter").Value), Location)
-                FBase.LBSelect.SelectedIndex = Location
+                BForm.LBSelect.SelectedIndex = Location
             End If
             Ct.Description = DS.Fields("Description").Value
         Else
@@ -1813,25 +1831,25 @@ ErrHandler:
             Cex.Repetitions = 0
             If FBase._ABSearchName_1.Checked And PIC.DBLen(DS.Fields("CommonName").Value) > 1 Then
                 If Location = -1 Then
-                    FBase.LBSelect.Items.Add(DS.Fields("CommonName").Value)
-                    FBase.LBSelect.SelectedIndex = FBase.LBSelect.Items.Count - 1
+                    BForm.LBSelect.Items.Add(DS.Fields("CommonName").Value)
+                    BForm.LBSelect.SelectedIndex = BForm.LBSelect.Items.Count - 1
                 Else
-                    FBase.LBSelect.Items.Insert(Location, DS.Fields("CommonName").Value)
-                    FBase.LBSelect.SelectedIndex = Location
+                    BForm.LBSelect.Items.Insert(Location, DS.Fields("CommonName").Value)
+                    BForm.LBSelect.SelectedIndex = Location
                 End If
             Else
                 If Location = -1 Then
-                    FBase.LBSelect.Items.Add(DS.Fields("Exercise_Description").Value)
-                    FBase.LBSelect.SelectedIndex = FBase.LBSelect.Items.Count - 1
+                    BForm.LBSelect.Items.Add(DS.Fields("Exercise_Description").Value)
+                    BForm.LBSelect.SelectedIndex = BForm.LBSelect.Items.Count - 1
                 Else
-                    FBase.LBSelect.Items.Insert(Location, DS.Fields("Exercise_Description").Value)
-                    FBase.LBSelect.SelectedIndex = Location
+                    BForm.LBSelect.Items.Insert(Location, DS.Fields("Exercise_Description").Value)
+                    BForm.LBSelect.SelectedIndex = Location
                 End If
             End If
         End If
 
         FBase.CPicSelect.BuildPage(-1)
-        Exercises.CheckOrder(FBase.LBSelect)
+        Exercises.CheckOrder(BForm.LBSelect)
         TR.Focus()
 
     End Sub
@@ -1930,6 +1948,8 @@ ErrHandler:
                     AGraphics.DrawString(N.Nodes(J).Text, AFont, System.Drawing.Brushes.Black, NRect)
                     NewPicItem = New RasterImageListItem(NewPic, 1, "")
                     AGraphics.Dispose()
+                    AFont.Dispose()
+                    GPH.Dispose()
 
                 Else
                     S = S.Substring(InStr(S, "|"))
@@ -1986,8 +2006,8 @@ ErrHandler:
             End If
             If A = "V" Then
                 If H * 0.625 > W Then
-                    H = CInt(W * 1.6)
                     Top = CInt(Top + (H - (W * 1.6)) \ 2)
+                    H = CInt(W * 1.6)
                 End If
 
 
@@ -2030,6 +2050,7 @@ ErrHandler:
     End Sub
 
     Public Sub MoveSearchRow(ByVal S As String, Optional ByVal Location As Short = -1) Implements ITab.MoveSearchRow
+        If Not IsNumeric(S) AndAlso Not IsNumeric(Mid(S, 2)) Then Exit Sub
         If IsNumeric(S) Then
             MoveSearchRow(CInt(S), Location)
             Exit Sub
@@ -2241,6 +2262,9 @@ ErrHandler:
 
                 If Not IsDBNull(DsExercises.Fields("Picture").Value) Then
                     PIC.LoadPic(RIM, PicPath & DsExercises.Fields("Picture").Value & ".cmp")
+                Else
+                    .BorderStyle = Windows.Forms.BorderStyle.FixedSingle
+                    .Image = Nothing
                 End If
                 .Visible = True
                 .Refresh()
@@ -2297,21 +2321,30 @@ ErrHandler:
                 If ImPicHolder Is Nothing Then
                     If CType(NewPicItem, RasterImageViewer).BorderStyle = Windows.Forms.BorderStyle.None Then
                         CType(NewPicItem, RasterImageViewer).BorderStyle = Windows.Forms.BorderStyle.FixedSingle
+                        If CType(NewPicItem, RasterImageViewer).Image Is Nothing Then Continue For
                         GPH = CType(NewPicItem, RasterImageViewer).Image.CreateGdiPlusGraphics
                         Dim A As System.Drawing.Graphics = GPH.Graphics
                         A.DrawRectangle(System.Drawing.Pens.White, 0, 0, NewPicItem.Width - 1, NewPicItem.Height - 1)
+                        A.Dispose()
+                        GPH.Dispose()
                     End If
                 ElseIf NewPicItem.Name = ImPicHolder.Name Then
                     CType(NewPicItem, RasterImageViewer).BorderStyle = Windows.Forms.BorderStyle.None
+                    If CType(NewPicItem, RasterImageViewer).Image Is Nothing Then Continue For
                     GPH = CType(NewPicItem, RasterImageViewer).Image.CreateGdiPlusGraphics
                     Dim A As System.Drawing.Graphics = GPH.Graphics
 
                     A.DrawRectangle(System.Drawing.Pens.Red, 0, 0, NewPicItem.Width - 1, NewPicItem.Height - 1)
+                    A.Dispose()
+                    GPH.Dispose()
                 ElseIf CType(NewPicItem, RasterImageViewer).BorderStyle = Windows.Forms.BorderStyle.None Then
                     CType(NewPicItem, RasterImageViewer).BorderStyle = Windows.Forms.BorderStyle.FixedSingle
+                    If CType(NewPicItem, RasterImageViewer).Image Is Nothing Then Continue For
                     GPH = CType(NewPicItem, RasterImageViewer).Image.CreateGdiPlusGraphics
                     Dim A As System.Drawing.Graphics = GPH.Graphics
                     A.DrawRectangle(System.Drawing.Pens.White, 0, 0, NewPicItem.Width - 1, NewPicItem.Height - 1)
+                    A.Dispose()
+                    GPH.Dispose()
                 End If
             End If
         Next
@@ -2383,7 +2416,7 @@ ErrHandler:
             ImList.Width = LB.Left - 2
 
         End If
-        If PBNext.Visible = True Then Search()
+        If PBNext.Visible = True And Len(Trim(EN.Text)) > 0 Then Search()
     End Sub
 
     Public Function GetAcceptButton() As Button Implements ITab.GetAcceptButton
