@@ -145,7 +145,7 @@ Public Class CTabInfo
         TP.Controls.Add(LWebsite)
 
         LEmail = New LinkLabel
-        LEmail.Left = LText5.Width
+        LEmail.Left = LText5.Left
         LEmail.Top = LWebsite.Top + LWebsite.Height + LWebsite.Font.Height
         LEmail.Width = LWebsite.Width
         LEmail.Text = "Email us at: Sales@ElteToSystems.com"
