@@ -1028,7 +1028,7 @@ Public Class CTabInfo3
 
     ' When the page is too short to show the link row inside the group, the group is stretched to
     ' end 5 pixels under the buttons. The page then scrolls instead of cutting them off.
-    If G.Height < LWebsite.Top Then
+    If G.Height < PBPrint.Top + PBPrint.Height + 5 Then
       G.Height = PBPrint.Top + PBPrint.Height + 5
       TP.AutoScroll = True
     End If
@@ -1121,10 +1121,10 @@ Public Class CTabInfo3
     End If
 
     If CBElastic.Checked = True Then
-      ' Only the quantity is checked. A failed check leaves the sub before anything prints. The
-      ' rows already gathered are dropped with the local RptSettings, so the user fixes the field
-      ' and presses Print again.
-      If IsNumber(EnQElastic.Text) = False Then
+      ' The quantity and any amount entered are checked. A failed check leaves the sub before
+      ' anything prints. The rows already gathered are dropped with the local RptSettings, so the
+      ' user fixes the field and presses Print again.
+      If IsNumber(EnQElastic.Text) = False OrElse (EnAElastic.Text <> "" AndAlso IsNumeric(EnAElastic.Text) = False) Then
         MsgBox("A valid quantity and amount must be entered.")
         Exit Sub
       Else
@@ -1135,8 +1135,8 @@ Public Class CTabInfo3
         ' CInt rounds any fraction that gets past the check, to the even number on a half: "2.5"
         ' becomes 2 and "3.5" becomes 4.
         RptSettings.Quantity(RptSettings.ItemLength) = CInt(EnQElastic.Text)
-        ' An empty amount is recorded as 0. Any other text goes straight to CDbl, which reads it
-        ' with the current culture and raises an exception when it is not a number.
+        ' An empty amount is recorded as 0. Any other text has passed the numeric check and goes to
+        ' CDbl, which reads it with the current culture.
         If EnAElastic.Text = "" Then RptSettings.Amount(RptSettings.ItemLength) = 0 Else RptSettings.Amount(RptSettings.ItemLength) = CDbl(EnAElastic.Text)
         RptSettings.Color(RptSettings.ItemLength) = CmElastic.Text
         RptSettings.ItemLength += 1
@@ -1146,7 +1146,7 @@ Public Class CTabInfo3
     ' Same pattern as the first block. Each ticked row must hold a quantity, and the amount falls
     ' back to 0 when blank.
     If CBTube.Checked = True Then
-      If IsNumber(EnQTube.Text) = False Then
+      If IsNumber(EnQTube.Text) = False OrElse (EnATube.Text <> "" AndAlso IsNumeric(EnATube.Text) = False) Then
         MsgBox("A valid quantity and amount must be entered.")
         Exit Sub
       Else
@@ -1159,7 +1159,7 @@ Public Class CTabInfo3
     End If
 
     If CBLatex.Checked = True Then
-      If IsNumber(EnQLatex.Text) = False Then
+      If IsNumber(EnQLatex.Text) = False OrElse (EnALatex.Text <> "" AndAlso IsNumeric(EnALatex.Text) = False) Then
         MsgBox("A valid quantity and amount must be entered.")
         Exit Sub
       Else
@@ -1172,7 +1172,7 @@ Public Class CTabInfo3
     End If
 
     If CBBall.Checked = True Then
-      If IsNumber(EnQBall.Text) = False Then
+      If IsNumber(EnQBall.Text) = False OrElse (EnABall.Text <> "" AndAlso IsNumeric(EnABall.Text) = False) Then
         MsgBox("A valid quantity and amount must be entered.")
         Exit Sub
       Else
@@ -1185,7 +1185,7 @@ Public Class CTabInfo3
     End If
 
     If CBStability.Checked = True Then
-      If IsNumber(EnQStability.Text) = False Then
+      If IsNumber(EnQStability.Text) = False OrElse (EnAStability.Text <> "" AndAlso IsNumeric(EnAStability.Text) = False) Then
         MsgBox("A valid quantity and amount must be entered.")
         Exit Sub
       Else
@@ -1198,7 +1198,7 @@ Public Class CTabInfo3
     End If
 
     If CBFlexBar.Checked = True Then
-      If IsNumber(EnQFlexBar.Text) = False Then
+      If IsNumber(EnQFlexBar.Text) = False OrElse (EnAFlexBar.Text <> "" AndAlso IsNumeric(EnAFlexBar.Text) = False) Then
         MsgBox("A valid quantity and amount must be entered.")
         Exit Sub
       Else
@@ -1211,7 +1211,7 @@ Public Class CTabInfo3
     End If
 
     If CBProg.Checked = True Then
-      If IsNumber(EnQProg.Text) = False Then
+      If IsNumber(EnQProg.Text) = False OrElse (EnAProg.Text <> "" AndAlso IsNumeric(EnAProg.Text) = False) Then
         MsgBox("A valid quantity and amount must be entered.")
         Exit Sub
       Else
@@ -1226,7 +1226,7 @@ Public Class CTabInfo3
     End If
 
     If CBHand.Checked = True Then
-      If IsNumber(EnQHand.Text) = False Then
+      If IsNumber(EnQHand.Text) = False OrElse (EnAHand.Text <> "" AndAlso IsNumeric(EnAHand.Text) = False) Then
         MsgBox("A valid quantity and amount must be entered.")
         Exit Sub
       Else
@@ -1239,7 +1239,7 @@ Public Class CTabInfo3
     End If
 
     If CBWeight.Checked = True Then
-      If IsNumber(EnQWeight.Text) = False Then
+      If IsNumber(EnQWeight.Text) = False OrElse (EnAWeight.Text <> "" AndAlso IsNumeric(EnAWeight.Text) = False) Then
         MsgBox("A valid quantity and amount must be entered.")
         Exit Sub
       Else
@@ -1252,7 +1252,7 @@ Public Class CTabInfo3
     End If
 
     If CBMat.Checked = True Then
-      If IsNumber(EnQMat.Text) = False Then
+      If IsNumber(EnQMat.Text) = False OrElse (EnAMat.Text <> "" AndAlso IsNumeric(EnAMat.Text) = False) Then
         MsgBox("A valid quantity and amount must be entered.")
         Exit Sub
       Else
@@ -1266,7 +1266,7 @@ Public Class CTabInfo3
     End If
 
     If CBGel.Checked = True Then
-      If IsNumber(EnQGel.Text) = False Then
+      If IsNumber(EnQGel.Text) = False OrElse (EnAGel.Text <> "" AndAlso IsNumeric(EnAGel.Text) = False) Then
         MsgBox("A valid quantity and amount must be entered.")
         Exit Sub
       Else
@@ -1279,7 +1279,7 @@ Public Class CTabInfo3
     End If
 
     If CBRollOn.Checked = True Then
-      If IsNumber(EnQRollOn.Text) = False Then
+      If IsNumber(EnQRollOn.Text) = False OrElse (EnARollOn.Text <> "" AndAlso IsNumeric(EnARollOn.Text) = False) Then
         MsgBox("A valid quantity and amount must be entered.")
         Exit Sub
       Else
@@ -1292,7 +1292,7 @@ Public Class CTabInfo3
     End If
 
     If CBSpray.Checked = True Then
-      If IsNumber(EnQSpray.Text) = False Then
+      If IsNumber(EnQSpray.Text) = False OrElse (EnASpray.Text <> "" AndAlso IsNumeric(EnASpray.Text) = False) Then
         MsgBox("A valid quantity and amount must be entered.")
         Exit Sub
       Else
@@ -1306,7 +1306,7 @@ Public Class CTabInfo3
 
     ' Last block in screen order, so this row is always the final line of the report when ticked.
     If CBProssage.Checked = True Then
-      If IsNumber(EnQProssage.Text) = False Then
+      If IsNumber(EnQProssage.Text) = False OrElse (EnAProssage.Text <> "" AndAlso IsNumeric(EnAProssage.Text) = False) Then
         MsgBox("A valid quantity and amount must be entered.")
         Exit Sub
       Else
@@ -1486,7 +1486,7 @@ Public Class CTabInfo3
     ' example, a 601-wide page gives (601 − 450) / 2 = 75.5, placed at 76.
     If TP.Width < 700 Then
       G.Left = (TP.Width - G.Width) / 2
-      G.Top = (TP.Height - G.Height) / 3
+      G.Top = Math.Max(1, (TP.Height - G.Height) / 3)
     Else
       G.Left = (TP.Width - G.Width) / 2
       G.Top = 1
