@@ -126,7 +126,7 @@ Public Class CTabInfo4
 
         LWebsite = New LinkLabel
         LWebsite.Left = LText1.Left
-        LWebsite.Top = LText1.Top + LText1.Height + LText1.Font.Height
+        LWebsite.Top = LText2.Top + LText2.Height + LText2.Font.Height
         LWebsite.Width = LText1.Width
         LWebsite.Text = "Visit us at: http://www.exvendor.example/"
         ' The fixed 215 replaces the width set two lines up. LEmail copies it, and Resize
@@ -140,7 +140,7 @@ Public Class CTabInfo4
         TP.Controls.Add(LWebsite)
 
         LEmail = New LinkLabel
-        LEmail.Left = LText1.Width
+        LEmail.Left = LWebsite.Left
         LEmail.Top = LWebsite.Top + LWebsite.Height + LWebsite.Font.Height
         LEmail.Width = LWebsite.Width
         LEmail.Text = "Email us at: Sales@exvendor.example"
