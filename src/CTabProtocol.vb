@@ -93,13 +93,20 @@ Public Class CTabProtocol
             ABBookmark.Enabled = True
             ABFavorite.Enabled = True
 
+            ' Standard text rows can be viewed but not bookmarked or favourited.
+            If Item.Tag.Substring(0, 1) = "P" Then
+                ABBookmark.Enabled = False
+                ABFavorite.Enabled = False
+                Exit Sub
+            End If
+
             RS = New CADORecordset
 
             SearchS = Item.Tag.Substring(0, InStr(Item.Tag, "|") - 1)
             S = "Select Exercise_Description from Exercise Where Exercise_Counter = " _
                 & SearchS.Substring(1) & " and Exercise_Code = '" & SearchS.Substring(0, 1) & "'"
             RS.Open(S, DB, "", False)
-            If RS.EOF Then Exit Sub
+            If RS.EOF Then RS.Close() : Exit Sub
 
             ' A bookmark is a leading "*" on the stored description. The menu text switches here
             ' so ABBookmark_Click knows which way to toggle.
@@ -107,9 +114,9 @@ Public Class CTabProtocol
 
             RS.Close()
         Else
-            ' Protocol nodes can be viewed but not bookmarked or favourited. With nothing
-            ' selected, all three items are off.
-            If TR.SelectedNode Is Nothing OrElse InStr(TR.SelectedNode.Tag, "|") = 0 Then
+            ' Protocol nodes and standard text rows can be viewed but not bookmarked or
+            ' favourited. With nothing selected, all three items are off.
+            If TR.SelectedNode Is Nothing OrElse InStr(TR.SelectedNode.Tag, "|") = 0 OrElse TR.SelectedNode.Tag.Substring(0, 1) = "P" Then
                 if tr.selectednode Is nothing then
                     ABView.Enabled = false
                 else
@@ -131,16 +138,15 @@ Public Class CTabProtocol
         Dim P As Point
         Dim S, SearchS As String
 
-        IMList.SelectAll(False)
-        ' The thumbnail is hit-tested again at the current mouse position.
+        ' The thumbnail selected when the menu opened is used.
         If Menu.SourceControl.Name = IMList.Name Then
-            P = IMList.PointToClient(Control.MousePosition)
-            Item = IMList.HitTest(P.X, P.Y)
+            Item = IMList.SelectedItems.Item(0)
 
             SearchS = Item.Tag.Substring(0, InStr(Item.Tag, "|") - 1)
         Else
             SearchS = TR.SelectedNode.Tag.Substring(0, InStr(TR.SelectedNode.Tag, "|") - 1)
         End If
+        IMList.SelectAll(False)
 
         ' Practitioner code 0 together with the Windows account name marks a favourite for that
         ' user. Quotes in the name are doubled for the SQL literal.
@@ -234,7 +240,7 @@ Public Class CTabProtocol
         ExerciseCounter = CInt(S.Substring(1))
 
         ' Removal drops the first character of both Exercise_Description and CommonName. It relies
-        ' on the add branch having prefixed both with "*".
+        ' on the add branch having prefixed both with "*"; a Null CommonName stays Null.
         If MI.Text = "Remove Bookmark" Then
             S = "Select Exercise_Description, CommonName from Exercise where Exercise_Counter = " & ExerciseCounter.ToString _
                 & " and Exercise_Code = '" & S1 & "'"
@@ -243,12 +249,17 @@ Public Class CTabProtocol
                 S = "Update Exercise Set Exercise_Description = '"
                 S2 = RS.Fields("Exercise_Description").value
                 S2 = S2.Substring(1)
-                S = S & S2.Replace("'", "''") & "', CommonName = '"
-                S2 = RS.Fields("CommonName").value
-                S2 = S2.Substring(1)
-                S = S & S2.Replace("'", "''") & "' where Exercise_Counter = " & ExerciseCounter.ToString
+                S = S & S2.Replace("'", "''") & "', CommonName = "
+                If IsDBNull(RS.Fields("CommonName").value) Then
+                    S = S & "Null"
+                Else
+                    S2 = RS.Fields("CommonName").value
+                    S = S & "'" & S2.Substring(1).Replace("'", "''") & "'"
+                End If
+                S = S & " where Exercise_Counter = " & ExerciseCounter.ToString
                 S = S & " and Exercise_Code = '" & S1 & "'"
             Else
+                RS.Close()
                 Exit Sub
             End If
             RS.Close()
@@ -843,6 +854,7 @@ Public Class CTabProtocol
 
             If RS.EOF Then
                 Debug.WriteLine("Exercise not found in protocol.")
+                RS.Close()
                 Exit Sub
             End If
 
@@ -877,6 +889,7 @@ Public Class CTabProtocol
                 End If
             End If
         End If
+        RS.Close()
 
         ' The picture page exists only on the main form, so it is rebuilt only when this tab is
         ' hosted there.
@@ -915,6 +928,7 @@ Public Class CTabProtocol
                 Else
                     MoveProtocolItem(RS.Fields("Exercise_Code").Value & CStr(RS.Fields("Exercise_Counter").Value), Location, S.Substring(1))
                 End If
+                If Location <> -1 Then Location += 1
                 If Not IsDBNull(RS.Fields("Comment").Value) Then
                     If Len(RS.Fields("Comment").Value) > 0 Then
                         Exercises.Comment = RS.Fields("Comment").Value
@@ -1040,6 +1054,8 @@ Public Class CTabProtocol
                     item = New Leadtools.WinForms.RasterImageListItem(I1, 1, "")
 
                     G.Dispose()
+                    F.Dispose()
+                    GDI.Dispose()
                 Else
                     ' The picture file is the part after "|", upper-cased, under PicPath with
                     ' ".cmp" appended.
@@ -1214,6 +1230,7 @@ Public Class CTabProtocol
             ' 2), which is "7".
             PView.ViewStand = S.Substring(1, InStr(S, "|") - 2)
             PView.ShowDialog()
+            PView.Dispose()
 
             FixFPU()
             Search()
