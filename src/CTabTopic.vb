@@ -201,7 +201,7 @@ Public Class CTabTopic
 		Flag = False
 		System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.WaitCursor
 		Sql = "Select Text_Counter, Description, FileName, Office_Code from Standard_Text where "
-		Sql = Sql & "Language_Code = 0 And "
+		Sql = Sql & "Language_Code = 0 And ("
 		' These two tabs use fixed queries and have no category group; the other tabs build the
 		' filter from the checked boxes.
 		If TabId = -14 Then
@@ -224,7 +224,7 @@ Public Class CTabTopic
 		' Every term added above ends in " or " (4 characters), so cutting the last 4 drops the
 		' trailing one, e.g. "... Yoga_Flag <> 0 or " becomes "... Yoga_Flag <> 0". With nothing
 		' checked the string is built but never run.
-		Sql = Sql.Substring(0, Len(Sql) - 4) & " order by Description"
+		Sql = Sql.Substring(0, Len(Sql) - 4) & ") order by Description"
 		LB.Items.Clear()
 		' With no category checked the list stays empty and DsStandard keeps its previous rows;
 		' nothing is selected, so the handlers that walk DsStandard by list index do nothing.
@@ -264,6 +264,7 @@ Public Class CTabTopic
         Dim FmPatEd1 As New FmPatEd
         FmPatEd1.ViewStand = CShort(DsStandard.Fields("Text_Counter").Value)
         FmPatEd1.ShowDialog()
+        FmPatEd1.Dispose()
         ' Re-runs the query so any edit made in the dialog shows in the list and in DsStandard.
         Search()
         FixFPU()
@@ -307,6 +308,7 @@ Public Class CTabTopic
             If Std.Fields(0).Value > 0 Then
                 RetVal = MsgBox("This Education Topic exists in " & Trim(Str(Std.Fields(0).Value)) & " protocol(s).  Do you still wish to delete it?", MsgBoxStyle.Question Or MsgBoxStyle.YesNo, Security.Title)
                 If RetVal = MsgBoxResult.No Then
+                    Std.Close()
                     Cursor.Current = System.Windows.Forms.Cursors.Default
                     Exit Sub
                 End If
@@ -524,10 +526,11 @@ ErrHandler:
 	End Sub
 
 	''' <summary>
-	''' S is a list index as decimal text, the form LB_MouseDown puts in the drag data.
+	''' S is a list index as decimal text, the form LB_MouseDown puts in the drag data. Other
+	''' text, e.g. dropped from another program, is ignored.
 	''' </summary>
 	Overloads Sub MoveSearchRow(ByVal S As String, Optional ByVal Location As Short = -1) Implements ITab.MoveSearchRow
-		MoveStandardRow(CShort(CInt(S)), Location)
+		If IsNumeric(S) Then MoveStandardRow(CShort(CInt(S)), Location)
 	End Sub
 
 	''' <summary>
@@ -606,7 +609,8 @@ ErrHandler:
 		End If
 		LB.Height = TP.Height - LB.Top - 10
 		LB.Left = 10 + X
-		' The buttons follow the list's right edge; LB.Width itself is not changed on resize.
+		LB.Width = TP.Width - 93 - 2 * X
+		' The buttons follow the list's right edge.
 		PBView.Left = LB.Left + LB.Width + 5
 		If Not (TabId = -11 Or TabId = -14) Then
 			PBClear.Left = LB.Left + LB.Width + 5
