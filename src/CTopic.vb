@@ -164,6 +164,7 @@ L0:
         ' Must be attached before Load so the image paths are rewritten while the document loads.
         AddHandler Tx.ImageCreated, New ImageEventHandler(AddressOf TXImageCreated)
         Tx.Load(PicPath & FileName & ".tx", TXTextControl.StreamType.RichTextFormat, ls)
+        RemoveHandler Tx.ImageCreated, New ImageEventHandler(AddressOf TXImageCreated)
         AddHandler PDoc.PrintPage, AddressOf PrintPage
         System.Threading.Thread.Sleep(500)
         If OutFileName <> "" Then
@@ -238,14 +239,19 @@ L0:
                 Cmd1.Run(PicImage)
 
                 NewImage = PicImage.ConvertToGdiPlusImage()
+                PicImage.Dispose()
             Catch
+                If PicImage IsNot Nothing Then PicImage.Dispose()
                 NewImage = Nothing
+                R.Close()
+                Code.Dispose()
                 Return NewImage
             End Try
         Else
             NewImage = Nothing
         End If
         R.Close()
+        Code.Dispose()
 
         Return NewImage
     End Function
@@ -263,6 +269,7 @@ L0:
         PicImage = GetLogo()
         If Not PicImage Is Nothing Then
             G.DrawImage(PicImage, 5, 5, PicImage.Width, PicImage.Height)
+            PicImage.Dispose()
         End If
         DSize = G.MeasureString("DATE: 99/99/9999", FontBold)
         ' The label is placed using the width of label plus date, and the value using the date
