@@ -117,4 +117,7 @@ Public Class FmAddTab7
         End If
         LoadPic(ImPic, PicPath & DsExercises.Fields("Picture").Value & ".cmp")
     End Sub
+    Private Sub FmAddTab7_FormClosed(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.FormClosedEventArgs) Handles MyBase.FormClosed
+        DsExercises.Close()
+    End Sub
 End Class
