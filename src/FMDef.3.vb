@@ -45,7 +45,7 @@ Partial Friend Class FmDef
 				Exit Sub
 			End If
 			Call DsTime.MoveFirst()
-			Do Until CMRest.Text = DsTime.Fields("Description").Value
+			Do Until DsTime.EOF OrElse CMRest.Text = DsTime.Fields("Description").Value
 				Call DsTime.MoveNext()
 			Loop 
 			HCode = DsTime.Fields("Code").Value
@@ -68,7 +68,7 @@ Partial Friend Class FmDef
 				Exit Sub
 			End If
 			Call DsTime.MoveFirst()
-			Do Until CMHold.Text = DsTime.Fields("Description").Value
+			Do Until DsTime.EOF OrElse CMHold.Text = DsTime.Fields("Description").Value
 				Call DsTime.MoveNext()
 			Loop 
 			HCode = DsTime.Fields("Code").Value
@@ -91,7 +91,7 @@ Partial Friend Class FmDef
 				Exit Sub
 			End If
 			Call DsTime.MoveFirst()
-			Do Until CmRate.Text = DsTime.Fields("Description").Value
+			Do Until DsTime.EOF OrElse CmRate.Text = DsTime.Fields("Description").Value
 				Call DsTime.MoveNext()
 			Loop 
 			HCode = DsTime.Fields("Code").Value
@@ -359,10 +359,12 @@ DbError:
 		If Err.Number = 3075 Then
 			Call MsgBox("No exercises met the criteria.  No exercises were changed.", MsgBoxStyle.OkOnly, Security.Title)
 			System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.Default
+			Call TRec.Close()
 			Exit Sub
 		End If
 		Call MsgBox("Error in PBSave Click for FMDef. Error - " & Str(Err.Number) & ": " & ErrorToString, MsgBoxStyle.OkOnly, Security.Title)
-		End
+		System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.Default
+		Exit Sub
 		
 	End Sub
 	

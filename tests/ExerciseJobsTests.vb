@@ -374,6 +374,10 @@ Public Class ExerciseJobsTests
                       F.CBHold.Checked = True
                       F.EnHold.Text = "30"
                       F.CMHold.Text = "seconds"
+                      ' A hold too big for the list is refused with a message, and the screen stays.
+                      F.EnHold.Text = "40000"
+                      F.PBSave.PerformClick()
+                      F.EnHold.Text = "30"
                       F.PBSave.PerformClick()
                       F.RBIsometrics.Checked = True
                       Assert.Equal("", F.EnSets.Text)
@@ -382,8 +386,9 @@ Public Class ExerciseJobsTests
                       Assert.Equal({"3", "12", "repetitions", "twice a day", "30", "seconds"}, {F.EnSets.Text, F.EnRepetitions.Text, F.CmRepetitions.Text, F.CmTimes.Text, F.EnHold.Text, F.CMHold.Text})
                       Assert.True(F.CBHold.Checked And F.EnHold.Enabled)
                       F.PBCancel.PerformClick()
-                  End Sub, "Yes")
-        Assert.Equal({"Are you sure you wish to update all exercises of this exercise type?"}, Shown)
+                  End Sub, "OK", "Yes")
+        Assert.StartsWith("Error in PBSave Click for FMDef.", Shown(0))
+        Assert.Equal("Are you sure you wish to update all exercises of this exercise type?", Shown(1))
         Assert.Equal(30, Value("Select Hold from Exercise_Text where Exercise_Counter = 5 and Sets = 3 and Repetitions = 12 and Times_Code = 2 and Hold_Code = 1"))
     End Sub
 
