@@ -31,6 +31,7 @@ Public Class FMTabName
 
             Me.EnDescription.Text = TmpRs.Fields("Description").Value
             Me.EnTabName.Text = TmpRs.Fields("Name").Value
+            TmpRs.Close()
 
             PBNext.Visible = False
         End If
@@ -108,6 +109,7 @@ Public Class FMTabName
                 TabId = TmpRs.Fields(0).Value + 1
                 TabOrder = TmpRs.Fields(1).Value + 1
             End If
+            TmpRs.Close()
 
             SQLSTR = "Insert into Tabs (TabId, Name, Description, TabOrder, ProFlag, ActiveFlag, "
             ' Single quotes are doubled so an apostrophe in the text stays inside the SQL string
