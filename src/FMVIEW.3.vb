@@ -179,8 +179,8 @@ On Error GoTo err_Renamed
 			CmRate.Enabled = False
 			LNoPicture.Visible = True
 			If GlobalMaster Then
-				CmTimes.SelectedIndex = 0
-				CmRepetitions.SelectedIndex = 0
+				If CmTimes.Items.Count > 0 Then CmTimes.SelectedIndex = 0
+				If CmRepetitions.Items.Count > 0 Then CmRepetitions.SelectedIndex = 0
 				EnRepetitions.Text = 1
 				EnSets.Text = 1
                 EnText.Text = ExerciseText
@@ -228,8 +228,9 @@ On Error GoTo err_Renamed
 			Loop 
 			' The text search sets -1 when nothing matches, which leaves the combo with no
 			' selection.
-			i = 0
-			Do Until Exercise.Repetition_Units = CmRepetitions.Items(i)
+			i = -1
+			If CmRepetitions.Items.Count > 0 Then i = 0
+			Do Until i = -1 OrElse Exercise.Repetition_Units = CmRepetitions.Items(i)
 				i = i + 1
 				If i = CmRepetitions.Items.Count Then
 					i = -1
@@ -247,8 +248,9 @@ On Error GoTo err_Renamed
 					Exit Do
 				End If
 			Loop 
-			i = 0
-			Do Until Exercise.Times_Units = CmTimes.Items(i)
+			i = -1
+			If CmTimes.Items.Count > 0 Then i = 0
+			Do Until i = -1 OrElse Exercise.Times_Units = CmTimes.Items(i)
 				i = i + 1
 				If i = CmTimes.Items.Count Then
 					i = -1
@@ -272,8 +274,9 @@ On Error GoTo err_Renamed
                         Exit Do
                     End If
                 Loop
-                i = 0
-				Do Until Exercise.Weight_Units = CmWeight.Items(i)
+                i = -1
+                If CmWeight.Items.Count > 0 Then i = 0
+				Do Until i = -1 OrElse Exercise.Weight_Units = CmWeight.Items(i)
 					i = i + 1
 					If i = CmWeight.Items.Count Then
                         i = -1
@@ -299,8 +302,9 @@ On Error GoTo err_Renamed
                         Exit Do
                     End If
                 Loop
-                i = 0
-                Do Until Exercise.Rest_Units = CmRest.Items(i)
+                i = -1
+                If CmRest.Items.Count > 0 Then i = 0
+                Do Until i = -1 OrElse Exercise.Rest_Units = CmRest.Items(i)
                     i = i + 1
                     If i = CmRest.Items.Count Then
                         i = -1
@@ -327,11 +331,12 @@ On Error GoTo err_Renamed
                         Exit Do
                     End If
                 Loop
-                i = 0
+                i = -1
+                If CmHold.Items.Count > 0 Then i = 0
                 ' An empty hold unit skips the search, so the hold combo keeps whatever selection
                 ' it already had.
                 If Not Exercise.Hold_Units = "" Then
-                    Do Until Exercise.Hold_Units = CmHold.Items(i)
+                    Do Until i = -1 OrElse Exercise.Hold_Units = CmHold.Items(i)
                         i = i + 1
                         If i = CmHold.Items.Count Then
                             i = -1
@@ -360,8 +365,9 @@ On Error GoTo err_Renamed
 						Exit Do
 					End If
 				Loop 
-				i = 0
-				Do Until Exercise.Rate_Units = CmRate.Items(i)
+				i = -1
+				If CmRate.Items.Count > 0 Then i = 0
+				Do Until i = -1 OrElse Exercise.Rate_Units = CmRate.Items(i)
 					i = i + 1
 					If i = CmRate.Items.Count Then
 						i = -1
@@ -427,16 +433,18 @@ err_Renamed:
 				' stay in step with DsTranslate.
 				Exercise.Exercise_Counter = DsTranslate.Fields(0).Value
 				Exercise.GetFromDB(True)
+				ClearScreen()
                 FmView_Load(Me, New System.EventArgs())
             End If
 		Else
 			If ReviewFlag Then
 				' GetPrevExercise gives -1 when there is no earlier exercise. The counter is then
-				' put back to 1, not to the exercise that was shown.
+				' put back to the exercise that was shown.
+				Dim ShownCounter As Integer = Exercise.Exercise_Counter
 				Exercise.Exercise_Counter = Exercise.GetPrevExercise
 				If Exercise.Exercise_Counter = -1 Then
 					Call MsgBox("You are already on the first exercise.", MsgBoxStyle.OkOnly, Security.Title)
-					Exercise.Exercise_Counter = 1
+					Exercise.Exercise_Counter = ShownCounter
 					Exit Sub
 				End If
 				Exercise.GetFromDB(True)

@@ -331,15 +331,17 @@ Public Class ExerciseJobsTests
         Answering(AddressOf FBase.ABReview.PerformClick, "5",
                   Sub(F As FmView)
                       Assert.Equal("#5", F.LExerciseNumber.Text)
+                      F.PBBack.PerformClick()
                       F.EnText.Text = "Hold the stretch for a while."
                       F.PBNext.PerformClick()
                       Assert.Equal("#6", F.LExerciseNumber.Text)
                       F.PBCancel.PerformClick()
-                  End Sub,
+                  End Sub, "OK",
                   Sub(F As FmCriteria)
                       Check(F, "Static").Checked = True
                       F.PBNext.PerformClick()
                   End Sub)
+        Assert.Equal({"You are already on the first exercise."}, Shown)
         Assert.Equal(5, Value("Select Exercise_Counter from Exercise where Static_Flag = True"))
         Assert.Equal("Hold the stretch for a while.", Value("Select Exercise_Text from Exercise_Text where Exercise_Counter = 5"))
     End Sub
