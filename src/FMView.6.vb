@@ -195,6 +195,7 @@ Partial Friend Class FmView
 
   Private Sub FmView_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles MyBase.Closing
     Dim Ctr As MsgBoxResult
+    On Error GoTo ErrorTrap
     ' Edits to "E" exercises in these registry modes at a non-MASTER office never reach the disk.
     ' They are only warned about or copied into Exercise.
     If Changed And (GetReg("Matrix", "False") = "True" Or GetReg("Kindred", "False") = "True" Or GetReg("Physio", "False") = "True") And GetReg("Office", "MASTER") <> "MASTER" AndAlso Exercise.Exercise_Code = "E" Then
@@ -230,7 +231,7 @@ Partial Friend Class FmView
 ErrorTrap:
     If Err.Number = 91 Then Resume Next 'Ignore error message
     MsgBox("Error Closing FMView.  Error - " & Str(Err.Number) & ": " & ErrorToString, MsgBoxStyle.OkOnly, Security.Title)
-    End
+    Exit Sub
   End Sub
 
 
