@@ -23,6 +23,7 @@ Public Class FmActivity
         ElseIf GetReg("Physio", "False") = "True" Then
             UserId = InputBox("Please enter the user id or facility code to see.", "User id", "")
         End If
+        If UserId <> "" Then EnEndStart_ValueChanged(Me, EventArgs.Empty)
 
     End Sub
 
@@ -52,6 +53,7 @@ Public Class FmActivity
         RptSettings.rptActivity = True
         FmPrint.RptSettings = RptSettings
         FmPrint.ShowDialog(Me)
+        FmPrint.Dispose()
     End Sub
 
     Private Sub PBHelp_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles PBHelp.Click
