@@ -588,7 +588,7 @@ Friend Class FmAddPic
 				MsgBox("Unable to paste object. Error: " & ex.Message)
 			End Try
 			
-			ExPicture.Image = Ra
+			ExPicture.Refresh()
 			PictureChanged = True
 		End If
 	End Sub
@@ -706,6 +706,7 @@ Friend Class FmAddPic
 			Else
 				Exercise.Exercise_Counter = Ex.Fields(0).Value + 1
 			End If
+			Ex.Close()
 			
 			If GlobalMaster = True Then
 				NwRec = "EX"
@@ -802,6 +803,8 @@ Error_Trap:
 	Private Sub PBPoint_Click(ByVal Size As Short)
 		Dim Col As System.Drawing.Color
 		Col = IIf(PBBlack.Pushed = True, System.Drawing.Color.Black, System.Drawing.Color.White)
+		p.Dispose()
+		p2.Dispose()
 		p = New Pen(Col, CInt(Size + 1))
 		p2 = New Pen(Col, CSng((Size + 1) * (ExPicture.Image.Width / ExPicture.ClientSize.Width)))
 		PBPoint1.Pushed = False
@@ -1262,6 +1265,7 @@ Error_Trap:
 		Cmd = Cmd & Str(Exercise.Exercise_Counter) & " and Exercise_Code = '" & Exercise.Exercise_Code & "' and Picture_Seq = 0 "
 		Exercise_Picture.Open(Cmd, DB, "", False)
 		If Exercise_Picture.EOF Then 'Pull a new picture
+			Exercise_Picture.Close()
 			PicName = ""
 			PicBack = ""
 			Alignment = ""
@@ -1283,6 +1287,7 @@ Error_Trap:
 				DC.Execute(Cmd)
 				Exercise_Picture.Requery()
 			ElseIf Response = MsgBoxResult.Cancel Then 
+				Exercise_Picture.Close()
 				Exit Sub
 			End If
 		End If
@@ -1477,7 +1482,7 @@ Error_Trap:
 			' Check Color Resolution
 			Dim CR As New ColorResolutionCommand
 			If ImPic.Image.BitsPerPixel > ExPicture.Image.BitsPerPixel Then
-				CR.BitsPerPixel = ImPic.Image.BitsPerPixel
+				CR.BitsPerPixel = ExPicture.Image.BitsPerPixel
 				CR.SetPalette(ExPicture.Image.GetPalette)
 				CR.Run(ImPic.Image)
 			ElseIf Not ExPicture.Image.GrayscaleMode = ImPic.Image.GrayscaleMode Then
@@ -1636,6 +1641,10 @@ Error_Trap:
 		End If
 
 		ImPic.Image = img.Clone(Rect)
+
+		If ViewPerspectiveChanged Then
+			img.ChangeViewPerspective(OldPerspective)
+		End If
 
 		SizeImPic()
 		PBBand.Pushed = False
