@@ -49,7 +49,7 @@ Friend Class FmAddPra
             Exit Sub
         End If
 
-        If Len(EnEmail.Text) > 1 Then
+        If Len(EnEmail.Text) > 0 Then
             If Not ValidEmail(EnEmail.Text) Then
                 MsgBox("If you decide to enter an email address it must be valid.", 0, Security.Title)
                 EnEmail.Focus()
