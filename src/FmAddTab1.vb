@@ -4,7 +4,7 @@ Public Class FmAddTab1
     Public TabId As Short
 
     Private Sub PBNext_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PBNext.Click
-        Dim F As New FmAddTab2
+        Dim F As FmAddTab2
         Dim Rs As New CADORecordset
         Dim TempStr As String
         Dim SaveTab As CSaveTab
@@ -20,6 +20,7 @@ Public Class FmAddTab1
         Rs.Open(TempStr, DB, "", False)
         If Not Rs.EOF Then
             MsgBox("Tab Name already exists. Please choose a new name.", , )
+            Rs.Close()
             Exit Sub
         End If
         Rs.Close()
@@ -38,6 +39,7 @@ Public Class FmAddTab1
         Else
             Me.Show()
         End If
+        F.Dispose()
 
 
     End Sub
