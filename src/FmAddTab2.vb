@@ -41,6 +41,7 @@ Public Class FmAddTab2
         Else
             Me.Show()
         End If
+        FAddTab.Dispose()
     End Sub
 
     ''' <summary>
