@@ -140,6 +140,7 @@ Public Class FmAddTab3
         ' otherwise the user came back here.
         Me.Hide()
         OBJ.ShowDialog()
+        OBJ.Dispose()
         If OBJ.CancelFlag = True Then
             CancelFlag = True
             Me.Close()
