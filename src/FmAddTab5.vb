@@ -71,6 +71,7 @@ Public Class FmAddTab5
             If FmAddTab6.CancelFlag = True Then
                 CancelFlag = True
             End If
+            FmAddTab6.Dispose()
         Else
             ' Reached only when RBFilter is checked.
             FmAddTab4 = New FmAddTab4
@@ -81,6 +82,7 @@ Public Class FmAddTab5
             If FmAddTab4.CancelFlag = True Then
                 CancelFlag = True
             End If
+            FmAddTab4.Dispose()
         End If
 
         If CancelFlag Then
