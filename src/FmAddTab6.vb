@@ -48,6 +48,7 @@ Public Class FmAddTab6
             Me.Hide()
             FmAddTab7.Owner = FBase
             FmAddTab7.ShowDialog()
+            FmAddTab7.Dispose()
             ' A cancel or finish in a later step closes this step too.
             If FmAddTab7.CancelFlag = True Then
                 CancelFlag = True
