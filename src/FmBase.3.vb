@@ -575,7 +575,7 @@ Partial Friend Class FmBase
             End While
             TBMain.SelectedIndex = A
         Else
-            While TBMain.TabPages.Item(A).Text <> "Client History "
+            While TBMain2.TabPages.Item(A).Text <> "Client History "
                 A = A + 1
             End While
             TBMain2.SelectedIndex = A
