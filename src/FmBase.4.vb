@@ -52,6 +52,7 @@ Partial Friend Class FmBase
             If Not IsDBNull(RS.Fields(1).Value) Then TranslatedWords = TranslatedWords + WordCount(RS.Fields(1).Value)
             RS.MoveNext()
         Loop
+        RS.Close()
         System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.Default
         MsgBox("Statistics. Number of Exercises to Translate:" & Str(Translated) & " Translated:" & Str(TranslatedCount) & " English Words to Translate:" & Str(WordCounter) & " Total Words Translated:" & Str(TranslatedWords), MsgBoxStyle.OkOnly, Security.Title)
 
