@@ -317,6 +317,8 @@ PBNext_Click_Error:
         Call GetValues()
         Call CriteriaFromMuscles(LBMuscles, Exercise.Exercise_Counter, Exercise.Exercise_Code)
 
+        Recordset.Close()
+        System.Windows.Forms.Cursor.Current = Cursors.Default
         Exit Sub
 CriteriaToDatabase_Error:
         If Err.Number > 0 Then
@@ -421,7 +423,7 @@ SaveCriteria_Error:
 		Dim datarow As DataRow
 		Dim Insert As String
 
-		DC.Execute("Delete from MELink where Exercise_Counter = " & Exercise)
+		DC.Execute("Delete from MELink where Exercise_Counter = " & Exercise & " and Exercise_Code = '" & Code & "'")
 		For i = 0 To LBList.Items.Count - 1
 			If LBList.GetItemChecked(i) Then
                 DsMuscles.MoveFirst()
@@ -462,6 +464,7 @@ SaveCriteria_Error:
 			End If
 			i = i + 1
 		Loop 
+		Recordset.Close()
 		
 		Return True
 		
@@ -517,6 +520,7 @@ SaveCriteria_Error:
 			If Recordset.EOF = False Then
 				resp = MsgBox("This Common Name already exists for " & Recordset.Fields("Exercise_Counter").Value & " - " & Recordset.Fields("Exercise_Description").Value & " Exercise Number: " & Recordset.Fields("Exercise_Counter").Value & ". Do you wish to save the Exercise anyway?", MsgBoxStyle.YesNo, Security.Title)
 				If resp = MsgBoxResult.No Then
+					Recordset.Close()
 					ValidCriteria = False
 					Exit Function
 				End If
@@ -532,6 +536,7 @@ SaveCriteria_Error:
 		If Recordset.EOF = False Then
 			resp = MsgBox("This Exercise Name already exists for " & Recordset.Fields("Exercise_Counter").Value & " - " & Recordset.Fields("Exercise_Description").Value & ", Exercise Number: " & Recordset.Fields("Exercise_Counter").Value & ". Do you wish to save the Exercise anyway?", MsgBoxStyle.YesNo, Security.Title)
 			If resp = MsgBoxResult.No Then
+				Recordset.Close()
 				ValidCriteria = False
 				Exit Function
 			End If
@@ -598,6 +603,8 @@ SaveCriteria_Error:
 				DC.Execute(SQL)
 				SQL = "Delete from ExerciseCriteriaLink where ExerciseCriteriaId = " & ID
 				DC.Execute(SQL)
+				SQL = "Delete from TabExerciseCriteria where ExerciseCriteriaId = " & ID
+				DC.Execute(SQL)
 				LBCustom.Items.Remove(LBCustom.SelectedItem)
 			End If
 		End If
@@ -623,6 +630,7 @@ SaveCriteria_Error:
 			Next 
 			Recordset.MoveNext()
 		Loop 
+		Recordset.Close()
 	End Sub
 
     Private Sub FmCriteria_Closing(ByVal sender As System.Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles Me.Closing

@@ -216,6 +216,8 @@ Public Class ExerciseJobsTests
     <Fact>
     Public Sub CriteriaSavedAndReadBack()
         Library(5, "Hamstring stretch")
+        ' A user exercise of the same number keeps its muscles.
+        DC.Execute("Insert into MELink (Exercise_Counter, Exercise_Code, Muscle_Number) Values (5, 'U', 1)")
         Dim V As FmView = View(5)
         Dim Read As FmCriteria = Nothing
         Answering(Sub() V.ShowDialog(),
@@ -244,6 +246,7 @@ Public Class ExerciseJobsTests
         Assert.Equal({"Low back"}, Read.LBCustom.CheckedItems.Cast(Of String)())
         Assert.Equal(5, Value("Select Exercise_Counter from Exercise where Active_Flag = True and Static_Flag = True and Stretch_Flag = False and Exercise_Description = 'Standing hamstring stretch'"))
         Assert.Equal("View/Edit Exercise - Standing hamstring stretch", V.Text)
+        Assert.Equal(1, Value("Select Muscle_Number from MELink where Exercise_Counter = 5 and Exercise_Code = 'U'"))
     End Sub
 
     ' A Matrix site's MASTER office moves an exercise up its facility tree from the criteria screen.
