@@ -40,7 +40,7 @@ Friend Class FmEmail
         DsPractitioner.MoveFirst()
 
         'Get email from the practitioner table
-        DsRow = DsPractitioner.Find("Practitioner_Name = '" & Trim(rptSettings.IssuedBy) & "'")
+        DsRow = DsPractitioner.Find("Practitioner_Name = '" & Replace(Trim(rptSettings.IssuedBy), "'", "''") & "'")
         If DsRow Is Nothing Then
             EnFromEmail.Text = ""
         Else
@@ -138,6 +138,7 @@ Friend Class FmEmail
 
             Me.Close()
         End If
+        Progress.Dispose()
 
     End Sub
 	
