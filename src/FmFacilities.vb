@@ -21,6 +21,9 @@ Public Class FmFacilities
         End If
         DsName.MoveNext()
       Loop
+      If DsName.EOF Then
+        Exit Sub
+      End If
 
       ' Ds is matched by id, since LB only shows names.
       Ds.MoveFirst()
@@ -79,6 +82,7 @@ Public Class FmFacilities
         LB.Items.Add(DsName.Fields("Facility_Name").Value)
         DsName.MoveNext()
       Loop
+      DD.Close()
     ElseIf GetReg("Physio", "False") = "True" Then
       CC = WindowsIdentity.GetCurrent().Name
       Try
