@@ -17,6 +17,10 @@ Public Class FmLeftRight
 
         Do
             InputCounter = InputBox("Enter start exercise")
+            If InputCounter = "" Then
+                Close()
+                Exit Sub
+            End If
             If Not IsNumber(InputCounter) Then
                 MsgBox("A valid number must be entered.")
             End If
@@ -63,7 +67,7 @@ Public Class FmLeftRight
     End Sub
 
     Private Sub PBNext_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PBNext.Click
-        DsPicture.MoveNext()
+        If Not DsPicture.EOF Then DsPicture.MoveNext()
         LoadPicture()
     End Sub
 
@@ -72,11 +76,15 @@ Public Class FmLeftRight
     End Sub
 
     Private Sub PBBack_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PBBack.Click
-        DsPicture.MovePrevious()
+        If Not DsPicture.BOF Then DsPicture.MovePrevious()
         LoadPicture()
     End Sub
 
     Private Sub PBFlip_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PBFlip.Click
+        If DsPicture.EOF Or DsPicture.BOF Then
+            MsgBox("Last/First Picture")
+            Exit Sub
+        End If
         Dim Loader As New RasterCodecs
         Dim MyFlipper As FlipCommand = New FlipCommand
         Dim Picture As RasterImage = Nothing
@@ -85,21 +93,25 @@ Public Class FmLeftRight
             Picture = Loader.Load(Filename)
         Catch
             MsgBox("Error on Load")
+            Loader.Dispose()
             Exit Sub
         End Try
 
         'Flip Picture
-        MyFlipper.Horizontal = False
+        MyFlipper.Horizontal = True
 
         'Must run before Save:
         MyFlipper.Run(Picture)
 
         Try
             ' This overwrites the original file in place, so there is no copy to undo a flip.
-            Loader.Save(Picture, Filename, Leadtools.RasterImageFormat.Cmp, 1)
+            Loader.Save(Picture, Filename, Leadtools.RasterImageFormat.Cmp, Picture.BitsPerPixel)
         Catch
             MsgBox("Failed on Save")
             Exit Sub
+        Finally
+            Picture.Dispose()
+            Loader.Dispose()
         End Try
         ' Moving on after the save means the flipped picture is never redisplayed.
         PBNext_Click(PBNext, Nothing)

@@ -79,10 +79,15 @@ Public Class ImagingTests
     End Sub
 
     <Fact>
-    Public Sub FmLeftRightSavesPictureUpsideDownInPlace()
+    Public Sub FmLeftRightSavesPictureMirroredInPlace()
         WritePicture("EX0001AH.cmp", 90, 60, New Rectangle(0, 0, 30, 20))
         DC.Execute("Insert into Picture (Exercise_Counter, Exercise_Code, Picture_Seq, Picture, Alignment) Values (1, 'E', 0, 'EX0001AH', 'H')")
         DC.Execute("Insert into Picture (Exercise_Counter, Exercise_Code, Picture_Seq, Picture, Alignment) Values (2, 'E', 0, 'EX0002AS', 'S')")
+        ' An empty answer at the start prompt closes the screen.
+        Using F As New FmLeftRight
+            Answering("", AddressOf F.Show)
+            Assert.False(F.Visible)
+        End Using
         Using F As New FmLeftRight
             Answering("1", AddressOf F.Show)
             ' The picture fills its 198 x 124 viewer, black block top-left.
@@ -93,12 +98,12 @@ Public Class ImagingTests
                 Assert.True(Brightness(Shot, 150, 100) > 230)
             End Using
             F.PBFlip.PerformClick()
-            ' Saved at 1 bit per pixel, the picture moves on to the next exercise.
+            ' Saved mirrored left to right, the picture moves on to the next exercise.
             Assert.Equal("2", F.LNumber.Text)
         End Using
         Using Saved As System.Drawing.Image = PIC.GetImage(Folder & "EX0001AH.cmp")
             Assert.Equal(New Size(90, 60), Saved.Size)
-            Assert.Equal(0, Brightness(Saved, 5, 55))
+            Assert.Equal(0, Brightness(Saved, 85, 5))
             Assert.Equal(255, Brightness(Saved, 5, 5))
             Assert.Equal(255, Brightness(Saved, 80, 55))
         End Using
