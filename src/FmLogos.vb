@@ -14,7 +14,7 @@ Public Class FmLogos
     Public Sub RefreshLB()
         LBLogos.Items.Clear() 'Refresh listbox
         If DsLogos IsNot Nothing Then DsLogos.Close()
-        Dim sql As String = "Select Code, Description, Default from ListCode where ListCode = 30 order by Code"
+        Dim sql As String = "Select Code, Description, [Default] from ListCode where ListCode = 30 order by Code"
         DsLogos.Open(sql, DB, "", False)
         Dim S As String
         While DsLogos.EOF = False
@@ -32,7 +32,7 @@ Public Class FmLogos
     End Sub
 
     Private Sub PBAdd_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PBAdd.Click
-        Dim Codecs As RasterCodecs = New RasterCodecs()
+        Using Codecs As RasterCodecs = New RasterCodecs()
         WarningMessage("P")
         Dim AryImg As RasterImage
         With (New RasterOpenDialog(Codecs))
@@ -98,6 +98,7 @@ Public Class FmLogos
                 Exit Sub
             End If
         End With
+        End Using
     End Sub
 
     Private Sub PBDelete_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PBDelete.Click
@@ -162,7 +163,7 @@ Public Class FmLogos
     End Sub
 
     Private Sub LBLogos_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles LBLogos.SelectedIndexChanged
-        Dim Codecs As RasterCodecs = New RasterCodecs()
+        Using Codecs As RasterCodecs = New RasterCodecs()
         Dim AryImg As RasterImage
         If LBLogos.SelectedIndex < 0 Then
             ImPic.Image = Nothing
@@ -180,10 +181,12 @@ Public Class FmLogos
             Else
                 AryImg = Codecs.Load(PicPath & S)
             End If
-            ' A missing or unreadable file is ignored and leaves the preview as it was.
+            ' A missing or unreadable file clears the preview.
             ImPic.Image = AryImg
         Catch
+            ImPic.Image = Nothing
         End Try
+        End Using
     End Sub
 
     Private Sub PBHelp_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles PBHelp.Click
