@@ -58,6 +58,7 @@ Public Class FmMaintainTabs
 			DsTabIds.Open("Select TabId from Tabs where TabId in (1000, 1001) order by TabId", DB, "", False)
 			If DsTabIds.RecordCount = 2 Then
                 MsgBox("Only 2 Custom Tabs are allowed. To add a new tab remove an existing custom tab by selecting Admin/Remove Tab from the menu.", MsgBoxStyle.OkOnly, Security.Title)
+                DsTabIds.Close()
                 Exit Sub
 			Else
                 FMAddVB6 = New FmAddTab1
@@ -70,6 +71,7 @@ Public Class FmMaintainTabs
                         FMAddVB6.TabId = 1000
 					End If
 				End If
+                DsTabIds.Close()
                 FMAddVB6.ShowDialog()
 			End If
 		Else
