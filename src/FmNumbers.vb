@@ -13,6 +13,7 @@ Public Class FmNumbers
                 Dim printForm As New FmPrint
                 printForm.Exercises = Exercises
                 printForm.ShowDialog(Me)
+                printForm.Dispose()
             End If
         End If
     End Sub
@@ -88,6 +89,7 @@ Public Class FmNumbers
         Dim printForm As New FmReport
         printForm.ReportType = "E"
         printForm.ShowDialog(Me)
+        printForm.Dispose()
     End Sub
 
     Private Sub PBWorksheet_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PBWorksheet.Click
