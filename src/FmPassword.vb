@@ -49,6 +49,7 @@ Friend Class FmPassword
                 fMuPass = New fmAddPas
                 fMuPass.wMsg = wMsg
                 fMuPass.ShowDialog(Me)
+                fMuPass.Dispose()
             End If
             Me.Close()
         Else
