@@ -89,6 +89,7 @@ ERR_FmPract_Load:
             Else
                 NewID = ADORS.Fields(0).Value + 1
             End If
+            ADORS.Close()
 
             'Copy the data to the first screen
             DsPractitioner.MoveFirst()
@@ -182,10 +183,12 @@ ERR_PBAdd_Click:
 
         If Not ADORS.EOF Then
             If MsgBox("This staff member has exercises marked as favorites. If you delete this staff member those favorites will be deleted. Are you sure you want to continue?", MsgBoxStyle.YesNo, Security.Title) = MsgBoxResult.No Then
+                ADORS.Close()
                 System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.Default
                 Exit Sub
             End If
         End If
+        ADORS.Close()
 
         ' Delete the row from the Practitioner table
         DeleteFlag = True 'If you don't do this the dblclick event fires and gets an invalid focus
