@@ -33,8 +33,8 @@ Partial  Friend Class FmPrint
             End If
         ElseIf GetReg("Kindred", "False") = "True" Then
             'opens separate DB and only want therapists from Kindred tables
+            Dim cnnGetTherapists As New OleDb.OleDbConnection
             Try
-                Dim cnnGetTherapists As New OleDb.OleDbConnection
                 cnnGetTherapists.ConnectionString = PIC.GetIni("ElteTo", "SQLPOC", Application.StartupPath & "\ElteTo.ini")
                 cnnGetTherapists.Open()
 
@@ -91,11 +91,18 @@ Partial  Friend Class FmPrint
                 ' only logged.
                 Console.WriteLine(E.Message)
                 WriteEvent("PopulateDropDowns: " & E.Message)
+                Try
+                    ClientRs.Close()
+                Catch
+                End Try
+            Finally
+                cnnGetTherapists.Dispose()
             End Try
         ElseIf GetReg("Physio", "False") = "True" Then
             'opens separate DB and only want therapists from Physio tables
+            Dim PhysioConnection As OleDb.OleDbConnection = Nothing
             Try
-                Dim PhysioConnection As New OleDb.OleDbConnection(PIC.GetIni("ElteTo", "SQLDSN", Application.StartupPath & "\ElteTo.ini"))
+                PhysioConnection = New OleDb.OleDbConnection(PIC.GetIni("ElteTo", "SQLDSN", Application.StartupPath & "\ElteTo.ini"))
                 PhysioConnection.Open()
 
                 Dim cmdSearch As New CADOParameters
@@ -145,6 +152,12 @@ Partial  Friend Class FmPrint
                 ' As with Kindred, items added before a failure stay and the error is only logged.
                 Console.WriteLine(E.Message)
                 WriteEvent("PopulateDropDowns: " & E.Message)
+                Try
+                    ClientRs.Close()
+                Catch
+                End Try
+            Finally
+                If PhysioConnection IsNot Nothing Then PhysioConnection.Dispose()
             End Try
             ' This is outside the Try, so the patient box is editable even when the Physio lookup
             ' failed.
@@ -318,8 +331,10 @@ Partial  Friend Class FmPrint
                 LogoRs.Open(LogoSql, DB)
                 ' The inner join returns no row for a client whose Practitioner_Code has no
                 ' Practitioner record.
-                CmClient.Text = LogoRs.Fields("Name").Value
-                CmPractitioner.Text = LogoRs.Fields("Practitioner_Name").Value
+                If Not LogoRs.EOF Then
+                    CmClient.Text = LogoRs.Fields("Name").Value
+                    CmPractitioner.Text = LogoRs.Fields("Practitioner_Name").Value
+                End If
                 LogoRs.Close()
             ElseIf Not HL7 Is Nothing Then
                 If CBMaker.Checked = True Then CBMaker.Checked = False
