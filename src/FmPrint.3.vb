@@ -130,7 +130,7 @@ Partial Friend Class FmPrint
                             DsRep.MoveFirst()
                             Exercises.GetExercise(E1).Repetition_Code = 0
                             Do Until DsRep.EOF
-                                If DsRep.Fields("Description").Value <> Trim(Exercises.GetExercise(E1).Repetition_Units) Or IsDBNull(DsRep.Fields("Description").Value) Then
+                                If IsDBNull(DsRep.Fields("Description").Value) OrElse DsRep.Fields("Description").Value <> Trim(Exercises.GetExercise(E1).Repetition_Units) Then
                                     DsRep.MoveNext()
                                 Else
                                     Exercises.GetExercise(E1).Repetition_Code = DsRep.Fields("Code").Value
@@ -144,7 +144,7 @@ Partial Friend Class FmPrint
                             DsTimes.MoveFirst()
                             Exercises.GetExercise(E1).Times_Code = 0
                             Do Until DsTimes.EOF
-                                If DsTimes.Fields("Description").Value <> Trim(Exercises.GetExercise(E1).Times_Units) Or IsDBNull(DsTimes.Fields("Description").Value) Then
+                                If IsDBNull(DsTimes.Fields("Description").Value) OrElse DsTimes.Fields("Description").Value <> Trim(Exercises.GetExercise(E1).Times_Units) Then
                                     DsTimes.MoveNext()
                                 Else
                                     Exercises.GetExercise(E1).Times_Code = DsTimes.Fields("Code").Value
@@ -164,7 +164,7 @@ Partial Friend Class FmPrint
                             DsTime.MoveFirst()
                             Exercises.GetExercise(E1).Hold_Code = 0
                             Do Until DsTime.EOF
-                                If DsTime.Fields("Description").Value <> Trim(Exercises.GetExercise(E1).Hold_Units) Or IsDBNull(DsTime.Fields("Description").Value) Then
+                                If IsDBNull(DsTime.Fields("Description").Value) OrElse DsTime.Fields("Description").Value <> Trim(Exercises.GetExercise(E1).Hold_Units) Then
                                     DsTime.MoveNext()
                                 Else
                                     Exercises.GetExercise(E1).Hold_Code = DsTime.Fields("Code").Value
@@ -180,7 +180,7 @@ Partial Friend Class FmPrint
                             DsTime.MoveFirst()
                             Exercises.GetExercise(E1).Rest_Code = 0
                             Do Until DsTime.EOF
-                                If DsTime.Fields("Description").Value <> Trim(Exercises.GetExercise(E1).Rest_Units) Or IsDBNull(DsTime.Fields("Description").Value) Then
+                                If IsDBNull(DsTime.Fields("Description").Value) OrElse DsTime.Fields("Description").Value <> Trim(Exercises.GetExercise(E1).Rest_Units) Then
                                     DsTime.MoveNext()
                                 Else
                                     Exercises.GetExercise(E1).Rest_Code = DsTime.Fields("Code").Value
@@ -196,7 +196,7 @@ Partial Friend Class FmPrint
                             DsWeight.MoveFirst()
                             Exercises.GetExercise(E1).Weight_Code = 0
                             Do Until DsWeight.EOF
-                                If DsWeight.Fields("Description").Value <> Trim(Exercises.GetExercise(E1).Weight_Units) Or IsDBNull(DsWeight.Fields("Description").Value) Then
+                                If IsDBNull(DsWeight.Fields("Description").Value) OrElse DsWeight.Fields("Description").Value <> Trim(Exercises.GetExercise(E1).Weight_Units) Then
                                     DsWeight.MoveNext()
                                 Else
                                     Exercises.GetExercise(E1).Weight_Code = DsWeight.Fields("Code").Value
@@ -214,7 +214,7 @@ Partial Friend Class FmPrint
                             DsTime.MoveFirst()
                             Exercises.GetExercise(E1).Rate_Code = 0
                             Do Until DsTime.EOF
-                                If DsTime.Fields("Description").Value <> Trim(Exercises.GetExercise(E1).Rate_Units) Or IsDBNull(DsTime.Fields("Description").Value) Then
+                                If IsDBNull(DsTime.Fields("Description").Value) OrElse DsTime.Fields("Description").Value <> Trim(Exercises.GetExercise(E1).Rate_Units) Then
                                     DsTime.MoveNext()
                                 Else
                                     Exercises.GetExercise(E1).Rate_Code = DsTime.Fields("Code").Value
@@ -244,8 +244,8 @@ Partial Friend Class FmPrint
         Else
             SGrid = SGrid2
         End If
-        ' When FirstRow is -1, row 0 is tested instead of G.Row.
-        If G.CurrentCellVisible And (G.Col = 1 Or G.Col = 2 Or G.Col = 7 Or G.Col = 9 Or G.Col = 11 Or G.Col = 12) And Exercises.IsExercise(IIf(G.FirstRow = -1, 0, G.Row)) Then
+        ' When FirstRow is -1, row 0 of the phase is tested instead of G.Row.
+        If G.CurrentCellVisible And (G.Col = 1 Or G.Col = 2 Or G.Col = 7 Or G.Col = 9 Or G.Col = 11 Or G.Col = 12) And Exercises.IsExercise(IIf(G.FirstRow = -1, 0, G.Row) + PhaseOffset(G)) Then
             Try
                 ' Adding the spinner to the grid's controls makes its position relative to the
                 ' grid. For example, a cell left of 200, a width of 60 and a spinner width of 17
@@ -265,6 +265,14 @@ Partial Friend Class FmPrint
             SGrid.Visible = False
         End If
     End Sub
+
+    Private Function PhaseOffset(ByVal G As C1.Win.C1TrueDBGrid.C1TrueDBGrid) As Short
+        ' Exercises run U, M, C, T (Reorder); Grid1 shows M then T, whose items sit after the C ones.
+        If G.Name = "Grid0" Then Return 0
+        If G.Name = "Grid2" Then Return Exercises("U") + Exercises("M")
+        If G.Row >= Exercises("M") Then Return Exercises("U") + Exercises("C")
+        Return Exercises("U")
+    End Function
 
     Private Sub Grid_RowColChange(ByVal sender As Object, ByVal e As C1.Win.C1TrueDBGrid.RowColChangeEventArgs) Handles Grid0.RowColChange, Grid1.RowColChange, Grid2.RowColChange
         GridSpinner(sender)
