@@ -179,7 +179,7 @@ Partial Friend Class FmPrint
 
                 Do While Not DsRep.EOF
 
-                    If (DsRep.Fields("Description").Value <> Trim(Exercises.GetExercise(i).Repetition_Units)) Or IsDBNull(DsRep.Fields("Description").Value) Then
+                    If IsDBNull(DsRep.Fields("Description").Value) OrElse (DsRep.Fields("Description").Value <> Trim(Exercises.GetExercise(i).Repetition_Units)) Then
                         DsRep.MoveNext()
                     Else
                         Exercises.GetExercise(i).Repetition_Code = DsRep.Fields("Code").Value
@@ -195,7 +195,7 @@ Partial Friend Class FmPrint
 
                 Do While Not DsTimes.EOF
 
-                    If (DsTimes.Fields("Description").Value <> Trim(Exercises.GetExercise(i).Times_Units)) Or IsDBNull(DsTimes.Fields("Description").Value) Then
+                    If IsDBNull(DsTimes.Fields("Description").Value) OrElse (DsTimes.Fields("Description").Value <> Trim(Exercises.GetExercise(i).Times_Units)) Then
                         DsTimes.MoveNext()
 
                     Else
@@ -226,7 +226,7 @@ Partial Friend Class FmPrint
 
                     Do While Not DsWeight.EOF
 
-                        If (DsWeight.Fields("Description").Value <> Trim(Exercises.GetExercise(i).Weight_Units)) Or IsDBNull(DsWeight.Fields("Description").Value) Then
+                        If IsDBNull(DsWeight.Fields("Description").Value) OrElse (DsWeight.Fields("Description").Value <> Trim(Exercises.GetExercise(i).Weight_Units)) Then
 
                             DsWeight.MoveNext()
 
@@ -248,7 +248,7 @@ Partial Friend Class FmPrint
 
                 Do While Not DsTime.EOF
 
-                    If (DsTime.Fields("Description").Value <> Trim(Exercises.GetExercise(i).Rest_Units)) Or IsDBNull(DsTime.Fields("Description").Value) Then
+                    If IsDBNull(DsTime.Fields("Description").Value) OrElse (DsTime.Fields("Description").Value <> Trim(Exercises.GetExercise(i).Rest_Units)) Then
                         DsTime.MoveNext()
                     Else
                         Exercises.GetExercise(i).Rest_Code = DsTime.Fields("Code").Value
@@ -264,7 +264,7 @@ Partial Friend Class FmPrint
 
                 Do While Not DsTime.EOF
 
-                    If (DsTime.Fields("Description").Value <> Trim(Exercises.GetExercise(i).Hold_Units)) Or IsDBNull(DsTime.Fields("Description").Value) Then
+                    If IsDBNull(DsTime.Fields("Description").Value) OrElse (DsTime.Fields("Description").Value <> Trim(Exercises.GetExercise(i).Hold_Units)) Then
                         DsTime.MoveNext()
                     Else
                         Exercises.GetExercise(i).Hold_Code = DsTime.Fields("Code").Value
@@ -282,7 +282,7 @@ Partial Friend Class FmPrint
 
                 Do While Not DsTime.EOF
 
-                    If (DsTime.Fields("Description").Value <> Trim(Exercises.GetExercise(i).Rate_Units)) Or IsDBNull(DsTime.Fields("Description").Value) Then
+                    If IsDBNull(DsTime.Fields("Description").Value) OrElse (DsTime.Fields("Description").Value <> Trim(Exercises.GetExercise(i).Rate_Units)) Then
                         DsTime.MoveNext()
                     Else
                         Exercises.GetExercise(i).Rate_Code = DsTime.Fields("Code").Value
@@ -292,6 +292,8 @@ Partial Friend Class FmPrint
                 Loop
                 Cnt = Cnt + 1
 
+            ElseIf (Exercises.GetProgram(i) = A Or (A = "M" And Exercises.GetProgram(i) = "T")) Then
+                Cnt = Cnt + 1
             End If
 
         Next i

@@ -4,6 +4,9 @@ Public Class GridTextTests
     <Fact>
     Public Sub FmPrintGridEditReachesTheExercise()
         Dim Folder As String = NewEnv()
+        ' A repetition unit left without a description comes first in its list.
+        DC.Execute("Insert into ListCode (ListCode, Code, LanguageCode, SubList, Conversion, ListOrder) Values (9, 99, 0, 0, 0, -1)")
+        PopulateGlobalLists()
         Dim E As New CExercises
         Exercise(E, 1, "Wall push-up")
         Exercise(E, 2, "Chair squat")
