@@ -219,6 +219,8 @@ Partial Friend Class FmPrint
                 pdf.Export(rpt.Document, System.Windows.Forms.Application.ExecutablePath.Substring(0, System.Windows.Forms.Application.ExecutablePath.Length - 10) & "\temp.pdf")
             Catch ex As Exception
                 MsgBox("Unable to export. " & ex.Message, MsgBoxStyle.OkOnly, Security.Title)
+                System.Windows.Forms.Cursor.Current = Cursors.Default
+                Exit Sub
             End Try
 
             ' This waits until Dir finds temp.pdf. Dir returns only the file name, and that name
@@ -235,6 +237,7 @@ Partial Friend Class FmPrint
 
             FProc.StartInfo = FInfo
             FProc.Start()
+            FProc.Dispose()
         End If
 
         If Not CBDoNotSave.Checked Then
