@@ -313,6 +313,7 @@ Partial Friend Class FmPrint
                     ' Answering No leaves the function with its default False return, so nothing
                     ' is printed or saved. Yes carries on without a trainer code.
                     If MsgBox("The trainer for this exercise program is not in Fitness/Nutrition Maker. You will be unable to find the program in Fitness/Nutrition Maker. Do you still want to Print/Save the program?", MsgBoxStyle.YesNo, Security.Title) = MsgBoxResult.No Then
+                        TestRS.Close()
                         Exit Function
                     End If
                 Else
@@ -328,6 +329,7 @@ Partial Friend Class FmPrint
                 TestRS.Open(SQL, DB, "", False)
                 If TestRS.EOF Then
                     If MsgBox("The client for this exercise program is not in Fitness/Nutrition Maker. You will be unable to find the program in Fitness/Nutrition Maker. Do you still want to Print/Save the program?", MsgBoxStyle.YesNo, Security.Title) = MsgBoxResult.No Then
+                        TestRS.Close()
                         Exit Function
                     End If
                 Else
@@ -422,7 +424,7 @@ Partial Friend Class FmPrint
         Dim Ndx As Int16 = 0
 
         If TBProgram.SelectedIndex = 0 Then
-            Return Grid0.FirstRow + Grid0.Row
+            Return Grid0.Row
         Else
             ' Skips the leading "U" entries. For the M and C tabs, row 0 then lands on the first
             ' entry after that group.
