@@ -40,7 +40,7 @@ Partial Friend Class FmPrint
         ' Str puts a leading space before positive numbers, so 3 becomes " 3". That is
         ' harmless inside the SQL.
         Sql = Sql & Str(Language) & " and ("
-        For Index = 0 To Exercises.Count
+        For Index = 0 To Exercises.Count - 1
             If Exercises.IsExercise(Index) = True Then
                 Sql = Sql & " (Exercise_Counter = " & Str(Exercises.GetExercise(Index).Exercise_Counter)
                 ' Apostrophes are doubled so a code such as A'1 is sent as A''1 and the
@@ -112,7 +112,7 @@ Partial Friend Class FmPrint
                         End If
                     End While
                     'UPGRADE_WARNING: Could not resolve the default property of object Exercises.GetExercise().Hold_Units. Click for more: 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="6A50421D-15FE-4896-8A1B-2EC21E9037B2"'
-                    Exercises.GetExercise(ILoop).Hold_Units = RsList.Fields("Description").Value
+                    If Not RsList.EOF Then Exercises.GetExercise(ILoop).Hold_Units = RsList.Fields("Description").Value
                 End If
                 'UPGRADE_WARNING: Could not resolve the default property of object Exercises.GetExercise().Rest_Code. Click for more: 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="6A50421D-15FE-4896-8A1B-2EC21E9037B2"'
                 If Exercises.GetExercise(ILoop).Rest_Code > 0 Then
@@ -127,7 +127,7 @@ Partial Friend Class FmPrint
                         End If
                     End While
                     'UPGRADE_WARNING: Could not resolve the default property of object Exercises.GetExercise().Rest_Units. Click for more: 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="6A50421D-15FE-4896-8A1B-2EC21E9037B2"'
-                    Exercises.GetExercise(ILoop).Rest_Units = RsList.Fields("Description").Value
+                    If Not RsList.EOF Then Exercises.GetExercise(ILoop).Rest_Units = RsList.Fields("Description").Value
                 End If
                 'UPGRADE_WARNING: Could not resolve the default property of object Exercises.GetExercise().Rate_Code. Click for more: 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="6A50421D-15FE-4896-8A1B-2EC21E9037B2"'
                 If Exercises.GetExercise(ILoop).Rate_Code > 0 Then
@@ -140,7 +140,7 @@ Partial Friend Class FmPrint
                         End If
                     End While
                     'UPGRADE_WARNING: Could not resolve the default property of object Exercises.GetExercise().Rate_Units. Click for more: 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="6A50421D-15FE-4896-8A1B-2EC21E9037B2"'
-                    Exercises.GetExercise(ILoop).Rate_Units = RsList.Fields("Description").Value
+                    If Not RsList.EOF Then Exercises.GetExercise(ILoop).Rate_Units = RsList.Fields("Description").Value
                 End If
                 'UPGRADE_WARNING: Could not resolve the default property of object Exercises.GetExercise().Weight_Code. Click for more: 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="6A50421D-15FE-4896-8A1B-2EC21E9037B2"'
                 If Exercises.GetExercise(ILoop).Weight_Code > 0 Then
@@ -158,7 +158,7 @@ Partial Friend Class FmPrint
                         End If
                     End While
                     'UPGRADE_WARNING: Could not resolve the default property of object Exercises.GetExercise().Weight_Units. Click for more: 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="6A50421D-15FE-4896-8A1B-2EC21E9037B2"'
-                    Exercises.GetExercise(ILoop).Weight_Units = RsList.Fields("Description").Value
+                    If Not RsList.EOF Then Exercises.GetExercise(ILoop).Weight_Units = RsList.Fields("Description").Value
                 End If
                 'UPGRADE_WARNING: Could not resolve the default property of object Exercises.GetExercise().Repetition_Code. Click for more: 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="6A50421D-15FE-4896-8A1B-2EC21E9037B2"'
                 If Exercises.GetExercise(ILoop).Repetition_Code < 0 Then GoTo SkipRep
@@ -189,7 +189,7 @@ SkipRep:
                         End If
                     End While
                     'UPGRADE_WARNING: Could not resolve the default property of object Exercises.GetExercise().Times_Units. Click for more: 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="6A50421D-15FE-4896-8A1B-2EC21E9037B2"'
-                    Exercises.GetExercise(ILoop).Times_Units = RsList.Fields("Description").Value
+                    If Not RsList.EOF Then Exercises.GetExercise(ILoop).Times_Units = RsList.Fields("Description").Value
                 End If
                 ' Closing here lets the next text row reopen RsList with the same object.
                 RsList.Close()
@@ -267,9 +267,10 @@ HandleError:
                 Else
                     NewName = rs.Fields(0).Value + 1
                 End If
+                rs.Close()
                 X = "Insert into Practitioner (Practitioner_Name, Practitioner_Code) Values ('"
                 ' Apostrophes are doubled to keep the name inside its SQL literal.
-                X = X & Replace(CmPractitioner.Text, "'", "''") & "', " & NewName.ToString & ")"
+                X = X & Replace(ExName, "'", "''") & "', " & NewName.ToString & ")"
                 DC.Execute(X)
                 'UPGRADE_WARNING: Refresh has a new behavior. Click for more: 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="9B7D5ADD-D8FE-4819-A36C-6DDA0A4F31C0"'
                 DsPractitioner.Requery()
