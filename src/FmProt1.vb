@@ -235,7 +235,7 @@ Friend Class FmProt1
         Cursor.Current = Cursors.WaitCursor
 
         ' Both deletes share one transaction so the protocol header and its rows go together. A
-        ' failing commit is caught and ignored, and the dialog still closes.
+        ' failing commit is reported, and the dialog still closes.
         DTrans = DB.BeginTransaction
 
         ' The protocol's own header row lives in the Exercise table with Exercise_Code 'P'.
@@ -250,7 +250,9 @@ Friend Class FmProt1
 
         Try
             DTrans.Commit()
-        Catch
+        Catch ex As Exception
+            WriteEvent("FmProt1.PBDiskDelete: " & ex.Message)
+            MsgBox("Error deleting protocol - " & ex.Message, MsgBoxStyle.OkOnly, Security.Title)
         End Try
 
         Cursor.Current = Cursors.Default
@@ -532,9 +534,11 @@ SaveProtError:
 
         If Not ValidateProtocol() Then Exit Sub
 
-        ' Printing saves first, and the result is not checked, so printing goes on even if the
-        ' save is refused.
-        Result = SaveProt()
+        ' Printing saves first, except for an original protocol in a non-master office, and the
+        ' result is not checked, so printing goes on even if the save is refused.
+        If Not ((GetReg("Matrix", "False") = "True" Or GetReg("Kindred", "False") = "True" Or GetReg("Physio", "False") = "True") And GetReg("Office", "MASTER") <> "MASTER" And Trim(EnOffice.Text) = "MASTER") Then
+            Result = SaveProt()
+        End If
         Exercises.Reorder()
 
         '*** Send the comment from the current protocol to the exercises class ***

@@ -506,6 +506,8 @@ Public Class TopicProtocolJobsTests
                 Press("OK"),
                 [On](Of FmProt1)(Sub(F) F.PBSave.PerformClick()),
                 Press("OK"),
+                [On](Of FmProt1)(Sub(F) F.PBPrint.PerformClick()),
+                [On](Of FmPrint)(Sub(F) F.PBCancel.PerformClick()),
                 [On](Of FmProt1)(Sub(F) F.PBCancel.PerformClick()))
         Assert.Equal({"Original protocols may not be deleted.", "Original protocols may not be changed. Create a new protocol to achieve the desired result."}, Said)
         Assert.Equal({"1|MASTER"}, Rows("Select Exercise_Counter, Office_Code from Exercise where Exercise_Code = 'P'"))
