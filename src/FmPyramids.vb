@@ -114,12 +114,18 @@ Public Class FmPyramids
             ' Decrease steps down from the entered maximum by the percent once per set. For
             ' example, 10 reps at 20% gives 10, 8, 6 for SetNum 0, 1, 2. The Double result is
             ' rounded when it is returned as Integer.
-            Return CInt(EnRepetitions.Text) - CInt(EnRepetitions.Text) * CInt(EnRepPercent.Text) * 0.01 * SetNum
+            Return CInt(EnRepetitions.Text) - CInt(EnRepetitions.Text) * StepPercent(EnRepPercent.Text) * 0.01 * SetNum
         Else
             ' Increase mirrors Decrease, so the last set (SetNum = Sets - 1) reaches the entered
             ' maximum. For example, 3 sets of 10 reps at 20% gives 6, 8, 10.
-            Return CInt(EnRepetitions.Text) - CInt(EnRepetitions.Text) * CInt(EnRepPercent.Text) * 0.01 * (CInt(EnSets.Text) - SetNum - 1)
+            Return CInt(EnRepetitions.Text) - CInt(EnRepetitions.Text) * StepPercent(EnRepPercent.Text) * 0.01 * (CInt(EnSets.Text) - SetNum - 1)
         End If
+    End Function
+
+    ' The per-set step is limited only when the smallest set would reach zero or below.
+    Private Function StepPercent(ByVal Percent As String) As Double
+        If CInt(Percent) * (CInt(EnSets.Text) - 1) < 100 Then Return CInt(Percent)
+        Return 100 / CInt(EnSets.Text)
     End Function
 
     Private Function GetWeight(ByVal SetNum As Integer) As Integer
@@ -127,9 +133,9 @@ Public Class FmPyramids
             Return EnWeight.Text
         ElseIf RBWDecrease.Checked Then
             ' Weight uses the same per-set step rule as repetitions.
-            Return CInt(EnWeight.Text) - CInt(EnWeight.Text) * CInt(EnWeightPercent.Text) * 0.01 * SetNum
+            Return CInt(EnWeight.Text) - CInt(EnWeight.Text) * StepPercent(EnWeightPercent.Text) * 0.01 * SetNum
         Else
-            Return CInt(EnWeight.Text) - CInt(EnWeight.Text) * CInt(EnWeightPercent.Text) * 0.01 * (CInt(EnSets.Text) - SetNum - 1)
+            Return CInt(EnWeight.Text) - CInt(EnWeight.Text) * StepPercent(EnWeightPercent.Text) * 0.01 * (CInt(EnSets.Text) - SetNum - 1)
         End If
     End Function
 #End Region

@@ -415,12 +415,18 @@ Public Class PrintJobsTests
             End Sub), Box("Yes"), [On]("FmGrid", Sub(G)
                 Find(G, "EnNum").Text = "4"
                 Click(G, "PBOk")
-            End Sub), [On]("FmPyramids", Sub(Y) Click(Y, "PBOk")), Box())
+            End Sub), [On]("FmPyramids", Sub(Y)
+                ' Halving the weight per set would reach 0 by the third set, so the step is a third.
+                Find(Y, "EnWeight").Text = "100"
+                Find(Y, "EnWeightPercent").Text = "50"
+                Click(Y, "PBCalc")
+                Click(Y, "PBOk")
+            End Sub), Box())
             Assert.Equal({"This practitioner name does not exist in the list.  Do you wish to add it to the list?", "Exercise Program Saved"}, Said)
             Assert.Single(Rows("Select Practitioner_Code from Practitioner where Practitioner_Name = 'Dr. New'"))
             ' The squat's sets are its pyramid's: FmPyramids' defaults, 3 sets of 10.
             Assert.Equal({"101|0", "102|4"}, Rows("Select Exercise_Counter, Sets from History_Detail order by Exercise_Counter"))
-            Assert.Equal({"1|10", "2|10", "3|10"}, Rows("Select [Set], Repetitions from Pyramids order by [Set]"))
+            Assert.Equal({"1|10|100", "2|10|67", "3|10|33"}, Rows("Select [Set], Repetitions, Weight from Pyramids order by [Set]"))
             Assert.Equal(15, E.GetExercise(1).Repetitions)
             Assert.Equal(2, FBase.LBSelect.Items.Count)
         Finally
