@@ -114,6 +114,7 @@ Friend Class FmReport
                 ' the dialog opens.
                 FmPreview.RptSettings.rptPicSummary = True
             Else
+                FmPreview.Dispose()
                 Exit Sub
             End If
         Else
@@ -121,5 +122,6 @@ Friend Class FmReport
         End If
 
         FmPreview.ShowDialog(Me)
+        FmPreview.Dispose()
     End Sub
 End Class
