@@ -154,7 +154,7 @@ Partial Friend Class FmSet
             Work = "Update Exercise_Text Set Weight_Code = 1 where Weight_Code = 18"
         End If
         DC.Execute(Work)
-        SetReg("SearchTab", CmSearchTab.Items.Item(CmSearchTab.SelectedIndex))
+        If CmSearchTab.SelectedIndex >= 0 Then SetReg("SearchTab", CmSearchTab.Items.Item(CmSearchTab.SelectedIndex))
 
         If RBTabList.Checked Then
             SetReg("DefaultTabStyle", "List")
