@@ -274,8 +274,10 @@ ErrorHandler:
 			RS.Open(sql, DB, "", False)
 			If RS.EOF = True Then
 				MsgBox("At least one user must be an administrator.  You may not delete this user until a new administrator is created.", MsgBoxStyle.OKOnly, Security.Title)
+				RS.Close()
 				Exit Sub
 			End If
+			RS.Close()
 		End If
 		
 		sql = "Delete from ProUser where UserId = '" & Replace(U.UserId, "'", "''") & "'"
@@ -303,10 +305,10 @@ ErrorHandler:
 		LServer.Enabled = RBServer.Checked
 		EnServer.Enabled = RBServer.Checked
 		CBAuth.Enabled = RBServer.Checked
-		LUser.Enabled = RBServer.Checked
-		EnUser.Enabled = RBServer.Checked
-		LPassword.Enabled = RBServer.Checked
-		EnPassword.Enabled = RBServer.Checked
+		LUser.Enabled = RBServer.Checked And CBAuth.Checked
+		EnUser.Enabled = RBServer.Checked And CBAuth.Checked
+		LPassword.Enabled = RBServer.Checked And CBAuth.Checked
+		EnPassword.Enabled = RBServer.Checked And CBAuth.Checked
 		LCC.Enabled = RBServer.Checked
 		EnCCAddress.Enabled = RBServer.Checked
 		CBSend.Enabled = RBServer.Checked
