@@ -95,7 +95,7 @@ Partial Friend Class FmStart
                     PIC.SetIni("ElteTo", "DBMPath", Application.StartupPath & "\ElteTo.ini", DBMPath)
                 Else
                     'ok... it could possibly be a v4 install. But there is no point checking since you need E5 database as well
-                    GoTo L0
+                    DBMPath = Application.StartupPath & "\"
                 End If
             Else
                 PIC.SetIni("ElteTo", "DBMPath", Application.StartupPath & "\ElteTo.ini", DBMPath)
@@ -120,7 +120,7 @@ Partial Friend Class FmStart
                 sPath = InputBox("Database not found. Enter the correct path for Velviza4.mdb.", Security.Title)
                 If sPath = "" Then End
                 sPath = Trim(sPath)
-                If sPath.Substring(Len(sPath) - 1, 1) <> "\" Then
+                If Not sPath.EndsWith("\") Then
                     sPath = sPath & "\"
                 End If
                 SetReg("DBMPath", sPath)
@@ -721,7 +721,7 @@ L0:
         End If
 
         rs.Open("Select [Question] from ProUser where UserId = '" & Replace(EnUserId.Text, "'", "''") & "'", DB)
-        If (Not rs.EOF) AndAlso rs.Fields("Question").value.length <> 0 Then
+        If (Not rs.EOF) AndAlso Not IsDBNull(rs.Fields("Question").value) AndAlso rs.Fields("Question").value.length <> 0 Then
             i = 0
         Else
             i = 1
