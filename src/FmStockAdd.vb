@@ -8,12 +8,13 @@ Public Class FmStockAdd
 
         If CommentId > -1 Then
             Me.Text = "Edit Stock Comment"
-            Sql = "Select Comment, Description, Default from StockComments Where CommentId = " & CommentId
+            Sql = "Select [Comment], [Description], [Default] from StockComments Where CommentId = " & CommentId
             RsStockAdd.Open(Sql, DB, "", False)
             EnDescription.Text = RsStockAdd.Fields("Description").Value
             EnComment.Text = RsStockAdd.Fields("Comment").Value
             CBDefault.Checked = RsStockAdd.Fields("Default").Value
             RsStockAdd.Close()
+            Changed = False
         End If
     End Sub
 
@@ -70,6 +71,8 @@ Public Class FmStockAdd
         Catch
             Debug.WriteLine(Err.Description)
             MsgBox(Err.Description)
+            If Sql.StartsWith("Insert") Then CommentId = -1
+            Return False
         End Try
         Return True
     End Function
