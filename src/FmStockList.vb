@@ -90,6 +90,7 @@ Public Class FmStockList
         Dim Child As New FmStockAdd
         Child.CommentId = -1
         Child.ShowDialog()
+        Child.Dispose()
         PopulateComments()
     End Sub
     Private Sub PBEdit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PBEdit.Click
@@ -115,6 +116,7 @@ Public Class FmStockList
         Child = New FmStockAdd()
         Child.CommentId = DsComments.Fields("CommentId").Value
         Child.ShowDialog()
+        Child.Dispose()
         PopulateComments()
     End Sub
     Private Sub LBList_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles LBList.DoubleClick
@@ -127,9 +129,16 @@ Public Class FmStockList
             DsComments.MoveNext()
             Cnt += 1
         Loop
+        If (GetReg("Kindred", "False") = "True" Or GetReg("Physio", "False") = "True") _
+                    And (DsComments.Fields("Office_Code").value = "MASTER") _
+                    And (GetReg("Office", "MASTER") <> "MASTER") Then
+            MsgBox("Original comments may not be edited.", , Security.Title)
+            Exit Sub
+        End If
         Child = New FmStockAdd()
         Child.CommentId = DsComments.Fields("CommentId").Value
         Child.ShowDialog()
+        Child.Dispose()
         PopulateComments()
     End Sub
     Private Sub PBHelp_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PBHelp.Click
