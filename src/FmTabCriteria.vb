@@ -105,6 +105,8 @@ Public Class FmTabCriteria
     Private Sub FmTabCriteria_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' Must run before AddSelectAll and PopulateData, which both work on the groups it creates.
         CSGroups = New CSearchGroups(-2, Me, 1, 40, 788, 550)
+        ' PBCancel closes the form itself; as the Cancel button its Cancel result would close it first.
+        PBCancel.DialogResult = System.Windows.Forms.DialogResult.None
 
         AddSelectAll()                                                            'Add select all buttons to each grop
 
@@ -263,8 +265,8 @@ Public Class FmTabCriteria
                             S = S.Remove(InStr(S, W, CompareMethod.Binary) - 1, Len(W) + 9)
                         End If
                     End If
-                    W = ""
                 End If
+                W = ""
             End If
         Next
         Return S
