@@ -72,6 +72,8 @@ Public Class FmTabFilter
         ' The designer creates no GPed, GYoga or GPilates boxes, so they must be in Controls
         ' before the loop below disables them.
         CSGroups = New CSearchGroups(-1, Me, 1, 40, 788, 550)
+        ' PBCancel closes the form itself; as the Cancel button its Cancel result would close it first.
+        PBCancel.DialogResult = System.Windows.Forms.DialogResult.None
 
         For Each obj In Controls
             ' These groups start disabled; CB_Click enables each one when its controlling checkbox
@@ -131,6 +133,7 @@ Public Class FmTabFilter
             Next
             RS.MoveNext()
         Loop
+        RS.Close()
     End Sub
 
     Private Sub PBAdd_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PBAdd.Click
@@ -190,6 +193,8 @@ Public Class FmTabFilter
             DC.Execute(SQLStr)
             SQLStr = "Delete from ExerciseCriteriaLink where ExerciseCriteriaId = " & C
             DC.Execute(SQLStr)
+            SQLStr = "Delete from TabExerciseCriteria where ExerciseCriteriaId = " & C
+            DC.Execute(SQLStr)
             LBCustom.Items.Remove(LBCustom.SelectedItem)
         End If
     End Sub
@@ -210,8 +215,9 @@ Public Class FmTabFilter
         SQLStr = SQLStr & "TabId = " & CStr(TabId)
         Try
             DC.Execute(SQLStr)
-        Catch
-
+        Catch ex As Exception
+            MsgBox(ex.Message, , Security.Title)
+            Return False
         End Try
 
         ' All links for the tab are deleted and only the checked items re-inserted, so the stored

@@ -406,7 +406,7 @@ Public Class SearchJobsTests
     Public Sub MaintainTabsAddsRenamesMovesAndDeletesATab()
         Open(Master:=True)
         Try
-            Dim Messages As New List(Of String)
+            Dim Messages As New List(Of String), KeptOpen As Boolean
             OnDialog(Of FmMaintainTabs)(
                 Sub(M)
                     OnDialog(Of FMTabName)(
@@ -416,6 +416,9 @@ Public Class SearchJobsTests
                             OnDialog(Of FmTabFilter)(
                                 Sub(TF)
                                     ClickBox(TF, "CBCervical")
+                                    ' Cancel at the save prompt keeps the screen open.
+                                    Messages.AddRange(Said(AddressOf TF.PBCancel.PerformClick, "Cancel"))
+                                    KeptOpen = TF.DialogResult = DialogResult.None
                                     OnDialog(Of FmTabCriteria)(
                                         Sub(TC)
                                             Tick(TC, "CBStretch", "CBActive")
@@ -441,7 +444,8 @@ Public Class SearchJobsTests
                     M.PBCancel.PerformClick()
                 End Sub)
             FBase.ABMaintainTabs.PerformClick()
-            Assert.Equal({"Base tabs may not be edited. Only their position may be changed."}, Messages)
+            Assert.True(KeptOpen)
+            Assert.Equal({"Do you want to save before exiting?", "Base tabs may not be edited. Only their position may be changed."}, Messages)
             Assert.Equal({"38|Neck Exercises|Neck exercises|([Cervical_Flag] <> 0)|9"}, Rows("Select TabId, Name, Description, Criteria, TabOrder from Tabs where TabId = 38"))
             Assert.Equal({"3", "4"}, Rows("Select CriteriaId from TabCriteria where TabId = 38 order by CriteriaId"))
             Assert.Equal({"Functional Legs", "Neck Exercises", "Body Area", "More Exercises from ElteTo"}, Titles().Skip(7).ToArray())
