@@ -24,12 +24,12 @@ Public Class FmVideoList
             e.Cancel = True
         Else
             Try
-                ' If this update throws, DA2.Update is skipped, and the form still closes after
-                ' the message.
+                ' If this update throws, DA2.Update is skipped; the user may stay to correct the
+                ' rows or close without saving.
                 DA.Update(DT)
                 DA2.Update(DT2)
             Catch ex As Exception
-                MsgBox("Unable to save data. " + ex.Message)
+                e.Cancel = MsgBox("Unable to save data. " + ex.Message & vbCrLf & "Close without saving?", MsgBoxStyle.YesNo) = MsgBoxResult.No
             End Try
         End If
     End Sub
