@@ -51,6 +51,8 @@ Partial Friend Class FmView
 			If Rs.Fields(0).Value > 0 Then
 				Answer = MsgBox("This exercise exists in " & Trim(Str(Rs.Fields(0).Value)) & " protocol(s).  Do you still wish to delete it?", MsgBoxStyle.Question + MsgBoxStyle.YesNo, Security.Title)
 				If Answer = MsgBoxResult.No Then
+					Rs.Close()
+					DTrans.Rollback()
 					Cursor.Current = Cursors.Default
 					Exit Sub
 				End If
