@@ -108,11 +108,18 @@ L0:
 				Changed = 0
 
 				DsTranslate.MoveNext()
+				If DsTranslate.EOF Then
+					DsTranslate.MovePrevious()
+					MsgBox("No more exercises to translate.", MsgBoxStyle.OKOnly, Security.Title)
+					EnText.Focus()
+					Exit Sub
+				End If
 				Exercise.Exercise_Counter = DsTranslate.Fields(0).Value
 				Exercise.GetFromDB()
 
 	
 				' The load handler is rerun to refill the screen from the newly fetched exercise.
+				ClearScreen()
 				FmView_Load(Me, New System.EventArgs())
 			End If
 
@@ -210,6 +217,7 @@ L0:
 		' edits without validation.
 		Exercise.GetFromDB(True)
 
+		ClearScreen()
 		FmView_Load(Me, Nothing)
 
 	End Sub

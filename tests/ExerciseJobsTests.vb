@@ -325,9 +325,11 @@ Public Class ExerciseJobsTests
                       Assert.Equal("6", F.LExerciseNumber.Text)
                       Assert.Equal("", F.EnText.Text)
                       F.EnText.Text = "Estire la pantorrilla."
+                      F.PBNext.PerformClick()
+                      Assert.Equal("6", F.LExerciseNumber.Text)
                       F.PBCancel.PerformClick()
                   End Sub)
-        Assert.Empty(Shown)
+        Assert.Equal({"No more exercises to translate."}, Shown)
         Assert.Equal("Mantenga el estiramiento.", Value("Select Exercise_Text from Exercise_Text where Exercise_Counter = 5 and Language_Code = 1"))
         Assert.Equal("Estire la pantorrilla.", Value("Select Exercise_Text from Exercise_Text where Exercise_Counter = 6 and Language_Code = 1"))
         Assert.Equal("Hold the stretch.", Value("Select Exercise_Text from Exercise_Text where Exercise_Counter = 6 and Language_Code = 0"))
