@@ -77,13 +77,13 @@ L0:
 		End If
 		RS.Open(SQL, DB, "", False)
 		
-		' Find the row marked current, where CurrentID is not zero. After more than RecordCount
-		' moves with no match, start from the first tip.
+		' Find the row marked current, where CurrentID is not zero. On reaching the end, or after
+		' more than RecordCount moves, with no match, start from the first tip.
 		i = 0
 		Do While RS.Fields("CurrentID").Value = 0
 			RS.MoveNext()
 			i = i + 1
-			If i > RS.RecordCount Then 
+			If RS.EOF = True OrElse i > RS.RecordCount Then
 				RS.MoveFirst()
 				Exit Do
 			End If
