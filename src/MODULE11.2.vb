@@ -52,6 +52,9 @@ Partial Friend Module MODULE11
             End If
         Catch ex As Exception
             Debug.WriteLine("Error on CheckforUpdate: " & ex.Message)
+            If ShowMsg Then
+                MsgBox("Unable to check for updates: " & ex.Message, , Security.Title)
+            End If
         End Try
     End Sub
 
@@ -65,7 +68,7 @@ Partial Friend Module MODULE11
         Dim DC As New CADORecordset
 
         If DC.Exists("Select CreateDate from Network", DB) Then
-            Selvotro.MODULE11.DC.Execute("Update Network Set CreateDate = #" & Now() & "# where WSFlag = True and NetworkCode = '" & DBQuote(GetReg("NetworkCode", "")) & "'")
+            Selvotro.MODULE11.DC.Execute("Update Network Set CreateDate = #" & Now().ToString("MM/dd/yyyy HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture) & "# where WSFlag = True and NetworkCode = '" & DBQuote(GetReg("NetworkCode", "")) & "'")
         End If
     End Sub
 
@@ -407,7 +410,7 @@ L0:
             FacString = "'MASTER',"
         End If
         If FBase.ABClinic.Checked Then
-            FacString = FacString & "'" & GetReg("Office", "MASTER") & "',"
+            FacString = FacString & "'" & DBQuote(GetReg("Office", "MASTER")) & "',"
         End If
         If FBase.ABProfessional.Checked Then
             Q = "Select ParentId from Facility where GarvizaCode = '" & DBQuote(GetReg("Office", "MASTER")) & "'"
@@ -420,7 +423,7 @@ L0:
                     If DS.EOF Then
                         Exit Do
                     End If
-                    FacString = FacString & "'" & DS.Fields(0).Value & "',"
+                    FacString = FacString & "'" & DBQuote(DS.Fields(0).Value & "") & "',"
                     Q = "Select ParentId from Facility where FacilityId = " & Value
                     DS.Open(Q, DB, "", False)
                     If DS.EOF Then
@@ -493,6 +496,9 @@ L0:
                 SQL = SQL & "Module" & Trim(CStr(C)) & " = True or "
             End If
         Next C
+        If SQL = "and (" Then
+            Return "and (False)"
+        End If
         SQL = SQL.Substring(0, Len(SQL) - 4) & ")"
         Return SQL
     End Function
