@@ -304,7 +304,7 @@ Dim D1 As Date
             Sql = Sql & "Rest_Code = " & IIf(H.Fields("Rest_Code").Value > 4, H.Fields("Rest_Code").Value + TimeCheckCode, H.Fields("Rest_Code").Value) & ", "
             Sql = Sql & "Hold = " & H.Fields("Hold").Value & ", "
             Sql = Sql & "Hold_Code = " & IIf(H.Fields("Hold_Code").Value > 4, H.Fields("Hold_Code").Value + TimeCheckCode, H.Fields("Hold_Code").Value) & ", "
-            Sql = Sql & "Update_Date = #" & H.Fields("Update_Date").Value & "#, "
+            Sql = Sql & "Update_Date = #" & CDate(H.Fields("Update_Date").Value).ToString("MM/dd/yyyy HH:mm:ss", Globalization.CultureInfo.InvariantCulture) & "#, "
             Sql = Sql & "Repetitions_Flag = " & H.Fields("Repetitions_Flag").Value & ", "
             Sql = Sql & "Rate = " & H.Fields("Rate").Value & ", "
             Sql = Sql & "Rate_Code = " & IIf(H.Fields("Rate_Code").Value > 4, H.Fields("Rate_Code").Value + TimeCheckCode, H.Fields("Rate_Code").Value) & ", "
@@ -329,15 +329,15 @@ Dim D1 As Date
         Sql = Sql & "Update_Date > #1/1/1900# and Exercise_Counter not in (676, 1565, 1887, 1894, 1896)"
         H.Open(Sql, DL, "", False)
         Do Until H.EOF()
-            Sql = "Update Picture Set Update_Date = #" & H.Fields("Update_Date").Value
+            Sql = "Update Picture Set Update_Date = #" & CDate(H.Fields("Update_Date").Value).ToString("MM/dd/yyyy HH:mm:ss", Globalization.CultureInfo.InvariantCulture)
             Sql = Sql & "#, Picture = '" & DeQuote(H.Fields("Picture").Value, False)
             Sql = Sql & "', Alignment = '" & DeQuote(H.Fields("Alignment").Value, False)
             Sql = Sql & "', OldPicture = '" & DeQuote(H.Fields("OldPicture").Value, False) & "' "
             Sql = Sql & "Where Exercise_Counter = " & H.Fields("Exercise_Counter").Value
             Sql = Sql & " and Exercise_Code = '" & H.Fields("Exercise_Code").Value & "' and "
-            ' Every selected row updates the Picture_Seq 0 row of its exercise, whatever its own
-            ' sequence number.
-            Sql = Sql & "Picture_Seq = 0 "
+            ' Every selected row updates the row of its exercise that has the same sequence
+            ' number.
+            Sql = Sql & "Picture_Seq = " & H.Fields("Picture_Seq").Value & " "
             DC.Execute(Sql, DTrans, False)
             H.MoveNext()
         Loop
