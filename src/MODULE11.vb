@@ -226,7 +226,7 @@ Partial Module MODULE11
             End If
 
             If Not IsDBNull(DsTemp.Fields("Address1").value) Then
-                SetReg("Address1", DeQuote(DsTemp.Fields("Address").value, False))
+                SetReg("Address1", DeQuote(DsTemp.Fields("Address1").value, False))
             Else
                 SetReg("Address1", "")
             End If
@@ -308,7 +308,7 @@ Partial Module MODULE11
             If Facility_Id <> "" Then
                 'passed in
                 Ds.MoveFirst()
-                Do While Ds.Fields("FacCD").Value <> Facility_Id
+                Do While Not Ds.EOF() AndAlso Ds.Fields("FacCD").Value <> Facility_Id
                     Ds.MoveNext()
                 Loop
             ElseIf Ds.RecordCount() > 1 Then
@@ -455,6 +455,9 @@ Partial Module MODULE11
             Console.WriteLine(ex.Message)
             WriteEvent("Physio Open SQLPOC - uspPTA_GetFacility_Profile: " & ex.Message)
             Return False
+        Finally
+            DsTemp.Close()
+            DBTemp.Close()
         End Try
 
     End Function
