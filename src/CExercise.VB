@@ -1177,7 +1177,7 @@ Public Class CExercise : Implements ICloneable
         Else
             Weight_Units = R.Fields(10).Value
             DsWeight.MoveFirst()
-            Do While DsWeight.Fields("Description").Value <> Weight_Units _
+            Do While IsDBNull(DsWeight.Fields("Description").Value) OrElse DsWeight.Fields("Description").Value <> Weight_Units _
                     Or DsWeight.Fields("LanguageCode").Value <> Language_Code
                 DsWeight.MoveNext()
                 If DsWeight.EOF Then
@@ -1195,7 +1195,7 @@ Public Class CExercise : Implements ICloneable
         If Not PIC.IsEmpty(R.Fields(13).Value) Then
             Repetition_Units = R.Fields(13).Value
             DsRep.MoveFirst()
-            Do While DsRep.Fields("Description").Value <> Repetition_Units _
+            Do While IsDBNull(DsRep.Fields("Description").Value) OrElse DsRep.Fields("Description").Value <> Repetition_Units _
                     Or DsRep.Fields("LanguageCode").Value <> Language_Code
                 DsRep.MoveNext()
                 If DsRep.EOF Then
@@ -1212,7 +1212,7 @@ Public Class CExercise : Implements ICloneable
         If Not PIC.IsEmpty(R.Fields(14).Value) Then
             Times_Units = R.Fields(14).Value
             DsTimes.MoveFirst()
-            Do While DsTimes.Fields("Description").Value <> Times_Units _
+            Do While IsDBNull(DsTimes.Fields("Description").Value) OrElse DsTimes.Fields("Description").Value <> Times_Units _
                     Or DsTimes.Fields("LanguageCode").Value <> Language_Code
                 DsTimes.MoveNext()
                 If DsTimes.EOF Then
@@ -1233,7 +1233,7 @@ Public Class CExercise : Implements ICloneable
         If Not PIC.IsEmpty(R.Fields(16).Value) Then
             Rest_Units = R.Fields(16).Value
             DsTime.MoveFirst()
-            Do While DsTime.Fields("Description").Value <> Rest_Units _
+            Do While IsDBNull(DsTime.Fields("Description").Value) OrElse DsTime.Fields("Description").Value <> Rest_Units _
                     Or DsTime.Fields("LanguageCode").Value <> Language_Code
                 DsTime.MoveNext()
                 If DsTime.EOF Then
@@ -1252,7 +1252,7 @@ Public Class CExercise : Implements ICloneable
         If Not PIC.IsEmpty(R.Fields(18).Value) Then
             Hold_Units = R.Fields(18).Value
             DsTime.MoveFirst()
-            Do While DsTime.Fields("Description").Value <> Hold_Units _
+            Do While IsDBNull(DsTime.Fields("Description").Value) OrElse DsTime.Fields("Description").Value <> Hold_Units _
                     Or DsTime.Fields("LanguageCode").Value <> Language_Code
                 DsTime.MoveNext()
                 If DsTime.EOF Then
@@ -1275,7 +1275,7 @@ Public Class CExercise : Implements ICloneable
         If Not PIC.IsEmpty(R.Fields(21).Value) Then
             Rate_Units = R.Fields(21).Value
             DsTime.MoveFirst()
-            Do While DsTime.Fields("Description").Value <> Rate_Units _
+            Do While IsDBNull(DsTime.Fields("Description").Value) OrElse DsTime.Fields("Description").Value <> Rate_Units _
                     Or DsTime.Fields("LanguageCode").Value <> Language_Code
                 DsTime.MoveNext()
                 If DsTime.EOF Then
