@@ -84,9 +84,9 @@ Public Class CTabFavorite
         Else
             'Get the counter
             Temp = sender.SourceControl.Name
-            ' Picture names are "A" plus the slot number. A two-character tail that is not
-            ' numeric, as in "A7", means a one-digit slot, so only the last character is used.
-            Temp = Temp.Substring(Len(Temp) - 2, 2)
+            ' Picture names are "A" plus the slot number, so the characters after the "A" give the
+            ' slot, e.g. "A12" gives 12 and "A7" gives 7.
+            Temp = Temp.Substring(1)
             If Not IsNumber(Temp) Then Temp = Temp.Substring(Len(Temp) - 1, 1)  'Get the index of the pic from the name
             ' StartCounter is the record position of the first picture on the current page, so
             ' slot 3 on a page starting at 24 is record 27.
@@ -121,7 +121,7 @@ Public Class CTabFavorite
         Else
             'Get the counter
             Temp = MI.GetContextMenu.SourceControl.Name
-            Temp = Temp.Substring(Len(Temp) - 2, 2)
+            Temp = Temp.Substring(1)
             If Not IsNumber(Temp) Then Temp = Temp.Substring(Len(Temp) - 1, 1)  'Get the index of the pic from the name
             Index2 = StartCounter + CInt(Temp)
         End If
@@ -138,14 +138,21 @@ Public Class CTabFavorite
             'Get Exercise_Description
             Temp = DsExercises.Fields("Exercise_Description").Value
             ' Drops the "*" from both the description and the common name. Both carry it because
-            ' the add branch below prefixes them together.
+            ' the add branch below prefixes them together. A null common name (left by a bookmark
+            ' set on Client History) stays null.
             Temp = Temp.Substring(1, Len(Temp) - 1)
             ' Single quotes are doubled so the text stays inside the SQL literal.
             SQL = "Update Exercise set Exercise_Description = '" & Replace(Temp, "'", "''")
             'Get Common name
-            Temp = DsExercises.Fields("CommonName").Value
-            Temp = Temp.Substring(1, Len(Temp) - 1)
-            SQL = SQL & "', CommonName = '" & Replace(Temp, "'", "''") & "' where "
+            SQL = SQL & "', CommonName = "
+            If IsDBNull(DsExercises.Fields("CommonName").Value) Then
+                SQL = SQL & "Null"
+            Else
+                Temp = DsExercises.Fields("CommonName").Value
+                Temp = Temp.Substring(1, Len(Temp) - 1)
+                SQL = SQL & "'" & Replace(Temp, "'", "''") & "'"
+            End If
+            SQL = SQL & " where "
             'Get Counter
             SQL = SQL & "Exercise_Counter = " & DsExercises.Fields("Exercise_Counter").Value
             'Get Code
@@ -562,14 +569,21 @@ Public Class CTabFavorite
                             Temp2 = Temp.Image.CreateGdiPlusGraphics()
                             G = Temp2.Graphics
                             G.DrawRectangle(System.Drawing.Pens.White, 0, 0, Temp.Width - 1, Temp.Height - 1)
+                            G.Dispose()
+                            Temp2.Dispose()
                         Catch  'Not actually an image
                         End Try
                     End If
                 ElseIf Pic.Name = ImPicHolder.Name Then
                     Temp.BorderStyle = BorderStyle.None
-                    Temp2 = Temp.Image.CreateGdiPlusGraphics()
-                    G = Temp2.Graphics
-                    G.DrawRectangle(System.Drawing.Pens.Red, 0, 0, Temp.Width - 1, Temp.Height - 1)
+                    Try
+                        Temp2 = Temp.Image.CreateGdiPlusGraphics()
+                        G = Temp2.Graphics
+                        G.DrawRectangle(System.Drawing.Pens.Red, 0, 0, Temp.Width - 1, Temp.Height - 1)
+                        G.Dispose()
+                        Temp2.Dispose()
+                    Catch  'Not actually an image
+                    End Try
                 Else
                     If Temp.BorderStyle = BorderStyle.None Then
                         Temp.BorderStyle = BorderStyle.FixedSingle
@@ -577,6 +591,8 @@ Public Class CTabFavorite
                             Temp2 = Temp.Image.CreateGdiPlusGraphics()
                             G = Temp2.Graphics
                             G.DrawRectangle(System.Drawing.Pens.White, 0, 0, Temp.Width - 1, Temp.Height - 1)
+                            G.Dispose()
+                            Temp2.Dispose()
                         Catch  'Not actually an image
                         End Try
                     End If
@@ -597,7 +613,7 @@ Public Class CTabFavorite
         Dim T As String
 
         If e.Button = Windows.Forms.MouseButtons.Left Then
-            T = eventSender.Name.SubString(Len(eventSender.Name) - 2, 2)
+            T = eventSender.Name.SubString(1)
             If IsNumeric(T) Then
                 ' The drag data is the record position as text, the same form LB_MouseDown uses.
                 ' DoDragDrop returns only when the drag ends, so the click handling below runs
@@ -639,7 +655,7 @@ Public Class CTabFavorite
     End Function
     Private Sub ImPic_DblClick(ByVal eventSender As Object, ByVal eventArgs As EventArgs)
         Dim T As String
-        T = eventSender.Name.SubString(Len(eventSender.Name) - 2, 2)
+        T = eventSender.Name.SubString(1)
         If IsNumeric(T) Then
             MoveSearchRow(StartCounter + CInt(T), -1)
         Else
@@ -652,7 +668,7 @@ Public Class CTabFavorite
     Private Sub ImPic_KeyDownEvent(ByVal eventSender As Object, ByVal eventArgs As KeyEventArgs)
         Dim T As String
         If eventArgs.KeyCode = Keys.Enter Or eventArgs.KeyCode = Keys.Space Then
-            T = eventSender.Name.SubString(Len(eventSender.Name) - 2, 2)
+            T = eventSender.Name.SubString(1)
             If IsNumeric(T) Then
                 MoveSearchRow(StartCounter + CInt(T), -1)
             Else
@@ -748,7 +764,7 @@ Public Class CTabFavorite
             Catch ex As Exception
                 TempImage = AddPictures("A" & Index + (I * 100))
             End Try
-            ' With no Picture value, the size and position left from the previous record are kept.
+            ' With no Picture value, the cell gets the square size and position.
             If Not IsDBNull(DsExercises.Fields("Picture").Value) Then 'align pictures standing or lying
                 If DsExercises.Fields("Alignment").Value = "H" Then
                     WBorder = K   'Save for the comment
@@ -770,6 +786,11 @@ Public Class CTabFavorite
                     ITop = RTop + (TR * (RHeight + Page)) + (RSpacer * (TR + 1)) ' Set the top
                     IWidth = (CIndex * K) + (CSpacer * (CIndex + 1)) + LocationX
                 End If
+            Else
+                IHeight = RHeight
+                WBorder = K
+                ITop = RTop + (TR * (RHeight + Page)) + (RSpacer * (TR + 1))
+                IWidth = (CIndex * K) + (CSpacer * (CIndex + 1)) + LocationX
             End If
             ' The common name is used only when NameType is "C" and the name is longer than one
             ' character. Otherwise field 0, the description, is used.
@@ -795,6 +816,8 @@ Public Class CTabFavorite
                         LoadPic(TempImage, PicPath & DsExercises.Fields("Picture").Value & ".cmp")
                     Catch   'Not all pictures are produced
                     End Try
+                Else
+                    .Image = Nothing
                 End If
                 .Visible = True
                 .Refresh()
@@ -844,6 +867,7 @@ Public Class CTabFavorite
     Private Sub PBPrev_Click(ByVal eventSender As Object, ByVal eventArgs As EventArgs)
         SelectPicture(Nothing) 'Deselect all
         StartCounter -= PicCount
+        If StartCounter < 0 Then StartCounter = 0
         PopulatePictures(StartCounter)
         ' Previous is disabled on the first page.
         If StartCounter = 0 Then eventSender.Enabled = False
@@ -1059,7 +1083,7 @@ Public Class CTabFavorite
             ' the record is T - 1 + StartCounter. The loop also stops at ImPic.Count because there
             ' may be fewer viewers than PicCount.
             Do Until T = PicCount + 1
-                If ImPic(T).BorderStyle = 0 Then
+                If ImPic(T).BorderStyle = 0 And ImPic(T).Visible Then
                     T2 = T + StartCounter - 1
                     Exit Do
                 End If
@@ -1111,7 +1135,8 @@ Public Class CTabFavorite
             T2 = LB.SelectedIndex
         Else
             For T = 1 To PicCount
-                If ImPic(T).BorderStyle = 0 Then
+                If T > ImPic.Count Then Exit For
+                If ImPic(T).BorderStyle = 0 And ImPic(T).Visible Then
                     T2 = T + StartCounter - 1
                     Exit For
                 End If
@@ -1406,10 +1431,11 @@ L0:
         Return PBSearch
     End Function
     Public Sub MoveSearchRow(ByVal S As String, Optional ByVal Location As Short = -1) Implements ITab.MoveSearchRow
-        ' Non-numeric input loses its first character, so "A5" gives 5.
+        ' Non-numeric input loses its first character, so "A5" gives 5. Other text, e.g.
+        ' dropped from another program, is ignored.
         If IsNumeric(S) Then
             Call MoveSearchRow(CInt(S), Location)
-        Else
+        ElseIf IsNumeric(Mid(S, 2)) Then
             Call MoveSearchRow(CInt(S.Substring(1, Len(S) - 1)), Location)
         End If
     End Sub
@@ -1442,7 +1468,11 @@ L0:
         CE.Sets = 0
         CE.Repetitions = 0
         If NameType = "C" And DBLen(DsExercises.Fields("CommonName").Value) > 1 Then
-            BForm.LBSelect.Items.Add(DsExercises.Fields("CommonName").Value)
+            If Location = -1 Then
+                BForm.LBSelect.Items.Add(DsExercises.Fields("CommonName").Value)
+            Else
+                BForm.LBSelect.Items.Insert(Location, DsExercises.Fields("CommonName").Value)
+            End If
         Else
             If Location = -1 Then
                 BForm.LBSelect.Items.Add(DsExercises.Fields(0).Value)
