@@ -205,7 +205,9 @@ Public MustInherit Class CRptBase
             ' AquaLine is the water level in percent of the picture's height from the top.
             Img = New Bitmap(Img)
             Using G As Graphics = Graphics.FromImage(Img)
-                G.DrawLine(New Pen(System.Drawing.Color.Blue, Math.Max(2, Img.Height \ 100)), 0, Img.Height * Ex.AquaLine \ 100, Img.Width, Img.Height * Ex.AquaLine \ 100)
+                Using Pn As New Pen(System.Drawing.Color.Blue, Math.Max(2, Img.Height \ 100))
+                    G.DrawLine(Pn, 0, Img.Height * Ex.AquaLine \ 100, Img.Width, Img.Height * Ex.AquaLine \ 100)
+                End Using
             End Using
         End If
         Return Img

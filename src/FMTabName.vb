@@ -146,6 +146,7 @@ Public Class FMTabName
             ' If the filter form leaves TabType as "B", this dialog stays open. Any other value
             ' closes it.
             If Frm.TabType <> "B" Then Me.Close()
+            Frm.Dispose()
         End If
     End Sub
 
@@ -164,6 +165,7 @@ Public Class FMTabName
             Frm.TabId = TabId
             Frm.TabType = "E"
             Frm.ShowDialog()
+            Frm.Dispose()
         End If
     End Sub
 
@@ -173,6 +175,7 @@ Public Class FMTabName
             Frm.TabId = TabId
             Frm.TabType = "E"
             Frm.ShowDialog()
+            Frm.Dispose()
         End If
     End Sub
 

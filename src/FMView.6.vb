@@ -268,6 +268,7 @@ ErrorTrap:
       Pyramids.ShowDialog()
       ' Takes back whatever Exercise the dialog holds, then refreshes the controls.
       Exercise = Pyramids.Exercise
+      Pyramids.Dispose()
       HasPyramids()
     End If
   End Sub

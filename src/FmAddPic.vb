@@ -145,7 +145,9 @@ Friend Class FmAddPic
 			S = InputBox("Enter the text to add to the picture:", Security.Title)
 			If S = "" Then Exit Sub
 			g = ExPicture.Image.CreateGdiPlusGraphics.Graphics
-			g.DrawString(S, New Font(f.FontFamily, f.Size * p2.Width / p.Width), New SolidBrush(p2.Color), T_P.PointToLogical(New PointF(e.X, e.Y)))
+			Using Fn As New Font(f.FontFamily, f.Size * p2.Width / p.Width), Br As New SolidBrush(p2.Color)
+				g.DrawString(S, Fn, Br, T_P.PointToLogical(New PointF(e.X, e.Y)))
+			End Using
 			g.Dispose()
 			ExPicture.Refresh()
 			PictureChanged = True
@@ -265,7 +267,7 @@ Friend Class FmAddPic
 	
 	Private Sub CMStock_SelectedIndexChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles CMStock.SelectedIndexChanged
 		
-		Dim RC As New Leadtools.Codecs.RasterCodecs
+		Using RC As New Leadtools.Codecs.RasterCodecs
 		
 		' "<None>" is the placeholder entry. The list is reset to it further down, which raises
 		' this event again and ends here.
@@ -308,6 +310,7 @@ Friend Class FmAddPic
 		PBNormal.Pushed = True
 		PBPoint.Pushed = False
 		
+		End Using
 	End Sub
 	
 	Private Sub FmAddPic_Load(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Load
@@ -420,6 +423,7 @@ Friend Class FmAddPic
 			Exercise_Picture.MoveNext()
 		Loop 
 		Exercise_Picture.Close()
+		RC.Dispose()
 	End Sub
 	
 	Private Sub PBBack_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles PBBack.Click
@@ -470,9 +474,8 @@ Friend Class FmAddPic
 		Dim Response As Short
 		Dim Co As Leadtools.WinForms.CommonDialogs.File.RasterOpenDialog
 		Dim Ra As RasterImage
-		Dim RC As Leadtools.Codecs.RasterCodecs
 		
-		RC = New Leadtools.Codecs.RasterCodecs
+		Using RC As New Leadtools.Codecs.RasterCodecs
 		
 		Co = New Leadtools.WinForms.CommonDialogs.File.RasterOpenDialog(RC)
 		
@@ -591,6 +594,7 @@ Friend Class FmAddPic
 			ExPicture.Refresh()
 			PictureChanged = True
 		End If
+		End Using
 	End Sub
 	
 	''' <summary>
@@ -599,9 +603,8 @@ Friend Class FmAddPic
 	Private Sub PBNew_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles PBNew.Click
 		Dim Dummy_Im As RasterImage = Nothing
 		Dim GC As RasterImageGdiPlusGraphicsContainer
-		Dim RC As Leadtools.Codecs.RasterCodecs
 		
-		RC = New Leadtools.Codecs.RasterCodecs
+		Using RC As New Leadtools.Codecs.RasterCodecs
 		
 		System.Windows.Forms.Cursor.Current = Cursors.WaitCursor
 		
@@ -665,6 +668,7 @@ Friend Class FmAddPic
 		PictureChanged = True
 		System.Windows.Forms.Cursor.Current = Cursors.Default
 		
+		End Using
 	End Sub
 	
 	''' <summary>
@@ -733,6 +737,7 @@ Friend Class FmAddPic
 				RPic = New Leadtools.Codecs.RasterCodecs
 				
 				RPic.Save(ExPicture.Image, PicPath & NwRec & ".cmp", RasterImageFormat.Cmp, 24)
+				RPic.Dispose()
 			End If
 			
 			Cmd = "Insert Into Picture (Exercise_Counter, Exercise_Code, Picture_Seq, Update_Date, "
@@ -896,6 +901,7 @@ Error_Trap:
 				MsgBox("Unable to load picture.", MsgBoxStyle.OkOnly, Security.Title)
 				End
 			End Try
+			RC.Dispose()
 			
 			' Change Resolution
 			Try 
@@ -969,6 +975,7 @@ Error_Trap:
 				MsgBox("Unable to load picture.", MsgBoxStyle.OkOnly, Security.Title)
 				End
 			End Try
+			RC.Dispose()
 			
 			' Size Image
 			Dim s_c As New Leadtools.ImageProcessing.SizeCommand
@@ -1047,6 +1054,7 @@ Error_Trap:
 				MsgBox("Unable to load picture.", MsgBoxStyle.OkOnly, Security.Title)
 				End
 			End Try
+			RC.Dispose()
 			
 			' Change Resolution
 			Try 
@@ -1132,6 +1140,7 @@ Error_Trap:
 		RPic = New Leadtools.Codecs.RasterCodecs
 		' The file is written before the row, so a failed database step leaves the file on disk.
 		RPic.Save(ExPicture.Image, PicPath & PicName & ".cmp", RasterImageFormat.Cmp, 24)
+		RPic.Dispose()
 		
 		Cmd = "Select * from Picture where Exercise_Counter = "
 		Cmd = Cmd & Str(Exercise.Exercise_Counter) & " and Exercise_Code = '" & Exercise.Exercise_Code
@@ -1245,6 +1254,7 @@ Error_Trap:
 		Else
 			RPic.Save(ExColor2.Image, PicPath & PicF & ".cmp", RasterImageFormat.Cmp, 24)
 		End If
+		RPic.Dispose()
 		
 	End Sub
 	
@@ -1334,6 +1344,7 @@ Error_Trap:
 			MsgBox("Unable to load picture.", MsgBoxStyle.OkOnly, Security.Title)
 			End
 		End Try
+		RC.Dispose()
 		
 		ExPicture.Image = Im
 		
@@ -1537,14 +1548,16 @@ Error_Trap:
 			Else
 				ID = DS.Fields(0).Value + 1
 			End If
+			DS.Close()
 
 			NewSt = "S" & PIC.RightStr("00000" & Trim(Str(ID)), 5) & ".cmp"
 			Try
-				Dim Rc As New RasterCodecs
+				Using Rc As New RasterCodecs
 
 				' Written at one bit per pixel. A failed write exits before any Stock row is
 				' added.
 				Rc.Save(ImPic.Image, PicPath & NewSt, CType(26, Leadtools.RasterImageFormat), 1)
+				End Using
 
 			Catch ex As Exception
 				MsgBox("Unable to save stock image. Error: " & ex.Message)
@@ -1733,7 +1746,7 @@ Error_Trap:
 	''' is shown as loaded, with no resizing or colour change.
 	''' </summary>
 	Private Sub PBLoadPic_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PBLoad1.Click, PBLoad2.Click
-		Dim RC As New Leadtools.Codecs.RasterCodecs
+		Using RC As New Leadtools.Codecs.RasterCodecs
 		Dim Co As New Leadtools.WinForms.CommonDialogs.File.RasterOpenDialog(RC)
 
 		Dim Ra As RasterImage
@@ -1768,6 +1781,7 @@ Error_Trap:
 			End If
 
 		End If
+		End Using
 	End Sub
 
 

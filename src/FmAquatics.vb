@@ -289,7 +289,9 @@ Public Class FmAquatics
         LoadPicture(Exercises.GetExercise(Slot + Page * 8).Picture, Slot)
         If CB.Checked Or IM.Image Is Nothing Then Exit Sub
         Y = IM.Image.Height * VS.Value \ 100
-        IM.Image.CreateGdiPlusGraphics().Graphics.DrawLine(New Pen(System.Drawing.Color.Blue, Math.Max(2, IM.Image.Height \ 100)), 0, Y, IM.Image.Width, Y)
+        Using Pn As New Pen(System.Drawing.Color.Blue, Math.Max(2, IM.Image.Height \ 100)), G As Graphics = IM.Image.CreateGdiPlusGraphics().Graphics
+            G.DrawLine(Pn, 0, Y, IM.Image.Width, Y)
+        End Using
     End Sub
 
     Private Sub PBHelp_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles PBHelp.Click

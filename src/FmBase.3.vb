@@ -159,6 +159,7 @@ Partial Friend Class FmBase
         Dim NumbersForm As New FmNumbers
 
         NumbersForm.ShowDialog(Me)
+        NumbersForm.Dispose()
     End Sub
     Private Sub ABQuickPrint_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ABQuickPrint.Click
         Dim Result As DataDynamics.ActiveReports.Document.Document
@@ -315,6 +316,7 @@ Partial Friend Class FmBase
         frmRpt = New FmReport
         frmRpt.ReportType = "E"
         frmRpt.ShowDialog()
+        frmRpt.Dispose()
     End Sub
     Private Sub ABFrequencyReport_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ABFrequencyReport.Click
         Dim FrmFreq As New FmRptFrequency
@@ -444,6 +446,7 @@ Partial Friend Class FmBase
         frmRpt = New FmReport
         frmRpt.ReportType = "P"
         frmRpt.ShowDialog()
+        frmRpt.Dispose()
     End Sub
     Public Sub ABRegister_Popup(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles ABRegister.Popup
         ABRegister_Click(eventSender, eventArgs)

@@ -130,13 +130,16 @@ Partial Friend Class FmBase
         RS.Open("Select TabId from Tabs where TabId in (1000, 1001) order by TabId", DB, "", False)
         If RS.RecordCount = 2 Then
             MsgBox("Only 2 Custom Search Tabs may be added. To add a new custom search tab remove an existing custom search tab by selecting Admin/Maintain Custom Search Tab from the menu.", MsgBoxStyle.OkOnly, Security.Title)
+            RS.Close()
             Return
         End If
         FmT = New FmAddTab1
         ' Custom tabs use only IDs 1000 and 1001, and fewer than two rows exist here. With no rows
         ' the new tab gets 1000. If the only row is 1000 it gets 1001, otherwise 1000.
         If RS.EOF Then FmT.TabId = 1000 Else If RS.Fields("TabId").Value = 1000 Then FmT.TabId = 1001 Else FmT.TabId = 1000
+        RS.Close()
         FmT.ShowDialog()
+        FmT.Dispose()
         RefreshTabs()
     End Sub
 
@@ -195,6 +198,7 @@ Partial Friend Class FmBase
     Private Sub ABActivityLog_Click(ByVal sender As System.Object, ByVal e As EventArgs) Handles ABActivityLog.Click
         Dim R As New FmActivity
         R.ShowDialog(Me)
+        R.Dispose()
     End Sub
 
     Private Sub ABReviewTranslations_Click(ByVal sender As System.Object, ByVal e As EventArgs) Handles ABReviewTranslations.Click

@@ -439,6 +439,7 @@ Partial Friend Class FmBase
         F.ToPage = IIf(TBPage.Visible, CPicSelect.GetToPage(), 0)
         F.ClientId = ClientId
         F.ShowDialog(Me)
+        F.Dispose()
     End Sub
 
     ''' <summary>

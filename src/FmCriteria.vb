@@ -202,6 +202,7 @@ Friend Class FmCriteria
 				
 				Me.Close()
 			End If
+			AddPic.Dispose()
 		End If
 		
 		Exit Sub

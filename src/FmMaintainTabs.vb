@@ -73,12 +73,14 @@ Public Class FmMaintainTabs
 				End If
                 DsTabIds.Close()
                 FMAddVB6.ShowDialog()
+                FMAddVB6.Dispose()
 			End If
 		Else
             FMTab = New FMTabName
 			FMTab.TabId = -1
 			FMTab.TabType = ""
 			FMTab.ShowDialog()
+			FMTab.Dispose()
 		End If
 		
 		RefreshTabs()
@@ -108,6 +110,7 @@ Public Class FmMaintainTabs
 		FMTab = New FMTabName
 		FMTab.TabId = DsTabs.Fields("TabId").Value
 		FMTab.ShowDialog()
+		FMTab.Dispose()
 		
 		RefreshTabs()
 	End Sub

@@ -147,6 +147,7 @@ ErrorHandler:
         rptSettings.EndDate = EnEnd.Text
         frmPreview.RptSettings = rptSettings
         frmPreview.ShowDialog(Me)
+        frmPreview.Dispose()
 
 
     End Sub

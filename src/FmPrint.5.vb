@@ -91,6 +91,7 @@ Partial Friend Class FmPrint
                 ClearScreen()
                 Me.Close()
             End If
+            Email.Dispose()
         End If
     End Sub
 
@@ -171,6 +172,7 @@ Partial Friend Class FmPrint
                     Me.Close()
                 End If
             End If
+            FmPrev.Dispose()
         End If
     End Sub
 

@@ -361,6 +361,7 @@ Partial Friend Class FmPrint
             End If
             EnComment.Text &= FmStockList1.SelectText
         End If
+        FmStockList1.Dispose()
 
     End Sub
 
@@ -396,6 +397,7 @@ Partial Friend Class FmPrint
                 FmPyramids = New FmPyramids
                 FmPyramids.Exercise = Exercises.GetExercise(Me.GetExerciseIndex)
                 FmPyramids.ShowDialog()
+                FmPyramids.Dispose()
 
                 ' The current tab's grid is reloaded so that changes made in FmPyramids show at
                 ' once.

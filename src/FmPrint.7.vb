@@ -48,6 +48,7 @@ Partial Friend Class FmPrint
 
         F.Exercises = Exercises
         F.ShowDialog(Me)
+        F.Dispose()
     End Sub
 
     Private Sub PBCustom_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PBCustom.Click
@@ -55,6 +56,7 @@ Partial Friend Class FmPrint
 
         F.Exercises = Exercises
         F.ShowDialog(Me)
+        F.Dispose()
     End Sub
 
     ''' <summary>

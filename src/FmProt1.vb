@@ -558,6 +558,7 @@ SaveProtError:
         Temp = New FmPrint
         Temp.Exercises = Exercises
         Temp.ShowDialog(Me)
+        Temp.Dispose()
 
         'If we removed all the exercises with the use and up criteria, then skip out
         If Exercises.Count < 1 Then Close()

@@ -48,6 +48,7 @@ Friend Class FmRptFrequency
         FmPreview.RptSettings = GetRptSettings()
         FmPreview.RptSettings.rptFrequency = True
         FmPreview.ShowDialog(Me)
+        FmPreview.Dispose()
     End Sub
 
     Private Sub PBCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PBCancel.Click

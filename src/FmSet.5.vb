@@ -79,6 +79,7 @@ Partial Friend Class FmSet
             LoginForm.wMsg = UCase(EnOffice.Text.Substring(1, 1))
             LoginForm.ShowDialog(Me)
             Password = LoginForm.LoginSucceeded
+            LoginForm.Dispose()
             If Not Password Then
                 Exit Sub
             Else

@@ -68,6 +68,7 @@ ErrorHandler:
 		Dim FmStock As New FmStockList
 		FmStock.SelectFlag = False
 		FmStock.ShowDialog()
+		FmStock.Dispose()
 	End Sub
 	
 	Private Sub PBLanguage_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PBLanguage.Click
@@ -113,6 +114,7 @@ ErrorHandler:
                 .wMsg = "E"
                 .ShowDialog(Me)
                 LoginSucceeded = .LoginSucceeded
+                .Dispose()
             End With
             If LoginSucceeded = False Then
                 SkipFlag = True
@@ -131,6 +133,7 @@ ErrorHandler:
                 .wMsg = "E"
                 .ShowDialog(Me)
                 LoginSucceeded = .LoginSucceeded
+                .Dispose()
             End With
             If LoginSucceeded = False Then
                 SkipFlag = True
@@ -144,6 +147,7 @@ ErrorHandler:
     Private Sub PBLogos_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PBLogos.Click
         Dim FmLogo As New FmLogos
         FmLogo.ShowDialog(Me)
+        FmLogo.Dispose()
     End Sub
 	
 	Private Sub PBHelp_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PBHelp.Click
@@ -181,6 +185,7 @@ ErrorHandler:
 	Private Sub PBLeftRight_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PBLeftRight.Click
 		Dim FmLR As New FmLeftRight
 		FmLR.ShowDialog()
+		FmLR.Dispose()
 	End Sub
 	
 	Private Sub CBSavePDF_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CBSavePDF.CheckedChanged
@@ -317,5 +322,6 @@ ErrorHandler:
 	Private Sub PBVideo_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PBVideo.Click
 		Dim Fm As New FmVideoList
 		Fm.ShowDialog(Me)
+		Fm.Dispose()
 	End Sub
 End Class

@@ -253,6 +253,7 @@ Public Class FmTabFilter
                 Me.Close()
 
             End If
+            F.Dispose()
         End If
 
     End Sub

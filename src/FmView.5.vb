@@ -81,6 +81,7 @@ Partial Friend Class FmView
 			DsPic.Close()
 			DsPic = Nothing
 		End If
+		Frm.Dispose()
 		Frm = Nothing
 		Exit Sub
 ' After the message, End stops the whole application, not just this form.
@@ -133,6 +134,7 @@ L0:
 				Frm.ShowDialog(Me)
 
 				If Not Frm.BackFlag Then
+					Frm.Dispose()
 					ViewSave(False, True)
 
 					' GetNextExercise returns -1 when the review queue is empty, which closes the
@@ -154,6 +156,8 @@ L0:
 					Frm = Nothing
 					FmView_Load(Me, New System.EventArgs())
 
+				Else
+					Frm.Dispose()
 				End If
 
 				System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.Default
@@ -171,6 +175,7 @@ L0:
 					ViewSave(False, True)
 					Me.Close()
 				End If
+				Frm.Dispose()
 				System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.Default
 			End If
 		End If
