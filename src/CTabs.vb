@@ -119,21 +119,21 @@ Public Class CTabs
 				Case CTabId.tFind
 					TGR = New CTabFind(CTabId.tFind, TB, Exercises)
 					List.Add(TGR)
-				Case CTabId.tChange,
+				Case CTabId.tProtocols,
 					 CTabId.tDiscRecord,
 					CTabId.tFilter
 					TProtocol = New CTabProtocol(Tabs.Fields("TabId").Value, TB, Exercises)
 					List.Add(TProtocol)
-				Case CTabId.tHistory
-					T = New CTab(CTabId.tHistory, TB, Nothing, Exercises, False)
+				Case CTabId.tAll
+					T = New CTab(CTabId.tAll, TB, Nothing, Exercises, False)
 					List.Add(T)
-				Case CTabId.tTopTopics
+				Case CTabId.tEdTopics
 					' The top topics tab is added only while the "APTA" setting reads "False".
 					If GetReg("APTA", "False") = "False" Then
-						TTopic = New CTabTopic(CTabId.tTopTopics, TB, Exercises)
+						TTopic = New CTabTopic(CTabId.tEdTopics, TB, Exercises)
 						List.Add(TTopic)
 					End If
-				Case CTabId.tUnTie
+				Case CTabId.tClientHistory
 					If AllTabs Then
 						TCustom = New CTabClient(TB, Exercises)
 						List.Add(TCustom)
@@ -163,7 +163,7 @@ Public Class CTabs
 						Info = True
 						Custom = True
 					End If
-				Case CTabId.tChangeFavorites
+				Case CTabId.tFavorites
 					TFav = New CTabFavorite(TB, Exercises)
 					List.Add(TFav)
 				Case CTabId.tInfo5
