@@ -622,7 +622,7 @@ Partial Class FmProt1
         RasterMagnifyGlass1.CrosshairWidth = 1
         RasterMagnifyGlass1.RoundRectangleEllipseSize = New System.Drawing.Size(20, 20)
         RasterMagnifyGlass1.ScaleFactor = 2.0!
-        RasterMagnifyGlass1.Shape = Leadtools.WinForms.RasterMagnifyGlassShape.RoundedRectangle
+        RasterMagnifyGlass1.Shape = Leadtools.WinForms.RasterMagnifyGlassShape.RoundRectangle
         RasterMagnifyGlass1.Size = New System.Drawing.Size(150, 150)
         Me.IMView.MagnifyGlass = RasterMagnifyGlass1
         Me.IMView.Name = "IMView"

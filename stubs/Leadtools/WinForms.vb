@@ -26,7 +26,6 @@ Namespace Leadtools.WinForms
 	Public Enum RasterMagnifyGlassShape
 		Rectangle = 0
 		RoundRectangle = 1
-		RoundedRectangle = 1
 		Ellipse = 2
 	End Enum
 
