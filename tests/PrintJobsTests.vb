@@ -164,7 +164,7 @@ Public Class PrintJobsTests
     End Function
 
     '--------------------------------------------------------------------------------------------
-    ' Issue [12]: FmPrint's own buttons and options on a two-exercise program.
+    ' FmPrint's own buttons and options on a two-exercise program.
 
     <Fact>
     Public Sub TimeSidesAndPyramidsChangeTheProgram()
@@ -261,7 +261,7 @@ Public Class PrintJobsTests
     End Sub
 
     '--------------------------------------------------------------------------------------------
-    ' Issue [17]: the printing jobs, from the main window.
+    ' The printing jobs, from the main window.
 
     <Fact>
     Public Sub PrintFromMainWindowPrintsSavesAndClears()
