@@ -48,7 +48,7 @@ Public Class FmMaintainTabs
 	Private Sub PBAdd_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PBAdd.Click
 		
 		Dim DsTabIds As CADORecordset
-        Dim FMAddVB6 As FmAddTab1
+        Dim FMAddTab As FmAddTab1
 		Dim FMTab As FMTabName
 		
 		If Custom Then
@@ -61,19 +61,19 @@ Public Class FmMaintainTabs
                 DsTabIds.Close()
                 Exit Sub
 			Else
-                FMAddVB6 = New FmAddTab1
+                FMAddTab = New FmAddTab1
 				If DsTabIds.EOF Then
-                    FMAddVB6.TabId = 1000
+                    FMAddTab.TabId = 1000
 				Else
 					If DsTabIds.Fields("TabId").Value = 1000 Then
-                        FMAddVB6.TabId = 1001
+                        FMAddTab.TabId = 1001
 					Else
-                        FMAddVB6.TabId = 1000
+                        FMAddTab.TabId = 1000
 					End If
 				End If
                 DsTabIds.Close()
-                FMAddVB6.ShowDialog()
-                FMAddVB6.Dispose()
+                FMAddTab.ShowDialog()
+                FMAddTab.Dispose()
 			End If
 		Else
             FMTab = New FMTabName
