@@ -20,7 +20,7 @@ Public Class CFields
                 If IsDBNull(Value) Then
                     Return "Null"
                 Else
-                    Return "#" & Value & "#"
+                    Return "#" & CDate(Value).ToString("MM/dd/yyyy HH:mm:ss", Globalization.CultureInfo.InvariantCulture) & "#"
                 End If
             Case Else
                 ' Text columns that disallow nulls get a single space, so null and "" both become

@@ -156,13 +156,15 @@ Public Class FmAddTab4
 		End If
 		
 		Rstemp.Close()
-        ' 6 is the value MsgBox returns for Yes, so any other answer leaves both tables untouched.
+        ' 6 is the value MsgBox returns for Yes, so any other answer leaves the tables untouched.
         If Result = 6 Then
-            ' Both the criterion and its link rows are removed, so no link keeps pointing at the
-            ' deleted id.
+            ' The criterion, its link rows and its tab rows are removed, so no link keeps pointing
+            ' at the deleted id.
             SSQL = "Delete from ExerciseCriteria where ExerciseCriteriaId = " & ExerciseCriteriaId
 			dc.Execute(SSQL)
 			SSQL = "Delete from ExerciseCriteriaLink where ExerciseCriteriaId = " & ExerciseCriteriaId
+			dc.Execute(SSQL)
+			SSQL = "Delete from TabExerciseCriteria where ExerciseCriteriaId = " & ExerciseCriteriaId
 			dc.Execute(SSQL)
 			LBCustom.Items.Remove(LBCustom.SelectedItem)
 		End If

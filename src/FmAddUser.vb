@@ -18,7 +18,7 @@ Public Class FmAddUser
 
             EnUserId.Text = UserId
             EnUserName.Text = Rs.Fields("UserName").value
-            EnRemember.Text = Rs.Fields("Question").value
+            EnRemember.Text = IIf(IsDBNull(Rs.Fields("Question").value), "", Rs.Fields("Question").value)
             EnPassword1.Text = Rs.Fields("Password").value
             EnPassword2.Text = Rs.Fields("Password").value
             If Rs.Fields("UserType").value = "A" Then
@@ -68,6 +68,7 @@ Public Class FmAddUser
 
             If Rs.EOF Then
                 MsgBox("At least one user must be an administrator.  You must make this user an administrator.", , Security.Title)
+                Rs.Close()
                 Exit Sub
             End If
             Rs.Close()

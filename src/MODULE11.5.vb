@@ -340,7 +340,7 @@ Partial Module MODULE11
             "Rest_Code = " & IIf(rsConvert.Fields("Rest_Code").Value > 4, rsConvert.Fields("Rest_Code").Value + w, rsConvert.Fields("Rest_Code").Value) & ", " &
             "Hold = " & rsConvert.Fields("Hold").Value & ", " &
             "Hold_Code = " & IIf(rsConvert.Fields("Hold_Code").Value > 4, rsConvert.Fields("Hold_Code").Value + w, rsConvert.Fields("Hold_Code").Value) & ", " &
-            "Update_Date = #" & rsConvert.Fields("Update_Date").Value & "#, " &
+            "Update_Date = #" & CDate(rsConvert.Fields("Update_Date").Value).ToString("MM/dd/yyyy HH:mm:ss", Globalization.CultureInfo.InvariantCulture) & "#, " &
             "Repetitions_Flag = " & rsConvert.Fields("Repetitions_Flag").Value & ", " &
             "Rate = " & rsConvert.Fields("Rate").Value & ", " &
             "Rate_Code = " & IIf(rsConvert.Fields("Rate_Code").Value > 4, rsConvert.Fields("Rate_Code").Value + w, rsConvert.Fields("Rate_Code").Value) & ", " &
@@ -364,14 +364,14 @@ Partial Module MODULE11
         sql = sql & "Update_Date > #1/1/1900# and Exercise_Counter not in (676, 1565, 1887, 1894, 1896)" ' These are new exercises in Selvotro - Do not want to update.
         rsConvert.Open(sql, OAccess, "", True)
         While Not rsConvert.EOF
-            sql = "Update Picture Set Update_Date = #" & rsConvert.Fields("Update_Date").Value
+            sql = "Update Picture Set Update_Date = #" & CDate(rsConvert.Fields("Update_Date").Value).ToString("MM/dd/yyyy HH:mm:ss", Globalization.CultureInfo.InvariantCulture)
             sql += "#, Picture = '" & rsConvert.Fields("Picture").Value & "', Alignment = '"
             sql += rsConvert.Fields("Alignment").Value & "', OldPicture = '"
             sql += rsConvert.Fields("OldPicture").Value & "' "
             sql = sql & "Where Exercise_Counter = " & CStr(rsConvert.Fields("Exercise_Counter").Value)
             sql += " and Exercise_Code = '" & rsConvert.Fields("Exercise_Code").Value & "' and "
-            ' Only picture sequence 0 of each exercise is updated.
-            sql += "Picture_Seq = 0 "
+            ' Each row updates the picture of its exercise that has the same sequence number.
+            sql += "Picture_Seq = " & rsConvert.Fields("Picture_Seq").Value & " "
             DC.Execute(sql, DTrans, False)
             rsConvert.MoveNext()
         End While

@@ -66,14 +66,14 @@ L0:
 			
 			Try
 				'Ceate and save data
-				command = "Select * from History where Date >= #" & EnStart.Text
-				command = command & "# and Date <= #" & EnEnd.Text & "#"
+				command = "Select * from History where Date >= #" & EnStart.Value.ToString("MM/dd/yyyy", Globalization.CultureInfo.InvariantCulture)
+				command = command & "# and Date <= #" & EnEnd.Value.ToString("MM/dd/yyyy", Globalization.CultureInfo.InvariantCulture) & "#"
 				odp = New System.Data.OleDb.OleDbDataAdapter(command, DB.ConnectionString)
 				odp.Fill(ds, "History")
 				
 				command = "Select * from History_Detail where History_Key in "
-				command = command & "(Select History_Key from History where Date >= #" & EnStart.Text
-				command = command & "# and Date <= #" & EnEnd.Text & "#)"
+				command = command & "(Select History_Key from History where Date >= #" & EnStart.Value.ToString("MM/dd/yyyy", Globalization.CultureInfo.InvariantCulture)
+				command = command & "# and Date <= #" & EnEnd.Value.ToString("MM/dd/yyyy", Globalization.CultureInfo.InvariantCulture) & "#)"
 				odp = New System.Data.OleDb.OleDbDataAdapter(command, DB.ConnectionString)
 				odp.Fill(ds, "History_Detail")
 				
@@ -81,30 +81,30 @@ L0:
 				
 				'Delete data
 				command = "Delete from History_Detail where History_Key in "
-				command = command & "(Select History_Key from History where Date >= #" & EnStart.Text
-				command = command & "# and Date <= #" & EnEnd.Text & "#)"
+				command = command & "(Select History_Key from History where Date >= #" & EnStart.Value.ToString("MM/dd/yyyy", Globalization.CultureInfo.InvariantCulture)
+				command = command & "# and Date <= #" & EnEnd.Value.ToString("MM/dd/yyyy", Globalization.CultureInfo.InvariantCulture) & "#)"
 				' Child rows are deleted before History because each child delete picks its keys
 				' through a subquery on History.
 				DC.Execute(command)
 				
 				'Pyramids attached to history
 				command = "Select * From Pyramids where History_Key in "
-				command = command & "(Select History_Key from History where Date >= #" & EnStart.Text
-				command = command & "# and Date <= #" & EnEnd.Text & "#)"
+				command = command & "(Select History_Key from History where Date >= #" & EnStart.Value.ToString("MM/dd/yyyy", Globalization.CultureInfo.InvariantCulture)
+				command = command & "# and Date <= #" & EnEnd.Value.ToString("MM/dd/yyyy", Globalization.CultureInfo.InvariantCulture) & "#)"
 				odp = New System.Data.OleDb.OleDbDataAdapter(command, DB.ConnectionString)
 				odp.Fill(ds, "Pyramids")
 				' Rewrites the same file so that it holds all three tables.
 				ds.WriteXml(sfd.FileName, XmlWriteMode.WriteSchema)
 				
 				command = "Delete from Pyramids where History_Key in "
-				command = command & "(Select History_Key from History where Date >= #" & EnStart.Text
-				command = command & "# and Date <= #" & EnEnd.Text & "#)"
+				command = command & "(Select History_Key from History where Date >= #" & EnStart.Value.ToString("MM/dd/yyyy", Globalization.CultureInfo.InvariantCulture)
+				command = command & "# and Date <= #" & EnEnd.Value.ToString("MM/dd/yyyy", Globalization.CultureInfo.InvariantCulture) & "#)"
 				DC.Execute(command)
 				
 				' Runs last, after both child tables, so the subqueries above still find their
 				' keys.
-				command = "Delete From History where Date >= #" & EnStart.Text
-				command = command & "# and Date <= #" & EnEnd.Text & "#"
+				command = "Delete From History where Date >= #" & EnStart.Value.ToString("MM/dd/yyyy", Globalization.CultureInfo.InvariantCulture)
+				command = command & "# and Date <= #" & EnEnd.Value.ToString("MM/dd/yyyy", Globalization.CultureInfo.InvariantCulture) & "#"
 				DC.Execute(command)
 			Catch
 				MsgBox("Error in Archive History. Error: " & CStr(Err.Number) & " - " & Err.Description)
