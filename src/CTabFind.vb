@@ -172,13 +172,7 @@ Public Class CTabFind
                 End If
             End If
         Else
-            S = sender.SourceControl.Name
-            S = S.Substring(Len(S) - 2, 2)
-            If Not IsNumber(S) Then
-                S = S.Substring(Len(S) - 1, 1)
-            End If
-
-            I = CShort(StartCounter + CInt(S))
+            I = CShort(MenuPictureIndex(sender))
             DsExercises.MoveFirst()
             For J = 0 To CShort(I - 1)
                 DsExercises.MoveNext()
@@ -205,15 +199,7 @@ Public Class CTabFind
             J = LB.SelectedIndex
 
         Else
-            S = ABF.GetContextMenu().SourceControl.Name
-
-
-            S = S.Substring(Len(S) - 2, 2)
-            If Not IsNumber(S) Then
-                S = S.Substring(Len(S) - 1, 1)
-            End If
-
-            J = StartCounter + CInt(S)
+            J = MenuPictureIndex(ABF.GetContextMenu())
 
         End If
 
@@ -234,6 +220,17 @@ Public Class CTabFind
         End Try
     End Sub
 
+    ''' <summary>
+    ''' The record of the picture a context menu was opened on: the viewer's name ends in its slot
+    ''' ("A7" is slot 7, names carry TabNum * 100), counted from StartCounter.
+    ''' </summary>
+    Private Function MenuPictureIndex(ByVal Menu As ContextMenu) As Integer
+        Dim S As String = Menu.SourceControl.Name
+        S = S.Substring(Len(S) - 2, 2)
+        If Not IsNumber(S) Then S = S.Substring(Len(S) - 1, 1)
+        Return StartCounter + CInt(S)
+    End Function
+
     Private Sub ABUser_Click(ByVal sender As Object, ByVal e As EventArgs)
         Dim I As Integer
         Dim F As Integer
@@ -250,12 +247,7 @@ Public Class CTabFind
             If LB.Visible Then
                 I = LB.SelectedIndex
             Else
-                S1 = ABF.GetContextMenu().SourceControl.Name
-                S1 = S1.Substring(Len(S1) - 2, 2)
-                If Not IsNumber(S1) Then
-                    S1 = S1.Substring(Len(S1) - 1, 1)
-                End If
-                I = StartCounter + CInt(S1)
+                I = MenuPictureIndex(ABF.GetContextMenu())
             End If
             DsExercises.MoveFirst()
             For F = 0 To I - 1
@@ -323,12 +315,7 @@ Public Class CTabFind
                 I = LB.SelectedIndex
 
             Else
-                S = ABB.GetContextMenu().SourceControl.Name
-                S = S.Substring(Len(S) - 2, 2)
-                If Not IsNumber(S) Then
-                    S = S.Substring(Len(S) - 1, 1)
-                End If
-                I = StartCounter + CInt(S)
+                I = MenuPictureIndex(ABB.GetContextMenu())
             End If
             DsExercises.MoveFirst()
             For F = 0 To I - 1
