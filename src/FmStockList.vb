@@ -120,26 +120,9 @@ Public Class FmStockList
         PopulateComments()
     End Sub
     Private Sub LBList_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles LBList.DoubleClick
-        Dim Cnt As Short
-        Dim Child As FmStockAdd
+        ' A double-click edits the selected comment as Edit does, lock included; on no selection it does nothing.
         If LBList.SelectedIndex = -1 Then Exit Sub
-        Cnt = 0
-        DsComments.MoveFirst()
-        Do While Cnt <> LBList.SelectedIndex
-            DsComments.MoveNext()
-            Cnt += 1
-        Loop
-        If (GetReg("Kindred", "False") = "True" Or GetReg("Physio", "False") = "True") _
-                    And (DsComments.Fields("Office_Code").value = "MASTER") _
-                    And (GetReg("Office", "MASTER") <> "MASTER") Then
-            MsgBox("Original comments may not be edited.", , Security.Title)
-            Exit Sub
-        End If
-        Child = New FmStockAdd()
-        Child.CommentId = DsComments.Fields("CommentId").Value
-        Child.ShowDialog()
-        Child.Dispose()
-        PopulateComments()
+        PBEdit_Click(sender, e)
     End Sub
     Private Sub PBHelp_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PBHelp.Click
         System.Windows.Forms.Help.ShowHelp(Me, HelpPath, "stockcomm_add.htm")
