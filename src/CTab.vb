@@ -273,15 +273,7 @@ Public Class CTab
             S = S.Substring(1, Len(S) - 1)
             Update = "Update Exercise set Exercise_Description = '" & Replace(S, "'", "''")
 
-            Update = Update & "', CommonName = "
-            If IsDBNull(DsExercises.Fields("CommonName").Value) Then
-                Update = Update & "Null"
-            Else
-                S = DsExercises.Fields("CommonName").Value
-                S = S.Substring(1, Len(S) - 1)
-                Update = Update & "'" & Replace(S, "'", "''") & "'"
-            End If
-            Update = Update & " where "
+            Update = Update & "', CommonName = " & UnstarredSql(DsExercises.Fields("CommonName").Value) & " where "
             Update = Update & "Exercise_Counter = " & DsExercises.Fields("Exercise_Counter").Value
             Update = Update & " and Exercise_Code = '" & Replace(DsExercises.Fields("Exercise_Code").Value.ToString, "'", "''") & "'"
 

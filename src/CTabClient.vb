@@ -337,14 +337,7 @@ Public Class CTabClient
                 ' Drops the first character of each field, which is the "*" that added the
                 ' bookmark.
                 T1 = T1.Substring(1)
-                S = S & DBQuote(T1) & "', CommonName = "
-                If IsDBNull(RS.Fields("CommonName").value) Then
-                    S = S & "Null"
-                Else
-                    T1 = CStr(RS.Fields("CommonName").value)
-                    T1 = T1.Substring(1)
-                    S = S & "'" & DBQuote(T1) & "'"
-                End If
+                S = S & DBQuote(T1) & "', CommonName = " & UnstarredSql(RS.Fields("CommonName").value)
                 S = S & " where Exercise_Counter = " & Exer.ToString
                 S = S & " and Exercise_Code = '" & Ex & "'"
             Else

@@ -144,15 +144,7 @@ Public Class CTabFavorite
             ' Single quotes are doubled so the text stays inside the SQL literal.
             SQL = "Update Exercise set Exercise_Description = '" & Replace(Temp, "'", "''")
             'Get Common name
-            SQL = SQL & "', CommonName = "
-            If IsDBNull(DsExercises.Fields("CommonName").Value) Then
-                SQL = SQL & "Null"
-            Else
-                Temp = DsExercises.Fields("CommonName").Value
-                Temp = Temp.Substring(1, Len(Temp) - 1)
-                SQL = SQL & "'" & Replace(Temp, "'", "''") & "'"
-            End If
-            SQL = SQL & " where "
+            SQL = SQL & "', CommonName = " & UnstarredSql(DsExercises.Fields("CommonName").Value) & " where "
             'Get Counter
             SQL = SQL & "Exercise_Counter = " & DsExercises.Fields("Exercise_Counter").Value
             'Get Code

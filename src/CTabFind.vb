@@ -349,14 +349,7 @@ Public Class CTabFind
                 S1 = "Update Exercise Set Exercise_Description = '"
                 S = CType(DS.Fields("Exercise_Description").value, String)
                 S = S.Substring(1)
-                S1 = S1 & S.Replace("'", "''") & "', CommonName = "
-                If IsDBNull(DS.Fields("CommonName").value) Then
-                    S1 = S1 & "Null"
-                Else
-                    S = CType(DS.Fields("CommonName").value, String)
-                    S = S.Substring(1)
-                    S1 = S1 & "'" & S.Replace("'", "''") & "'"
-                End If
+                S1 = S1 & S.Replace("'", "''") & "', CommonName = " & UnstarredSql(DS.Fields("CommonName").value)
                 S1 = S1 & " where Exercise_Counter = " & CStr(ExCntr)
                 S1 = S1 & " and Exercise_Code = '" & ExCode & "'"
             Else

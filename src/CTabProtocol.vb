@@ -249,13 +249,7 @@ Public Class CTabProtocol
                 S = "Update Exercise Set Exercise_Description = '"
                 S2 = RS.Fields("Exercise_Description").value
                 S2 = S2.Substring(1)
-                S = S & S2.Replace("'", "''") & "', CommonName = "
-                If IsDBNull(RS.Fields("CommonName").value) Then
-                    S = S & "Null"
-                Else
-                    S2 = RS.Fields("CommonName").value
-                    S = S & "'" & S2.Substring(1).Replace("'", "''") & "'"
-                End If
+                S = S & S2.Replace("'", "''") & "', CommonName = " & UnstarredSql(RS.Fields("CommonName").value)
                 S = S & " where Exercise_Counter = " & ExerciseCounter.ToString
                 S = S & " and Exercise_Code = '" & S1 & "'"
             Else

@@ -253,6 +253,15 @@ Partial Friend Module MODULE11
         DBQuote = Replace(S, "'", "''")
     End Function
 
+    ''' <summary>
+    ''' A bookmarked common name as an SQL value without the "*" the bookmark put in front: quoted
+    ''' text, or Null when the name is null (a bookmark set where no common name was stored).
+    ''' </summary>
+    Public Function UnstarredSql(ByVal Name As Object) As String
+        If IsDBNull(Name) Then Return "Null"
+        Return "'" & DBQuote(CStr(Name).Substring(1)) & "'"
+    End Function
+
     Public Function NewItem(ByRef Holder As String, ByRef T As CADORecordset, ByRef Column As String) As Short
         'Function returns true if are a new value or does not match any value on any field on recordset
         '"T"
