@@ -10,16 +10,21 @@ Public Class CADOCommand
 	''' </summary>
 	Public Function ConvertToSQL(S As String) As String
 		'
-		'  Changes #'s to ' and True to -1.
+		'  Changes #'s to ' and True to -1, outside quoted text.
 		'
-		S = Replace(S, "#", "'")
-		S = Replace(S, "= True", "= -1")
-		S = Replace(S, "=True", "= -1")
-		S = Replace(S, "=False", "= 0")
-		S = Replace(S, "= False", "= 0")
-		S = Replace(S, "True", "-1")
-		S = Replace(S, "False", "0")
-		Return S
+		Dim Parts() As String = Split(S, "'")
+		For i As Integer = 0 To UBound(Parts) Step 2
+			S = Parts(i)
+			S = Replace(S, "#", "'")
+			S = Replace(S, "= True", "= -1")
+			S = Replace(S, "=True", "= -1")
+			S = Replace(S, "=False", "= 0")
+			S = Replace(S, "= False", "= 0")
+			S = Replace(S, "True", "-1")
+			S = Replace(S, "False", "0")
+			Parts(i) = S
+		Next
+		Return Join(Parts, "'")
 	End Function
 	Sub Execute(SQLQ As String)
 		'
@@ -65,7 +70,8 @@ Public Class CADOCommand
 			Command = New OleDb.OleDbCommand(SQLQ, DB, Tran)
             Command.ExecuteNonQuery()
         Catch ex As Exception
-            Tran.Rollback()
+            ' A transaction that an earlier failure has already rolled back is not rolled back again.
+            If Tran.Connection IsNot Nothing Then Tran.Rollback()
             Console.WriteLine(ex.Message)
             WriteEvent("CADOCommand.Execute: " & ex.Message & " SQL: " & SQLQ)
             If DebugFlag Then MsgBox(ex.Message)
@@ -130,30 +136,35 @@ Public Class CADORecordset
 	''' </summary>
 	Public Function ConvertToSQL(S As String) As String
 		'
-		'  Changes #'s to ' and True to -1.
+		'  Changes #'s to ' and True to -1, outside quoted text.
 		'
-		S = Replace(S, "#", "'")
-		S = Replace(S, "= True", "<> 0")
-		S = Replace(S, "= true", "<> 0")
-		S = Replace(S, "=True", "<> 0")
-		S = Replace(S, "=true", "<> 0")
-		S = Replace(S, "=False", "= 0")
-		S = Replace(S, "=false", "= 0")
-		S = Replace(S, "= False", "= 0")
-		S = Replace(S, "= false", "= 0")
-		S = Replace(S, "True", "-1")
-		S = Replace(S, "true", "-1")
-		S = Replace(S, "False", "0")
-		S = Replace(S, "false", "0")
-		' Default is bracketed because it is a reserved word in SQL Server.
-		S = Replace(S, "Default ", "[Default] ")
-		S = Replace(S, "Default,", "[Default],")
-        ' Only a Union followed by a word starting with S is widened. Union All keeps duplicate
-        ' rows.
-        S = Replace(S, "Union S", "Union All S")
-        S = Replace(S, "UCase", "Upper")
-        S = Replace(S, "Ucase", "Upper")
-        Return S
+		Dim Parts() As String = Split(S, "'")
+		For i As Integer = 0 To UBound(Parts) Step 2
+			S = Parts(i)
+			S = Replace(S, "#", "'")
+			S = Replace(S, "= True", "<> 0")
+			S = Replace(S, "= true", "<> 0")
+			S = Replace(S, "=True", "<> 0")
+			S = Replace(S, "=true", "<> 0")
+			S = Replace(S, "=False", "= 0")
+			S = Replace(S, "=false", "= 0")
+			S = Replace(S, "= False", "= 0")
+			S = Replace(S, "= false", "= 0")
+			S = Replace(S, "True", "-1")
+			S = Replace(S, "true", "-1")
+			S = Replace(S, "False", "0")
+			S = Replace(S, "false", "0")
+			' Default is bracketed because it is a reserved word in SQL Server.
+			S = Replace(S, "Default ", "[Default] ")
+			S = Replace(S, "Default,", "[Default],")
+			' Only a Union followed by a word starting with S is widened. Union All keeps duplicate
+			' rows.
+			S = Replace(S, "Union S", "Union All S")
+			S = Replace(S, "UCase", "Upper")
+			S = Replace(S, "Ucase", "Upper")
+			Parts(i) = S
+		Next
+		Return Join(Parts, "'")
 	End Function
     ''' <summary>
     ''' Ds is not reset here, so rows from an earlier fill remain in the table. Parameters are added

@@ -40,6 +40,7 @@ Public Class FmAddUser
         EnUserName.Text = DeQuote(EnUserName.Text, False)
         EnRemember.Text = DeQuote(EnRemember.Text, False)
         EnPassword1.Text = DeQuote(EnPassword1.Text, False)
+        EnPassword2.Text = DeQuote(EnPassword2.Text, False)
 
         If EnUserName.TextLength = 0 Then
             MsgBox("A User Name must be entered.", , Security.Title)

@@ -3,7 +3,8 @@ Option Explicit On
 
 ''' <summary>
 ''' Downloads Source (a URL) to Target (a file path) while showing its progress. The caller
-''' sets both before ShowDialog; the dialog closes itself when the download ends.
+''' sets both before ShowDialog; the dialog closes itself when the download ends, with OK when it
+''' completed.
 ''' </summary>
 Friend Class FmDownloadProgress
     Public Source As String = ""
@@ -25,6 +26,7 @@ Friend Class FmDownloadProgress
         If Not e.Cancelled And e.Error IsNot Nothing Then
             MsgBox("Unable to download the update. " & e.Error.Message, MsgBoxStyle.OkOnly, Security.Title)
         End If
+        If Not e.Cancelled And e.Error Is Nothing Then Me.DialogResult = DialogResult.OK
         WC.Dispose()
         Me.Close()
     End Sub

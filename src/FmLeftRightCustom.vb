@@ -130,7 +130,7 @@ Public Class FmLeftRightCustom
         For i = 0 To Exercises.Count - 1
             If Exercises.IsExercise(i) = True Then
                 ' Columns(1).Value reads the current row, so the row is moved first.
-                GRList.Row = c
+                GRList.Row = i
                 Exercises.GetExercise(CShort(Me.GRList.Row)).Left = CBool(IIf(Me.GRList.Columns(1).Value = "Left", True, False))
                 c += 1
             End If

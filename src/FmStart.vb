@@ -693,7 +693,7 @@ L0:
 
         rs.Open("Select UserId, Password, UserType from ProUser where UserId = '" & Replace(EnUserId.Text, "'", "''") & "'", DB)
 
-        If (Not rs.EOF) AndAlso Not (rs.Fields("Password").value <> EnPassword.Text) Then
+        If (Not rs.EOF) AndAlso Not (rs.Fields("Password").value <> DeQuote(EnPassword.Text, False)) Then
             i = 0
         Else
             i = 1

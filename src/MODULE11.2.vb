@@ -31,9 +31,10 @@ Partial Friend Module MODULE11
                     If MsgBox("A new version is available on the internet. Would you like to upgrade your software?", MsgBoxStyle.YesNo, Security.Title) = MsgBoxResult.Yes Then
                         Dim FDown As FmDownloadProgress = New FmDownloadProgress()
 
-                        FDown.Source = "http://www.updates.example/demo/pro5upg.exe"
+                        FDown.Source = "https://www.updates.example/demo/pro5upg.exe"
                         FDown.Target = Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData) & "\pro5upg.exe"
-                        FDown.ShowDialog()
+                        ' Only a download that completed is run.
+                        If FDown.ShowDialog() <> DialogResult.OK Then Exit Sub
                         If System.Environment.OSVersion.Version.Major >= 6 Then ' Windows Vista or higher 
                             Dim psi As New System.Diagnostics.ProcessStartInfo()
                             psi.FileName = Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData) & "\pro5upg.exe"

@@ -118,9 +118,16 @@ Public Class AdminJobsTests
                                        End Sub
         Assert.Equal({"A User Name must be entered.", "A User Id must be entered.", "A password must be entered.", "The passwords must match."},
                      Answer(AddressOf S.PBAddUser.PerformClick, Fill("", "carl", "x", "x"), Click("OK"), Fill("Carl", "", "x", "x"), Click("OK"),
-                            Fill("Carl", "carl", "", ""), Click("OK"), Fill("Carl", "carl", "x", "y"), Click("OK"), Click("PBCancel")).Where(Function(T) T.EndsWith(".")))
-        Assert.Equal({"ann"}, Rows("Select UserId from ProUser"))
+                            Fill("Carl", "carl", "", ""), Click("OK"), Fill("Carl", "carl", "x", "y"), Click("OK"), Fill("Carl", "carl", "o'k", "o'k")).Where(Function(T) T.EndsWith(".")))
+        Assert.Equal({"ann", "carl"}, Rows("Select UserId from ProUser order by 1"))
         S.Dispose()
+        ' The password is typed at the login as it was typed twice.
+        Dim L As FmStart = LoginScreen()
+        L.EnUserId.Text = "carl"
+        L.EnPassword.Text = "o'k"
+        Assert.Empty(Answer(AddressOf L.PBLogin.PerformClick))
+        Assert.True(FBase.Visible)
+        FBase.Dispose()
         Done(Folder)
     End Sub
 
@@ -304,7 +311,8 @@ Public Class AdminJobsTests
                                                       Requests.Add(R.ReadLine())
                                                       Do While R.ReadLine() <> ""
                                                       Loop
-                                                      Dim Reply As Byte() = Text.Encoding.ASCII.GetBytes("HTTP/1.0 200 OK" & vbCrLf & "Content-Length: " & Version.Length & vbCrLf & vbCrLf & Version)
+                                                      Dim Status As String = If(Requests.Last().Contains("proupg.txt"), "200 OK", "404 Not Found")
+                                                      Dim Reply As Byte() = Text.Encoding.ASCII.GetBytes("HTTP/1.0 " & Status & vbCrLf & "Content-Length: " & Version.Length & vbCrLf & vbCrLf & Version)
                                                       C.GetStream().Write(Reply, 0, Reply.Length)
                                                   End Using
                                               Loop
@@ -320,6 +328,11 @@ Public Class AdminJobsTests
         Version = "5.092"
         Assert.Equal({"A new version is available on the internet. Would you like to upgrade your software?"}, Answer(AddressOf FBase.ABCheckForUpdate.PerformClick, Click("No")))
         Assert.Equal("GET http://www.updates.example/demo/proupg.txt HTTP/1.1", Requests(0))
+        ' A download of the upgrade that fails is not run.
+        Dim Ok As Action(Of Form) = Sub(F As Form) If F.Text <> "Download Update" Then Click("OK")(F)
+        Dim Said As String() = Answer(AddressOf FBase.ABCheckForUpdate.PerformClick, Click("Yes"), Ok, Ok).Where(Function(S) S <> "Download Update").ToArray()
+        Assert.Equal(2, Said.Length)
+        Assert.StartsWith("Unable to download the update. ", Said(1))
         Environment.SetEnvironmentVariable("http_proxy", Proxy)
         Net.WebRequest.DefaultWebProxy = Net.WebRequest.GetSystemWebProxy()
         Server.Stop()

@@ -17,6 +17,17 @@ Public Class DatabaseTests
     End Sub
 
     <Fact>
+    Public Sub SqlServerModeLeavesQuotedTextAsTyped()
+        Fresh()
+        SetReg("SQLServer", "True")
+        Audit.Add("Room #2 is true")
+        Dim LB As New ListBox
+        Dim Day As String = Today.ToString("MM/dd/yyyy", Globalization.CultureInfo.InvariantCulture)
+        Audit.GetList(LB, Day, Day)
+        Assert.EndsWith(" - Room #2 is true", LB.Items(0))
+    End Sub
+
+    <Fact>
     Public Sub RecordsetInsertsUpdatesAndDeletesRows()
         Fresh()
         Dim P As New CADORecordset
@@ -45,6 +56,8 @@ Public Class DatabaseTests
         DTrans = DB.BeginTransaction
         DC.Execute("Insert into Favorites (Practitioner_Code, Exercise_Counter, Exercise_Code) Values (2, 1, 'E')", DTrans)
         DC.Execute("Insert into Favorites (Practitioner_Code, Exercise_Counter) Values (2, 2, 'E')", DTrans)
+        ' A second failure in the rolled-back transaction is logged too.
+        DC.Execute("Insert into Favorites (Practitioner_Code, Exercise_Counter) Values (2, 3, 'E')", DTrans)
 
         Dim R As New CADORecordset
         R.Open("Select Exercise_Counter from Favorites", DB)

@@ -260,6 +260,28 @@ Public Class PrintJobsTests
         End Try
     End Sub
 
+    <Fact>
+    Public Sub OrientationScreenSetsTheExerciseOfEachRow()
+        Dim E As CExercises = Program(Topic:=True)
+        ' The topic stands before the last exercise, both in the T group.
+        E.MoveUp(2)
+        E.GetExercise(2).Program = "T"
+        Dim F As New FmPrint With {.Exercises = E}
+        Try
+            Through(Sub() F.ShowDialog(FBase), [On]("FmPrint", Sub(P)
+                Click(P, "PBCustom")
+                P.Close()
+            End Sub), [On]("FmLeftRightCustom", Sub(C)
+                CType(Find(C, "GRList").Controls(0), DataGridView).Rows(2).Cells(1).Value = "Left"
+                Click(C, "PBOk")
+            End Sub))
+            Assert.False(E.GetExercise(0).Left)
+            Assert.True(E.GetExercise(2).Left)
+        Finally
+            Done()
+        End Try
+    End Sub
+
     '--------------------------------------------------------------------------------------------
     ' The printing jobs, from the main window.
 
