@@ -601,6 +601,13 @@ Dim D1 As Date
         Sql = "Update History_Detail Set Exercise_Counter = 1896 where Exercise_Counter = 1895"
         DC.Execute(Sql, DTrans, False)
 
+        ' The standard rows copied above still hold old text counters. They are marked by a
+        ' negative counter (copied protocols are those above 1400, copied details those from the
+        ' history offset CodeValue on), so the renumbering below changes only them, each once.
+        DC.Execute("Update Protocol set Exercise_Counter = -Exercise_Counter where Standard_Flag = -1 and Protocol_Counter > 1400", DTrans, False)
+        Dim Marked As New OleDbCommand("Update History_Detail set Exercise_Counter = -Exercise_Counter where Standard_Flag = -1 and History_Key >= ?", DB, DTrans)
+        Marked.Parameters.AddWithValue("?", CodeValue)
+        Marked.ExecuteNonQuery()
         Sql = "Select * from Standard_Text where Update_Date > #1/1/1900#"
         H.Open(Sql, DL, "", False)
         Sql = "Select Max(Text_Counter) from Standard_Text"
@@ -623,11 +630,11 @@ Dim D1 As Date
             For Counter = 0 To H.Fields().Count - 1
                 If H.Fields(Counter).Name = "Text_Counter" Then
                     Sql = Sql & CodeValue & ", "
-                    ' Standard rows in Protocol and History_Detail that point at the old
-                    ' Text_Counter are repointed to the new one. This is why the standard text
-                    ' block must run after protocols and history details have been copied.
-                    DC.Execute("Update Protocol set Exercise_Counter = " & CodeValue & " where Standard_Flag = -1 and Exercise_Counter = " & H.Fields(Counter).Value, DTrans, False)
-                    DC.Execute("Update History_Detail set Exercise_Counter = " & CodeValue & " where Standard_Flag = -1 and Exercise_Counter = " & H.Fields(Counter).Value, DTrans, False)
+                    ' Copied standard rows in Protocol and History_Detail, marked with the old
+                    ' Text_Counter negated, are repointed to the new one. This is why the standard
+                    ' text block must run after protocols and history details have been copied.
+                    DC.Execute("Update Protocol set Exercise_Counter = " & CodeValue & " where Standard_Flag = -1 and Exercise_Counter = -" & H.Fields(Counter).Value, DTrans, False)
+                    DC.Execute("Update History_Detail set Exercise_Counter = " & CodeValue & " where Standard_Flag = -1 and Exercise_Counter = -" & H.Fields(Counter).Value, DTrans, False)
                 ElseIf H.Fields(Counter).Name = "FileName" Then
                     FileName1 = Trim(GetIni(Section, "PicPath", FileName)) & H.Fields(Counter).Value & ".tx"
                     ' New file names are PE plus the new counter padded to five digits, so counter
@@ -653,6 +660,9 @@ Dim D1 As Date
             H.MoveNext()
         Loop
         H.Close()
+        ' Marked rows whose standard text was not copied take their old counter back.
+        DC.Execute("Update Protocol set Exercise_Counter = -Exercise_Counter where Standard_Flag = -1 and Exercise_Counter < 0", DTrans, False)
+        DC.Execute("Update History_Detail set Exercise_Counter = -Exercise_Counter where Standard_Flag = -1 and Exercise_Counter < 0", DTrans, False)
         Dim FName As String
         ' Dir() with no argument continues the same US*.cmp search and returns "" when no files
         ' are left.

@@ -595,6 +595,13 @@ Partial Module MODULE11
         '*************************** End Update history   *************************************
         '*************************** Update Precautions   *************************************
         'Create new Standard_Text
+        ' The standard rows copied above still hold old text counters. They are marked by a
+        ' negative counter (Protocol holds only copied rows, copied details are those from the
+        ' history offset ListcodeCounter on), so the renumbering below changes only them, each once.
+        DC.Execute("Update Protocol set Exercise_Counter = -Exercise_Counter where Standard_Flag = -1", DTrans, False)
+        Dim Marked As New OleDb.OleDbCommand("Update History_Detail set Exercise_Counter = -Exercise_Counter where Standard_Flag = -1 and History_Key >= ?", DB, DTrans)
+        Marked.Parameters.AddWithValue("?", ListcodeCounter)
+        Marked.ExecuteNonQuery()
         sql = "Select * from Standard_Text where Update_Date > #1/1/1900#"
         rsConvert.Open(sql, OAccess, "", True)
         sql = "Select Max(Text_Counter) from Standard_Text"
@@ -613,12 +620,12 @@ Partial Module MODULE11
                     sql = sql & ListcodeCounter & ", "
                     ' In Protocol and History_Detail, rows with Standard_Flag = -1 keep a
                     ' Text_Counter in Exercise_Counter. Both tables were filled earlier with the
-                    ' old counters, so this section must stay after them. Moved earlier, these
-                    ' updates would find no rows to renumber.
+                    ' old counters, marked negative above, so this section must stay after them.
+                    ' Moved earlier, these updates would find no rows to renumber.
                     DC.Execute("Update Protocol set Exercise_Counter = " & ListcodeCounter & " where Standard_Flag = -1 and " &
-                            "Exercise_Counter = " & rsConvert.Fields(i).Value, DTrans, False)
+                            "Exercise_Counter = -" & rsConvert.Fields(i).Value, DTrans, False)
                     DC.Execute("Update History_Detail set Exercise_Counter = " & ListcodeCounter & " where Standard_Flag = -1 and " &
-                        "Exercise_Counter = " & rsConvert.Fields(i).Value, DTrans, False)
+                        "Exercise_Counter = -" & rsConvert.Fields(i).Value, DTrans, False)
                 Else
                     If rsConvert.Fields(i).Name = "FileName" Then
                         Z = GetSetting(Service, SubService, "PicPath", "") & rsConvert.Fields(i).Value & ".tx"
@@ -646,6 +653,9 @@ Partial Module MODULE11
             rsConvert.MoveNext()
         End While
         rsConvert.Close()
+        ' Marked rows whose standard text was not copied take their old counter back.
+        DC.Execute("Update Protocol set Exercise_Counter = -Exercise_Counter where Standard_Flag = -1 and Exercise_Counter < 0", DTrans, False)
+        DC.Execute("Update History_Detail set Exercise_Counter = -Exercise_Counter where Standard_Flag = -1 and Exercise_Counter < 0", DTrans, False)
         'Add Stock_Comments
         sql = "Select * from StockComments"
         rsConvert.Open(sql, OAccess, "", False)

@@ -365,6 +365,7 @@ Public Class AdminJobsTests
         SaveSetting("Exercise Pro - Active Care", "ActiveCare", "PicPath", Old)
         SaveSetting("Exercise Pro - Active Care", "ActiveCare", "Slogan", "Moving well")
         Dim Folder As String = Start("A")
+        DC.Execute("Insert into Standard_Text (Text_Counter, Description) Values (1, 'Knee care')")
         Try
             Assert.True(ConvertData())
         Finally
@@ -374,6 +375,8 @@ Public Class AdminJobsTests
         Assert.Equal({"repetitions", "minutes", "minutes", "laps"}, Rows("Select Description from ListCode where ListCode = 9 order by Code"))
         Assert.Equal({"Doe"}, Rows("Select Last_Name from History"))
         Assert.Equal({"Wall push"}, Rows("Select Exercise_Description from Exercise where Exercise_Code = 'U'"))
+        ' The old topics 1 and 2 become 2 and 3, and the client's program keeps its topic.
+        Assert.Equal({"2|Old knee care"}, Rows("Select Exercise_Counter, Description from History_Detail, Standard_Text where Exercise_Counter = Text_Counter order by Exercise_Counter"))
         Done(Folder)
         Directory.Delete(Old, True)
     End Sub
@@ -385,16 +388,22 @@ Public Class AdminJobsTests
         PIC.SetIni("ExercisePro", "DBMPath", Old & "Exerpro3.ini", Old)
         PIC.SetIni("ExercisePro", "MailServer", Old & "Exerpro3.ini", "mail.clinic.example")
         Dim Folder As String = Start()
+        DC.Execute("Insert into Standard_Text (Text_Counter, Description) Values (1, 'Knee care')")
+        DC.Execute("Insert into Protocol (Protocol_Counter, Exercise_Counter, Exercise_Code, Exercise_Seq, Standard_Flag) Values (10, 1, 'P', 0, True)")
         Assert.True(ConvertData3("ExercisePro", Old & "Exerpro3.ini"))
         Assert.Equal("mail.clinic.example", GetReg("MailServer", ""))
         Assert.Equal({"repetitions", "minutes", "laps"}, Rows("Select Description from ListCode where ListCode = 9 order by Code"))
         Assert.Equal({"Jane Doe"}, Rows("Select Last_Name from History"))
+        ' The old topics 1 and 2 become 2 and 3: the client's program keeps its topic, and the
+        ' protocol already here keeps topic 1.
+        Assert.Equal({"1|Knee care", "2|Old knee care"}, Rows("Select Exercise_Counter, Description from History_Detail, Standard_Text where Exercise_Counter = Text_Counter union all Select Exercise_Counter, Description from Protocol, Standard_Text where Exercise_Counter = Text_Counter order by 1"))
         Done(Folder)
         Directory.Delete(Old, True)
     End Sub
 
-    ' A previous version's data folder: the schema with the lists of version 3 added, a user list
-    ' entry in each, a staff member, a client's program, a user exercise.
+    ' A previous version's data folder: the schema with the lists and the detail flag of version 3
+    ' added, a user list entry in each, a staff member, a client's program with a user topic, a
+    ' user exercise.
     Private Shared Function OldDatabase(ByVal Program As String) As String
         Dim Old As String = Fresh(Program)
         Exec("Create Table Rep_Code (Rep_Code SMALLINT, Language_Code SMALLINT, Rep_Description TEXT(50))")
@@ -406,6 +415,10 @@ Public Class AdminJobsTests
         Exec("Insert into Practitioner (Practitioner_Code, Practitioner_Name) values (5, 'Old Staff')")
         Exec("Insert into History (History_Key, First_Name, Last_Name, Practitioner_Name, [Date], [Language], Comment, Office_Code, GridDays, ChartComment) values (1, 'Jane', 'Doe', 'Old Staff', '2003-03-04 00:00:00', 0, 'knee', 'MASTER', 14, '')")
         Exec("Insert into Exercise (Exercise_Counter, Exercise_Code, Exercise_Description) values (3, 'U', 'Wall push')")
+        Exec("Alter Table History_Detail Add Column Repetitions_Flag BIT")
+        Exec("Insert into Standard_Text (Text_Counter, Description, FileName, Update_Date) values (1, 'Old knee care', 'PE00001', '2003-03-04 00:00:00')")
+        Exec("Insert into Standard_Text (Text_Counter, Description, FileName, Update_Date) values (2, 'Old back care', 'PE00002', '2003-03-04 00:00:00')")
+        Exec("Insert into History_Detail (Standard_Flag, History_Key, Exercise_Counter, Exercise_Code) values (-1, 1, 1, 'P')")
         DB.Close()
         Return Old
     End Function
