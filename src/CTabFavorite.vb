@@ -897,7 +897,7 @@ Public Class CTabFavorite
         If e.Button <> Windows.Forms.MouseButtons.Left Then
             Exit Sub
         End If
-        Call MoveSearchRow(IM.Tag)
+        Call MoveSearchRow(LB.SelectedIndex)
     End Sub
     Private Sub PBClear_Click(ByVal eventSender As Object, ByVal eventArgs As EventArgs)
         Call Clear()

@@ -242,6 +242,8 @@ Public Class SearchJobsTests
             Picked.SelectedIndex = 0
             Raise(Picked, "OnDoubleClick", EventArgs.Empty)
             Assert.Equal({"Squat"}, Names(FBase.LBSelect))
+            Raise(Fav.Controls.Cast(Of Control).First(Function(C) "ImView".Equals(C.Tag)), "OnDoubleClick", New MouseEventArgs(MouseButtons.Left, 2, 0, 0, 0))
+            Assert.Equal({"Squat", "Squat"}, Names(FBase.LBSelect))
 
             Staff.SelectedIndex = 0
             Press(Fav, "PBSearch")
