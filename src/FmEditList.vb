@@ -50,13 +50,13 @@ Public Class FmEditList
                 CmSubList.SelectedIndex = 0
             Else
                 DsSubList.MoveFirst()
-                ' Requires the stored SubList code to be among the loaded rows.
-                Do While DsSubList.Fields("Code").Value <> DsListitem.Fields("SubList").Value
+                ' A stored SubList code not among the loaded rows leaves "<none>" selected.
+                Do While Not DsSubList.EOF AndAlso DsSubList.Fields("Code").Value <> DsListitem.Fields("SubList").Value
                     DsSubList.MoveNext()
                 Loop
                 Index = 0
                 ' Matches by description, so when descriptions repeat the first one is selected.
-                Do While CmSubList.Items(Index) <> DsSubList.Fields("Description").Value
+                Do While Not DsSubList.EOF AndAlso CmSubList.Items(Index) <> DsSubList.Fields("Description").Value
                     Index = Index + 1
                 Loop
                 CmSubList.SelectedIndex = Index
@@ -124,7 +124,7 @@ Public Class FmEditList
 			strQy = "Insert into ListCode ([ListCode], Code, LanguageCode, Description, Sublist, "
 			strQy = strQy & "[Default], Conversion, [Locked], Other, ListOrder) Values (" & ListCode & ", "
 			strQy = strQy & NewCode & ", 0, '" & Trim(DBQuote(EnDescription.Text)) & "', "
-			strQy = strQy & SubList & ", 0, " & Conversion & ", 0, "
+			strQy = strQy & SubList & ", 0, " & Conversion.ToString(Globalization.CultureInfo.InvariantCulture) & ", 0, "
 			' Other is 1 exactly when a sub list is set.
 			strQy = strQy & IIf(SubList = 0, "0", "1") & ", " & NewCode & ")"
         Else
@@ -136,12 +136,12 @@ Public Class FmEditList
                 strQy = "Insert into ListCode ([ListCode], Code, LanguageCode, Description, Sublist, "
                 strQy = strQy & "[Default], Conversion, [Locked], Other, ListOrder) Values (" & ListCode & ", "
                 strQy = strQy & Code & ", " & LangCode & ", '" & Trim(DBQuote(EnDescription.Text)) & "', "
-                strQy = strQy & SubList & ", 0, " & Conversion & ", 0, "
+                strQy = strQy & SubList & ", 0, " & Conversion.ToString(Globalization.CultureInfo.InvariantCulture) & ", 0, "
                 strQy = strQy & IIf(SubList = 0, "0", "1") & ", " & Code & ")"
             Else
                 strQy = "Update ListCode Set Description = '" & Trim(DBQuote(EnDescription.Text)) & "', "
                 strQy = strQy & "SubList = " & SubList & ", Conversion = "
-                strQy = strQy & Conversion & ", Other = " & IIf(SubList = 0, "0", "1")
+                strQy = strQy & Conversion.ToString(Globalization.CultureInfo.InvariantCulture) & ", Other = " & IIf(SubList = 0, "0", "1")
                 strQy = strQy & " where ListCode = " & ListCode
                 strQy = strQy & " and Code = " & Code & " and LanguageCode = " & LangCode
             End If

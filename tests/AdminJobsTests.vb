@@ -210,6 +210,21 @@ Public Class AdminJobsTests
         L.LBList.SelectedIndex = 2
         Answer(AddressOf L.PBEdit.PerformClick, ListItem("Quincenas"))
         Assert.Equal({"seconds (not translated)", "minutes (not translated)", "Quincenas"}, L.LBList.Items.Cast(Of String))
+        ' A translation whose sub list has no row in its language opens with no sub list chosen.
+        DC.Execute("Insert into ListCode (ListCode, Code, LanguageCode, Description, SubList, [Default], Conversion, Locked, Other, ListOrder) Values (6, 2, 1, 'banda', 12, 0, 0, -1, '1', 2)")
+        L.CmList.SelectedIndex = 0
+        L.LBList.SelectedIndex = 1
+        Answer(AddressOf L.PBEdit.PerformClick, ListItem("banda elastica"))
+        Assert.Equal({"banda elastica|0"}, Rows("Select Description, SubList from ListCode where ListCode = 6 and Code = 2 and LanguageCode = 1"))
+        ' A conversion typed with a decimal comma is stored as its number.
+        Dim Culture As Globalization.CultureInfo = Threading.Thread.CurrentThread.CurrentCulture
+        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("de-DE")
+        Try
+            Answer(AddressOf L.PBAdd.PerformClick, ListItem("Halbminuten", "0,5"))
+        Finally
+            Threading.Thread.CurrentThread.CurrentCulture = Culture
+        End Try
+        Assert.Equal({"0.5"}, Rows("Select Conversion from ListCode where Description = 'Halbminuten'"))
         ' Closing reloads the program's drop-down lists.
         L.Close()
         Assert.NotNull(DsTime.Find("Description = 'Quincenas'"))
@@ -478,9 +493,10 @@ Public Class AdminJobsTests
                End Sub
     End Function
 
-    Private Shared Function ListItem(ByVal Description As String) As Action(Of Form)
+    Private Shared Function ListItem(ByVal Description As String, Optional ByVal Conversion As String = "") As Action(Of Form)
         Return Sub(F As Form)
                    CType(F, FmEditList).EnDescription.Text = Description
+                   If Conversion <> "" Then CType(F, FmEditList).EnConversion.Text = Conversion
                    CType(F, FmEditList).PBOk.PerformClick()
                End Sub
     End Function
