@@ -11,7 +11,7 @@ Friend Class FmPatEd
     Dim Spell As New RapidSpellAsYouType
     ''' <summary>
     ''' Edit counter. SaveEd prompts only while it is above 0, so decrements and resets decide
-    ''' whether closing or switching language asks to save.
+    ''' whether closing, printing or switching language asks to save.
     ''' </summary>
     Dim Changed As Integer
     ''' <summary>
@@ -125,8 +125,7 @@ Friend Class FmPatEd
         FileName = "0000" & Trim(Str(Math.Abs(ViewStand)))
         FileName = LangNew & Mid(FileName, Len(FileName) - 3, 4)
         FileName = "PE" & FileName & ".tx"
-        Me.FileName = PicPath & FileName
-        If Dir(Me.FileName) = "" Then
+        If Dir(PicPath & FileName) = "" Then
             Ans = MsgBox("This Education Topic does not exist for this language. Would you like to add it?", MsgBoxStyle.YesNo, Security.Title)
             If Ans = MsgBoxResult.Yes Then
                 TXMain.Text = ""
@@ -137,8 +136,10 @@ Friend Class FmPatEd
                 Exit Sub
             End If
         Else
-            TXMain.Load(Me.FileName, TXTextControl.StreamType.InternalFormat)
+            TXMain.Load(PicPath & FileName, TXTextControl.StreamType.InternalFormat)
         End If
+        ' Only a language taken on moves the save path, so declining keeps the old language's file.
+        Me.FileName = PicPath & FileName
         TXMain.Focus()
 
         ' A loaded or blank document starts unchanged.
@@ -237,6 +238,9 @@ ErrorLine:
         If Security.Demo And (ViewStand < 172 Or ViewStand > 185) Then
             MsgBox("Handouts may not be printed while running the demo. Please call " & GetReg("Supplier", "ElteTo Systems, Inc.") & " at " & GetReg("SupplierPhone", "1-800-555-0199") & " to order to program.", , Security.Title)
         Else
+            ' Print loads the saved file into the editor, so unsaved edits are offered for saving
+            ' first, as a language switch does; cancelling prints nothing.
+            If Not SaveEd() Then Exit Sub
             Cursor.Current = System.Windows.Forms.Cursors.WaitCursor
             ' The language code is the position of the checked language item. If no item is
             ' checked, it equals the item count.
@@ -391,8 +395,8 @@ ErrorLine:
         End If
     End Function
     ''' <summary>
-    ''' Returns False only when the user cancels or the save fails. Callers then stop closing or
-    ''' switching language.
+    ''' Returns False only when the user cancels or the save fails. Callers then stop closing,
+    ''' printing or switching language.
     ''' </summary>
     Function SaveEd() As Boolean
         Dim Menu1 As Short

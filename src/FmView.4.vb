@@ -307,6 +307,7 @@ PBDeleteErr1:
 			Trow.Item("Weight") = 0
 			Trow.Item("Weight_Code") = 0
 		Else
+			Trow.Item("Weight") = EnUse.Text
 			DsWeight.MoveFirst()
 			Do While CmWeight.Text <> DsWeight.Fields("Description").Value
 				DsWeight.MoveNext()

@@ -201,6 +201,28 @@ Public Class ExerciseJobsTests
     End Sub
 
     <Fact>
+    Public Sub CopyOfAnExerciseFromClientHistoryKeepsItsWeight()
+        Library(5, "Hamstring stretch")
+        DC.Execute("Update Exercise set Exercise_Short_Description = 'Hamstring' where Exercise_Counter = 5")
+        DC.Execute("Insert into History (History_Key, Last_Name, Practitioner_Name, [Date]) Values (9, 'Jones', 'Therapist', #1/2/2020#)")
+        DC.Execute("Insert into History_Detail (Standard_Flag, History_Key, Exercise_Counter, Exercise_Code, Sets, Repetitions, Repetition_Units, Times_Units, Weight, Weight_Units) Values (False, 9, 5, 'E', 2, 10, 'repetitions', 'once a day', '5', 'lbs.')")
+        ' The exercise as the Client History tab opens it.
+        Dim V As New FmView With {.Exercise = New CExercise(5, "E", False), .ForceSaveFlag = True}
+        V.Exercise.GetDBHistory(9, "")
+        Answering(Sub() V.ShowDialog(),
+                  Sub(F As FmView)
+                      F.PBCopy.PerformClick()
+                      F.PBOk.PerformClick()
+                  End Sub,
+                  Sub(F As FmNewExercise)
+                      F.EnName.Text = "Seated hamstring stretch"
+                      F.EnCommon.Text = "Back of thigh"
+                      F.PBOK.PerformClick()
+                  End Sub)
+        Assert.Equal("5", Value("Select Weight from Exercise_Text where Exercise_Counter = 1 and Exercise_Code = 'U' and Weight_Code = 1"))
+    End Sub
+
+    <Fact>
     Public Sub DeleteExercisePermanently()
         Library(5, "Hamstring stretch")
         Library(6, "Calf stretch")

@@ -247,6 +247,39 @@ Public Class TopicProtocolJobsTests
     End Sub
 
     <Fact>
+    Public Sub DecliningANewLanguageKeepsSavingTheTopicInItsOwn()
+        Dim Folder As String = Start()
+        KneeCare()
+        Through(Dialog(New FmPatEd With {.ViewStand = 1}),
+                [On](Of FmPatEd)(Sub(F) F.ABLanguage.MenuItems(1).PerformClick()),
+                Press("No"),
+                [On](Of FmPatEd)(Sub(F)
+                                     F.TXMain.Text = "Ice the knee, then rest it."
+                                     F.ABSave.PerformClick()
+                                     F.ABExit.PerformClick()
+                                 End Sub))
+        Assert.Contains("Ice the knee, then rest it.", File.ReadAllText(Folder & "PE00001.tx"))
+        Assert.False(File.Exists(Folder & "PE10001.tx"))
+        FBase.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub PrintingATopicOffersToSaveItsEditsFirst()
+        Dim Folder As String = Start()
+        KneeCare()
+        Dim Said As List(Of String) = Through(Dialog(New FmPatEd With {.ViewStand = 1}),
+                [On](Of FmPatEd)(Sub(F)
+                                     F.TXMain.Text = "Ice the knee twice a day."
+                                     F.ABPrint.PerformClick()
+                                 End Sub),
+                Press("Yes"),
+                Press("OK", "DialogForm"))
+        Assert.Equal({"The text has been changed. Do you wish to save the changes?"}, Said)
+        Assert.Contains("Ice the knee twice a day.", File.ReadAllText(Folder & "PE00001.tx"))
+        FBase.Dispose()
+    End Sub
+
+    <Fact>
     Public Sub ProtocolMadeFromTheSelectionIsSaved()
         Start()
         Exercise(1, "Neck Stretch", "Stretch_Flag")
