@@ -642,7 +642,7 @@ SaveCriteria_Error:
 
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
         Dim SQL As String
-        SQL = "Update Exercise Set Module" & Val(EnMod.Text) & " = True where Exercise_Code = "
+        SQL = "Update Exercise Set [Module" & Replace(EnMod.Text, "]", "]]") & "] = True where Exercise_Code = "
         SQL = SQL & "'E' and Exercise_Counter = " & Exercise.Exercise_Counter
         DC.Execute(SQL)
         EnMod.Text = ""
