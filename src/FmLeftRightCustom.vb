@@ -124,7 +124,6 @@ Public Class FmLeftRightCustom
 
     Private Sub PBOk_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PBOk.Click
         Dim i As Integer
-        Dim c As Integer = 0
 
 
         For i = 0 To Exercises.Count - 1
@@ -132,7 +131,6 @@ Public Class FmLeftRightCustom
                 ' Columns(1).Value reads the current row, so the row is moved first.
                 GRList.Row = i
                 Exercises.GetExercise(CShort(Me.GRList.Row)).Left = CBool(IIf(Me.GRList.Columns(1).Value = "Left", True, False))
-                c += 1
             End If
         Next i
         Me.Close()
