@@ -62,6 +62,15 @@ Public Class FmAddUser
             Exit Sub
         End If
 
+        If UserId.Length = 0 Then
+            Dim Cmd As New OleDb.OleDbCommand("Select count(*) from ProUser where UserId = ?", DB)
+            Cmd.Parameters.AddWithValue("@UserId", EnUserId.Text)
+            If Cmd.ExecuteScalar() > 0 Then
+                MsgBox("This User Id is already in use.", , Security.Title)
+                Exit Sub
+            End If
+        End If
+
         If RBUser.Checked Then
             Dim Sql As String = "Select UserId from ProUser where UserType = 'A' and UserId <> '"
             Sql = Sql + EnUserId.Text + "'"

@@ -183,9 +183,11 @@ L0:
 				odp.Fill(ds, "History_Detail")
 				ds.ReadXml(oFileDlg.FileName, XmlReadMode.IgnoreSchema)
 				' Rows loaded by ReadXml are in the Added state, so Update sends each one through
-				' this insert command.
+				' this insert command. A row that fails (one already there) is skipped, as History's
+				' rows are, and the rest go on.
 				cb = New System.Data.OleDb.OleDbCommandBuilder(odp)
 				odp.InsertCommand = cb.GetInsertCommand
+				odp.ContinueUpdateOnError = True
 				Try
 					odp.Update(ds, "History_Detail")
 				Catch
@@ -206,6 +208,7 @@ L0:
 				' Set is a reserved word, so the built insert brackets the column names.
 				cb.QuotePrefix = "[" : cb.QuoteSuffix = "]"
 				odp.InsertCommand = cb.GetInsertCommand
+				odp.ContinueUpdateOnError = True
 				Try
 					odp.Update(ds, "Pyramids")
 				Catch

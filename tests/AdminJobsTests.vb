@@ -97,10 +97,9 @@ Public Class AdminJobsTests
     Public Sub DuplicateUserIdKeepsTheFirstUser()
         Dim Folder As String = Start()
         Dim S As FmSet = SecurityTab()
-        Answer(AddressOf S.PBAddUser.PerformClick, User("Other Ann", "ann", "x", True))
+        Assert.Equal("This User Id is already in use.", Answer(AddressOf S.PBAddUser.PerformClick, User("Other Ann", "ann", "x", True), Click("OK"), Click("PBCancel"))(1))
         Assert.Equal("Ann Lee (Administrator)", Users(S))
         Assert.Equal({"secret"}, Rows("Select Password from ProUser"))
-        Assert.Contains("UNIQUE constraint failed: ProUser.UserId", File.ReadAllText(Folder & "AAAErrorLog.txt"))
         S.Dispose()
         Done(Folder)
     End Sub

@@ -350,15 +350,22 @@ Public Class ClientJobsTests
         Saved.ReadXml(Archive)
         Assert.Equal({1, 2, 1}, {"History", "History_Detail", "Pyramids"}.Select(Function(T) Saved.Tables(T).Rows.Count))
 
-        OnDialog(Of FmPatHistory)(Sub(F)
-                                      F.RBRestore.Checked = True
-                                      OnFileDialog(Archive)
-                                      F.PBOk.PerformClick()
-                                      F.Close()
-                                  End Sub)
-        FBase.ABPatientHistory.PerformClick()
+        Dim Restore As Action = Sub()
+                                    OnDialog(Of FmPatHistory)(Sub(F)
+                                                                  F.RBRestore.Checked = True
+                                                                  OnFileDialog(Archive)
+                                                                  F.PBOk.PerformClick()
+                                                                  F.Close()
+                                                              End Sub)
+                                    FBase.ABPatientHistory.PerformClick()
+                                End Sub
+        Restore()
         Assert.Equal({"Wall push-up", "Heel raise"}, SearchClient("Smith").Nodes(0).Nodes.Cast(Of TreeNode)().Select(Function(N) N.Text))
         Assert.Equal(1, Count("Select count(*) from Pyramids where History_Key = 1 and Repetitions = 10"))
+        ' Restoring again after the second row was lost brings it back past the first, which is still there.
+        DC.Execute("Delete from History_Detail where Exercise_Counter = " & Saved.Tables("History_Detail").Rows(1).Item("Exercise_Counter"))
+        Restore()
+        Assert.Equal({"Wall push-up", "Heel raise"}, SearchClient("Smith").Nodes(0).Nodes.Cast(Of TreeNode)().Select(Function(N) N.Text))
         FBase.Dispose()
     End Sub
 
